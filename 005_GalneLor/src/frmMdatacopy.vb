@@ -1,0 +1,84 @@
+Public Class frmMdatacopy
+    Inherits System.Windows.Forms.Form
+
+    Private Sub frmMdatasel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+
+        ReadDataFromDBC(gstrConnSQL, "SELECT F01,F02 FROM tzForm ORDER BY F02", CB1)
+        ' Guards the empty list, where index 0 would not exist.
+        If CB1.Items.Count > 0 Then CB1.SelectedIndex = 0
+        GetAllTree(tvwMnu.Nodes, "F01", "F01", "FUP", "tzForm", "NONE", "ORDER BY F02")
+
+        cmdOK.Text = MSG28
+        cmdClose.Text = MSG26
+        Me.AcceptButton = cmdOK
+        Me.CancelButton = cmdClose
+
+        MsgBar(Me)
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+    End Sub
+
+    Private Sub tvwMnu_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwMnu.AfterSelect
+        On Error Resume Next
+
+        Dim rsTmp As String = tvwMnu.SelectedNode.Text
+        CB1.SelectedItem = rsTmp
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Dim Sa, Sb As String
+        Dim Ia As Integer
+        On Error Resume Next
+
+        Sa = CB1.Text
+        Sb = CB2.Text
+        If Len(Sa) = 0 Or Len(Sb) = 0 Then
+            ShowMsgEIN("复制源界面或目标界面均不可为空。")
+            Return
+        End If
+
+        ' Quotes are doubled so a name containing an apostrophe stays one string literal.
+        Ia = ReadDataCount(gstrConnSQL, "select ID from tzForm where F01='" & Replace(Sb, "'", "''") & "'")
+        ' Zero rows means the target screen is not defined yet, so it is created first and its
+        ' design rows copied only if that succeeds.
+        If Ia = 0 Then
+            If gCopyTable("tzForm", "F01", Sa, Sb) Then
+                Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
+                ShowMsgIN("界面复制成功，请从界面属性窗口打开修改其顺序号。")
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Else
+                ShowMsgEIN("界面复制失败。")
+            End If
+            ' Return keeps the new-screen path from also running the existing-screen copy below.
+            Return
+        End If
+
+        ' Existing design rows of the target are deleted only after the user confirms. Declining
+        ' returns before anything is copied.
+        Ia = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'")
+        If Ia > 0 Then
+            If ShowMsgQ("要复制界面已设计，复制过程会删除原设计，继续吗？") Then
+                Call UpdateData(gstrConnSQL, "delete from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'")
+            Else
+                Return
+            End If
+        End If
+        ' This path does not set DialogResult, so the dialog stays open after copying.
+        Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
+        ShowMsgIN("界面复制成功。")
+    End Sub
+
+    Private Sub CB2_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles CB2.EditorButtonClick
+        Dim frmDlg As New frmGtreedata
+        GetAllTree(frmDlg.tvwMnu.Nodes, "F01", "F01", "FUP", "tzForm", "NONE", "ORDER BY F02")
+        ReadDataFromDBC(gstrConnSQL, "select F01,F02 from tzForm where F08=0 ORDER BY F02", frmDlg.Cbo1)
+        frmDlg.ShowDialog()
+        If frmDlg.DialogResult = DialogResult.OK Then
+            If Len(gFindSQL) > 0 Then CB2.Text = gFindSQL
+        End If
+        frmDlg.Dispose()
+    End Sub
+End Class

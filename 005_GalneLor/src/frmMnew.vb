@@ -1,0 +1,134 @@
+Public Class frmMnew
+    Private Sub frmMnew_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+        ReadToCheckBox(gstrConnSQL, "SELECT A02 FROM tzProject", CXM)
+        If CXM.Items.Count > 0 Then
+            ' Every item starts checked, so OK resets all items unless the user unchecks some.
+            For Li As Integer = 0 To CXM.Items.Count - 1
+                CXM.SetItemChecked(Li, True)
+            Next
+        End If
+        cmdOK.Text = MSG28
+        cmdClose.Text = MSG26
+
+        Me.AcceptButton = cmdOK
+        Me.CancelButton = cmdClose
+        MsgBar(Nothing, False) '状态行信息设定
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        ' With Resume Next, a failed statement is skipped, so later steps and the final message
+        ' still run.
+        On Error Resume Next
+        If Not ShowMsgQ("初始化活动过程将会清空活动过程中产生的重要数据，不可恢复。继续吗？") Then Exit Sub
+        Dim Li As Integer = 9
+        Dim strSQL As String
+        Dim strTemp As String = "'"
+        Dim i As Integer
+        For i = 0 To CXM.CheckedItems.Count - 1
+            strTemp = strTemp + (Replace(CStr(CXM.CheckedItems(i)), "'", "''") & "','")
+        Next
+        ' Length over 2 means at least one item is checked; with none, strTemp is only "'".
+        If Len(strTemp) > 2 Then
+            strTemp = Strings.Left(strTemp, Len(strTemp) - 2)
+
+            '初始化评委评分表
+            GetStauByList(lstStau, "正在初始化评委评分表...")
+
+            strSQL = "delete from tzRdetailz1 where F01 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+
+            strSQL = "delete from tzRdetailz1z1 where F01 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "评委评分表初始化完成.")
+
+            '初始化成绩明细表
+            GetStauByList(lstStau, "正在初始化成绩明细表...")
+            strSQL = "delete from tzRdetail where F01 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "成绩明细表初始化完成.")
+
+            '初始化个人表
+            GetStauByList(lstStau, "正在初始化个人成绩汇总表...")
+            strSQL = "delete from tzRtotal_P where F02 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+            ' These rows are deleted whenever any item is checked, whatever the selection.
+            strSQL = "delete from tzRtotal_P where F02 IN ('基础分','总成绩')"
+            UpdateData(gstrConnSQL, strSQL)
+
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "个人成绩汇总表初始化完成.")
+
+            '初始化团体表
+            GetStauByList(lstStau, "正在初始化团体成绩汇总表...")
+            strSQL = "delete from tzRtotal_O where F02 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+
+            strSQL = "delete from tzRtotal_O where F02 IN ('基础分','总成绩')"
+            UpdateData(gstrConnSQL, strSQL)
+
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "团体成绩汇总表初始化完成.")
+
+            '更新tzSubject表
+            GetStauByList(lstStau, "正在初始化题库题目选中状态...")
+            strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02 IN (" & strTemp & ")"
+            UpdateData(gstrConnSQL, strSQL)
+
+            ' Rows under this item are reset together with the chosen items.
+            strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02='撞大运'"
+            UpdateData(gstrConnSQL, strSQL)
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "题库题目选中状态初始化完成.")
+        Else
+            Li = 4
+        End If
+        ' The maximum is set only after the item steps have run.
+        PB.Maximum = Li
+        ' The prize-draw, draw-order and system resets run even when no item is checked.
+        If C2.Checked Then
+            '初始化抽奖名单
+            GetStauByList(lstStau, "正在初始化抽奖名单...")
+            strSQL = "UPDATE tzMaward SET F05='',F06='',F07=''"
+            UpdateData(gstrConnSQL, strSQL)
+
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "抽奖名单初始化完成.")
+        End If
+        If C1.Checked Then
+            '初始化排号抽签数据
+            GetStauByList(lstStau, "正在初始化排号抽签数据...")
+            ' Clears the whole draw-order table for every item, not just the checked ones.
+            strSQL = "TRUNCATE TABLE tzMsort"
+            UpdateData(gstrConnSQL, strSQL)
+            strSQL = "UPDATE tzMuser SET F08='0'"
+            UpdateData(gstrConnSQL, strSQL)
+            If PB.Value < Li + 1 Then PB.Value += 1
+            GetStauByList(lstStau, "排号抽签数据初始化完成.")
+        End If
+
+        '初始化系统参数
+        GetStauByList(lstStau, "正在初始化系统参数...")
+        strSQL = "UPDATE tzMsystem SET SelUser='',SelTi='',SelProject='',Start='0',DTiType='',JFType='',SSGB='0'"
+        UpdateData(gstrConnSQL, strSQL)
+        If PB.Value < Li + 1 Then PB.Value += 1
+        GetStauByList(lstStau, "系统参数初始化完成.")
+
+
+        GetStauByList(lstStau, "活动初始化过程全部完成.")
+
+        PB.Value = 0
+
+        gSumResultData()
+        ShowMsgIN("活动初始化过程完成。")
+    End Sub
+
+End Class

@@ -1,0 +1,61 @@
+Option Strict Off
+Option Explicit On
+Imports System.Data.OleDb
+Imports System.IO.Ports
+
+Partial Public Class frmMsetup
+    Inherits System.Windows.Forms.Form
+
+    Private Sub btTestSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTestSMS.Click
+        ' Any runtime error resumes at the next statement, so a failed assignment or send raises
+        ' no exception here.
+        On Error Resume Next
+
+        Dim str As String
+        ObrezoSMSControl1.CommPort = Trim(T03.Text)
+        ObrezoSMSControl1.CenterNo = Trim(T05.Text)
+        ObrezoSMSControl1.Settings = Trim(T04.Text)
+        ObrezoSMSControl1.AutoDelMsg = False
+        ObrezoSMSControl1.IsFlash = False
+
+        ' An open port is reused; otherwise OpenCom is tried. Both OpenCom and SendMsg return 0 on
+        ' success.
+        If (ObrezoSMSControl1.IsOpen = True) Then
+            str = InputBox("清输入测试手机号:", "输入")
+            ' InputBox also returns an empty string on Cancel, so cancelling sends nothing.
+            If Len(str) = 0 Then
+                MsgBox("未输入测试手机号！")
+                Exit Sub
+            End If
+            If (ObrezoSMSControl1.SendMsg(str, "这是一条测试短信") = 0) Then
+                MsgBox("发送成功")
+            Else
+                MsgBox("发送失败")
+            End If
+        Else
+
+            If ObrezoSMSControl1.OpenCom() = 0 Then
+                str = InputBox("清输入测试手机号:", "输入")
+                If Len(str) = 0 Then
+                    MsgBox("未输入测试手机号！")
+                    Exit Sub
+                End If
+                If (ObrezoSMSControl1.SendMsg(str, "这是一条测试短信") = 0) Then
+                    MsgBox("发送成功")
+                Else
+                    MsgBox("发送失败")
+                End If
+            Else
+                MsgBox("设备打开失败。 ", MsgBoxStyle.Exclamation, "提示")
+            End If
+
+        End If
+
+    End Sub
+
+    Private Sub btTestSUN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTestSUN.Click
+        ' The bare file name is looked up from the current directory or the search path.
+        Process.Start("TallaRia.exe")
+    End Sub
+
+End Class

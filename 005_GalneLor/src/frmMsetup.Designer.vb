@@ -1,0 +1,75 @@
+Partial Class frmMsetup
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents T11 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents N15 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N12 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C13 As System.Windows.Forms.ComboBox
+    Friend WithEvents N11 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C11 As System.Windows.Forms.ComboBox
+    Friend WithEvents C14 As Infragistics.Win.UltraWinEditors.UltraColorPicker
+    Friend WithEvents T23 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents T22 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents T21 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents T24 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents T31 As System.Windows.Forms.TextBox
+    Friend WithEvents T32 As System.Windows.Forms.TextBox
+    Friend WithEvents T33 As System.Windows.Forms.TextBox
+    Friend WithEvents C41 As System.Windows.Forms.ComboBox
+    Friend WithEvents C42 As System.Windows.Forms.ComboBox
+    Friend WithEvents Ch41 As System.Windows.Forms.CheckBox
+    Friend WithEvents Ch43 As System.Windows.Forms.CheckBox
+    Friend WithEvents Ch42 As System.Windows.Forms.CheckBox
+
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Grid1 As FlexCell.Grid
+    Friend WithEvents btAdd As System.Windows.Forms.Button
+    Friend WithEvents btDel As System.Windows.Forms.Button
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents T42 As System.Windows.Forms.TextBox
+    Friend WithEvents T41 As Infragistics.Win.UltraWinEditors.UltraNumericEditor
+    Friend WithEvents T25 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents T43 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents T44 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents T13 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N16 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents N13 As System.Windows.Forms.TextBox
+    Friend WithEvents N14 As System.Windows.Forms.TextBox
+    Friend WithEvents T26 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents N17 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N18 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdHelp As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents T27 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents Ch44 As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+End Class
