@@ -14,7 +14,7 @@ Public Class frmMdatacopy
         Me.AcceptButton = cmdOK
         Me.CancelButton = cmdClose
 
-        MsgBar(Me)
+        MsgBar(Nothing, False)
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

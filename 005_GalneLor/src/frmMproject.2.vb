@@ -266,12 +266,12 @@ Partial Public Class frmMproject
 
         ' LastRow 0 means only the header row is selected.
         If mROWEND = 0 Then
-            ShowMsgEIN(mMSG.MSG16)
+            ShowMsgEIN(GalneLor.mMSG.MSG16)
             Exit Sub
         End If
 
         '提示是否删除 
-        If ShowMsgQ(mMSG.MSG15) = True Then
+        If ShowMsgQ(GalneLor.mMSG.MSG15) = True Then
 
             ' Rows are deleted in the database by the ID in column 1 first, then removed from the
             ' grid.
@@ -321,12 +321,12 @@ Partial Public Class frmMproject
         mROWEND = Grid2.Selection.LastRow
 
         If mROWEND = 0 Then
-            ShowMsgEIN(mMSG.MSG16)
+            ShowMsgEIN(GalneLor.mMSG.MSG16)
             Exit Sub
         End If
 
         '提示是否删除 
-        If ShowMsgQ(mMSG.MSG15) = True Then
+        If ShowMsgQ(GalneLor.mMSG.MSG15) = True Then
 
             For I = mROWFirst To mROWEND
                 strSQL = "DELETE FROM tzProjectz2 WHERE ID=" & CInt(Grid2.Cell(I, 1).Text)

@@ -1,13 +1,6 @@
 Partial Public Class frmMproject
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Doubles single quotes so text fits inside a SQL literal, e.g. O'Neil becomes O''Neil.
-    ''' </summary>
-    Private Function SqlText(ByVal s As String) As String
-        Return Replace(s, "'", "''")
-    End Function
-
     Private Sub CreateTQ(ByVal strProject As String)
         Dim strCon, strSQL, mTY, mT, mJ, strName As String
         Dim mN, i1 As Integer

@@ -142,10 +142,10 @@ Partial Public Class frmMsetup
       If Len(gPHChange) = 0 Then gPHChange = "0"
       If Len(gFenInType) = 0 Then gFenInType = "0"
 
-      gShowTi = Left(gShowTi, 1)
-      gGBChange = Left(gGBChange, 1)
-      gPHChange = Left(gPHChange, 1)
-      gFenInType = Left(gFenInType, 1)
+      gShowTi = Strings.Left(gShowTi, 1)
+      gGBChange = Strings.Left(gGBChange, 1)
+      gPHChange = Strings.Left(gPHChange, 1)
+      gFenInType = Strings.Left(gFenInType, 1)
 
       ' The Grid2 save result is ignored, and only the Grid1 save decides which message is shown.
       gSaveEditGrid(Grid2, "tzMinpage", False, False)
