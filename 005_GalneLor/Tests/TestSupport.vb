@@ -1,0 +1,45 @@
+' Test support: fresh copies of the shipped databases, and answers to the modal dialogs a job opens.
+Public Module TestSupport
+
+    ' Builds DBBasic.mdb and the sample activity from the shipped data\*.sql in a new folder, and points the
+    ' program's globals at them as the login does. Returns the activity's connection string.
+    Public Function UseFreshData() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galnelor-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dir, "data"))
+        For Each sql As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
+            Dim info As New ProcessStartInfo("sqlite3", """" & Path.Combine(dir, "data", Path.GetFileNameWithoutExtension(sql) & ".mdb") & """")
+            info.UseShellExecute = False
+            info.RedirectStandardInput = True
+            Using p As Process = Process.Start(info)
+                p.StandardInput.Write(File.ReadAllText(sql))
+                p.StandardInput.Close()
+                p.WaitForExit()
+            End Using
+        Next
+        gstrAppPath = dir
+        gDatabase = "示例活动.mdb"
+        gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & "\data\DBBasic.mdb;Jet OLEDB:Database Password=<DB_PASSWORD>"
+        gstrConnSQL = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & "\data\" & gDatabase & ";Jet OLEDB:Database Password=<DB_PASSWORD>"
+        mMSG.GetMSG()
+        Return gstrConnSQL
+    End Function
+
+    ' Runs action on this thread; every modal message box or dialog that opens meanwhile is closed with answer.
+    Public Sub AnswerDialogs(ByVal answer As DialogResult, ByVal action As Action)
+        Dim answering As New Timer()
+        answering.Interval = 50
+        AddHandler answering.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If f.Modal Then f.DialogResult = answer
+                                       Next
+                                   End Sub
+        answering.Start()
+        Try
+            action()
+        Finally
+            answering.Stop()
+            answering.Dispose()
+        End Try
+    End Sub
+
+End Module
