@@ -2,6 +2,7 @@ using System;
 using System.Runtime.InteropServices;
 using System.ComponentModel;
 using System.Windows.Forms;
+using AxHost = AxHostStandIn.AxHost;
 
 namespace AxVelviVia {
 	[ClsidAttribute("{b0b25446-7656-456c-8d3c-60a0ac6eac49}")]

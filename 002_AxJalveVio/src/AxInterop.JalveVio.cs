@@ -5,7 +5,7 @@ using System.Runtime.CompilerServices;
 using System.ComponentModel;
 using System.Windows.Forms;
 using System.Drawing.Design;
-using AxHost = System.Windows.Forms.AxHost;
+using AxHost = AxHostStandIn.AxHost;
 
 namespace AxJalveVio
 {

@@ -1,4 +1,7 @@
 ' Test support: fresh copies of the shipped databases, and answers to the modal dialogs a job opens.
+' The program keeps its state in globals, so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module TestSupport
 
     ' Builds DBBasic.mdb and the sample activity from the shipped data\*.sql in a new folder, and points the

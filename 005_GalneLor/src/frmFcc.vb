@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.Data.OleDb
+Imports OleDb
 Imports ADODB
 Public Class frmFcc
     Inherits System.Windows.Forms.Form

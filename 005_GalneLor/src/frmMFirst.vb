@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.IO
 Imports ADODB
-Imports System.Data.OleDb
+Imports OleDb
 Imports Microsoft.Win32
 
 Partial Public Class frmMFirst

@@ -4,7 +4,7 @@ Partial Public Class frmMproject
     ''' <summary>
     ''' mProject holds the name of the loaded stage and is the key for its child grid rows.
     ''' </summary>
-    Private mDataID As Long, mTableName As String, mMsg() As String, mProject As String
+    Private mDataID As Long, mTableName As String, mMsg(2) As String, mProject As String
 
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents cmdOK As System.Windows.Forms.Button
@@ -38,6 +38,8 @@ Partial Public Class frmMproject
 
         End If
         Me.Text = mMsg(0)
+        ' The captions are simplified Chinese already, and StrConv's Chinese conversion throws under Mono.
+        If gLanguageID > 0 Then
         gSetLanguage(TabPage1)
         gSetLanguage(TabPage2)
         gSetLanguage(TabPage3)
@@ -45,6 +47,7 @@ Partial Public Class frmMproject
         gSetLanguage(TabPage5)
         gSetLanguage(G21)
         gSetLanguage(G31)
+        End If
         cmdAdd.Text = GalneLor.mMSG.MSG23
         cmdDelete.Text = GalneLor.mMSG.MSG24
         cmdOK.Text = GalneLor.mMSG.MSG28
@@ -191,7 +194,8 @@ Partial Public Class frmMproject
                 Next
 
             Else
-                cmdAdd.PerformClick()
+                ' Called directly: PerformClick does nothing while the form is not yet shown (Mono).
+                cmdAdd_Click(cmdAdd, EventArgs.Empty)
             End If
             ' Selecting the first entry happens only when the list is non-empty.
             If lstProject.Items.Count > 0 Then lstProject.SelectedIndex = 0

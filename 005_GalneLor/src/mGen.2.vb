@@ -321,17 +321,17 @@ outmyproc: '
         tvwDept.Nodes.Add(tvwroot)
         tvwroot.Tag = "RootF"
         tvwroot.ImageIndex = 0
-        Dim myCmd As System.Data.OleDb.OleDbCommand
+        Dim myCmd As OleDb.OleDbCommand
         If Len(strWhere) = 0 Then
             Sqlstr = "select Distinct " & FL & " from [" & tName & "]"
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New System.Data.OleDb.OleDbConnection()
-        Dim myDR As System.Data.OleDb.OleDbDataReader
+        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
         OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New System.Data.OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
+        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
         OleDbConnection1.Open()
         myDR = myCmd.ExecuteReader()
         Do While (myDR.Read())
@@ -355,17 +355,17 @@ outmyproc: '
         tvwDept.Nodes.Add(tvwroot)
         tvwroot.Tag = "RootF"
         tvwroot.ImageIndex = 0
-        Dim myCmd As System.Data.OleDb.OleDbCommand
+        Dim myCmd As OleDb.OleDbCommand
         If Len(strWhere) = 0 Then
             Sqlstr = "select Distinct " & FL & " from [" & tName & "]"
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New System.Data.OleDb.OleDbConnection()
-        Dim myDR As System.Data.OleDb.OleDbDataReader
+        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
         OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New System.Data.OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
+        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
         OleDbConnection1.Open()
         myDR = myCmd.ExecuteReader()
         Dim myDR1 As DataRow
@@ -408,17 +408,17 @@ outmyproc: '
         tvwDept.Nodes.Add(tvwroot)
         tvwroot.Tag = "RootF"
         tvwroot.ImageIndex = 0
-        Dim myCmd As System.Data.OleDb.OleDbCommand
+        Dim myCmd As OleDb.OleDbCommand
         If Len(strWhere) = 0 Then
             Sqlstr = "select Distinct " & FL & " from [" & tName & "]"
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New System.Data.OleDb.OleDbConnection()
-        Dim myDR As System.Data.OleDb.OleDbDataReader
+        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
         OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New System.Data.OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
+        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
         OleDbConnection1.Open()
         myDR = myCmd.ExecuteReader()
         Dim myDR1 As DataRow

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Math
 Imports VB = Microsoft.VisualBasic
 Partial Module mGen

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Management
 Imports System.Net
 Partial Module mGen
@@ -659,10 +659,14 @@ Partial Module mGen
         ' Empty input and any gLanguageID other than 0 or 1 give Nothing rather than the input
         ' text.
         If Len(strChr) > 0 Then
+            ' Where StrConv cannot convert Chinese (it throws under Mono), the text stays as it is.
+            On Error Resume Next
             Select Case gLanguageID
                 Case 0 '"简体"
+                    GetLanguage = strChr
                     GetLanguage = StrConv(strChr, VbStrConv.SimplifiedChinese)
                 Case 1 '"繁体"
+                    GetLanguage = strChr
                     GetLanguage = StrConv(strChr, VbStrConv.TraditionalChinese)
             End Select
         End If

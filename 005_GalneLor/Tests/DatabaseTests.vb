@@ -1,0 +1,149 @@
+Imports System.Reflection
+Imports NPOI.HSSF.UserModel
+
+' The databases (issue 3): the login of frmMFirst on the shipped databases, the Jet SQL the code sends, and the
+' Excel import of frmMindata, all through the Jet stand-in.
+Public Class DatabaseTests
+
+    Private Class Refused
+        Inherits Exception
+    End Class
+
+    Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj, Nothing)
+    End Function
+
+    Private Shared Function OpenForm(ByVal typeName As String) As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = typeName)
+    End Function
+
+    ' Logs in to 示例活动 with frmMFirst's own OK button. The trial notice is answered; a second message (a
+    ' refusal) stops the login there, before the program's End would close the process. True when refused.
+    Private Shared Function Login(ByVal password As String) As Boolean
+        If OpenForm("frmMain") IsNot Nothing Then OpenForm("frmMain").Dispose()
+        Dim first As New frmMFirst()
+        Dim seen As New List(Of Form)
+        Dim answering As New Timer() With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                           If Not seen.Contains(f) Then seen.Add(f)
+                                           If seen.Count > 1 Then Throw New Refused()
+                                           f.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+        Dim stopped As Boolean = False
+        Try
+            first.Show()
+            Member(first, "txtUser").Text = "示例活动"
+            Member(first, "txtPassword").Text = password
+            answering.Start()
+            CType(Member(first, "cmdOK"), Button).PerformClick()
+        Catch ex As Refused
+            stopped = True
+        End Try
+        answering.Dispose()
+        ' The stopped message box is closed; Mono's modal loop it leaves unfinished is run out by one more box.
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If f.Modal Then f.Dispose() Else f.Enabled = True
+        Next
+        If stopped Then AnswerDialogs(DialogResult.OK, Sub() MessageBox.Show(""))
+        first.Dispose()
+        Return stopped
+    End Function
+
+    Private Shared Sub AssertCounters(ByVal expected As Integer)
+        Assert.Equal(expected, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
+        Assert.Equal(expected, CInt(ReadDataOne(gstrConnSQL, "SELECT A99 FROM tzMsysSetup")))
+    End Sub
+
+    <Fact>
+    Public Sub LoginReadsTheSettingsCountsTheTrialAndStopsPast20()
+        UseFreshData()
+        UpdateData(gstrConnSQL, "UPDATE tzMsysSetup SET A05=7,D18=1280,A15='科技',D02='1-卡片式',A99=20")
+        UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=20")
+
+        Assert.False(Login(""))
+        Assert.Equal(7, gGBChangeTime)
+        Assert.Equal(1280, gScreenWidth)
+        Assert.Equal("科技", gBackCss)
+        Assert.Equal("1", gFenInType)
+        Assert.Equal("0", gUserID)
+        AssertCounters(21)
+        Dim main As Form = OpenForm("frmMain")
+        Assert.NotNull(main)
+        Dim items = CType(Member(main, "mnuRun1"), MenuItem).MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)
+        Assert.Equal({"活动规则", "排号抽签"}, items.ToArray())
+        main.Dispose()
+
+        Assert.True(Login(""))
+        Assert.Null(OpenForm("frmMain"))
+        AssertCounters(21)
+
+        UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=0")
+        Assert.True(Login(""))
+        Assert.Null(OpenForm("frmMain"))
+        Assert.Equal(0, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        UseFreshData()
+        Assert.True(Login("x"))
+        Assert.Null(OpenForm("frmMain"))
+        AssertCounters(0)
+    End Sub
+
+    <Fact>
+    Public Sub JetSqlOfTheCodeRuns()
+        UseFreshData()
+        ' gCopyTable and gCopyTableZ insert with ? parameters.
+        Assert.True(gCopyTable("tzForm", "F01", "活动规则", "活动规则二"))
+        Assert.Equal("活动开始", ReadDataOne(gstrConnSQL, "SELECT FUP FROM tzForm WHERE F01='活动规则二'"))
+        gCopyTableZ("tzFormz1", "AID", "项目面板", "项目面板二")
+        Assert.Equal("项目面板", ReadDataOne(gstrConnSQL, "SELECT A03 FROM tzFormz1 WHERE AID='项目面板二' AND A01='title'"))
+        ' LEFT(F04,1) picks the individual award.
+        UpdateData(gstrConnSQL, "INSERT INTO tzMawardsetup (F01,F02,F03,F04,F05) VALUES ('一等奖','奖杯',1,'2-个人成绩',1)")
+        UpdateData(gstrConnSQL, "INSERT INTO tzRtotal_P (FID,F02,F04) VALUES ('张三','总成绩',1)")
+        UpdateData(gstrConnSQL, "INSERT INTO tzRtotal_P (FID,F02,F04) VALUES ('李四','总成绩',2)")
+        Assert.Equal(vbCrLf & "一等奖: " & vbCrLf & "张三  奖杯", GetAwardTextP())
+        ' [bracket] names.
+        UpdateData(gstrConnSQL, "INSERT INTO tzMaward (F01,F02) VALUES ('王五','一中')")
+        Dim tree As New TreeView()
+        gInTreefl1(tree, "全部", "F02", "tzMaward", "")
+        Assert.Equal("一中", tree.Nodes(0).Nodes(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExcelImportBringsRowsIntoTheDrawList()
+        UseFreshData()
+        Dim xls As String = Path.Combine(gstrAppPath, "list.xls")
+        Dim book As New HSSFWorkbook()
+        Dim sheet = book.CreateSheet("Sheet1")
+        Dim rows()() As Object = {New Object() {"证件号", "姓名", "单位名称", "电话号码"},
+                                  New Object() {"A001", "张三", "一中", 13800000001.0}, New Object() {"", "无号", "二中", 1.0},
+                                  New Object() {"A002", "李四", "二中", 13800000002.0}}
+        For r As Integer = 0 To rows.Length - 1
+            Dim row = sheet.CreateRow(r)
+            For c As Integer = 0 To 3
+                If TypeOf rows(r)(c) Is Double Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(CStr(rows(r)(c)))
+            Next
+        Next
+        Using f As New FileStream(xls, FileMode.Create)
+            book.Write(f)
+        End Using
+
+        frmMindata.mTableName = "tzMaward"
+        Dim frm As New frmMindata()
+        frm.Show()
+        Member(frm, "TF1").Text = xls
+        CType(Member(frm, "lstSelect"), ListBox).Items.AddRange(New Object() {"证件号", "姓名", "单位名称", "电话号码"})
+        AnswerDialogs(DialogResult.OK, Sub() CType(Member(frm, "cmdOK"), Button).PerformClick())
+        frm.Dispose()
+
+        Dim t As DataTable = GetDataFromDB(gstrConnSQL, "SELECT FID,F01,F02,F04 FROM tzMaward ORDER BY ID").Tables(0)
+        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal(New Object() {"A001", "张三", "一中", "13800000001"}, t.Rows(0).ItemArray)
+        Assert.Equal(New Object() {"A002", "李四", "二中", "13800000002"}, t.Rows(1).ItemArray)
+    End Sub
+
+End Class

@@ -1,0 +1,78 @@
+' Issue 6, on the sample activity: 基础设置 (frmMsetup)'s base-score editor T41, whose Plus/Minus buttons go through
+' the form's own EditorButtonClick handler, saved by 确定 into tzMsysSetup.D01; 界面设计 (frmFormdev)'s side bar,
+' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1.
+Public Class EditorTests
+
+    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Control
+        Return frm.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Function Query(ByVal sql As String, Optional ByVal conn As String = Nothing) As DataTable
+        Dim ds As New DataSet
+        Using cn As New OleDb.OleDbConnection(If(conn, gstrConnSQL))
+            Using da As New OleDb.OleDbDataAdapter(sql, cn)
+                da.Fill(ds)
+            End Using
+        End Using
+        Return ds.Tables(0)
+    End Function
+
+    <Fact>
+    Public Sub BaseScoreButtonsChangeTheValueThatOkSaves()
+        UseFreshData()
+        ' The login reads the settings query from DBBasic.
+        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACESS).Rows(0)(0)
+        Dim f As New frmMsetup
+        AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        Dim t41 As Infragistics.Win.UltraWinEditors.UltraNumericEditor = Ctl(f, "T41")
+        Dim page As TabPage = CType(t41.Parent, TabPage)
+        CType(page.Parent, TabControl).SelectedTab = page
+        Application.DoEvents()
+        Dim start As Double = CDbl(t41.Value)
+        Assert.Equal(CDbl(Query("SELECT D01 FROM tzMsysSetup").Rows(0)(0)), start)
+        ' The designer adds Plus, then Minus.
+        Dim buttons As List(Of Button) = t41.Controls.OfType(Of Button)().ToList()
+        Assert.Equal(2, buttons.Count)
+        For i As Integer = 1 To 3
+            buttons(0).PerformClick()
+        Next
+        buttons(1).PerformClick()
+        Assert.Equal(start + 2, CDbl(t41.Value))
+        Assert.Equal(CStr(start + 2), t41.Text)
+        AnswerDialogs(DialogResult.OK, Sub() CType(Ctl(f, "cmdOK"), Button).PerformClick())
+        f.Close()
+        f.Dispose()
+        Assert.Equal(start + 2, CDbl(Query("SELECT D01 FROM tzMsysSetup").Rows(0)(0)))
+        Assert.Equal(start + 2, CDbl(gBasicFen))
+    End Sub
+
+    <Fact>
+    Public Sub SideBarItemAddsAnElementThatSaveStores()
+        UseFreshData()
+        Dim f As New frmFormdev
+        AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        Dim tree As TreeView = Ctl(f, "tvwMnu")
+        Dim node As TreeNode = tree.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "活动开始")
+        tree.SelectedNode = node
+        Dim before As Integer = Query("SELECT * FROM tzFormz1 WHERE AID='活动开始'").Rows.Count
+        ' The side bar sits on the second tab of the left-hand tab strip.
+        Dim strip As DevComponents.DotNetBar.TabControl = Ctl(f, "Tableft")
+        strip.SelectedTabIndex = 1
+        Application.DoEvents()
+        Dim sbar As Control = Ctl(f, "SBar")
+        Assert.True(sbar.Visible)
+        Dim pform As Control = Ctl(f, "PForm")
+        Dim item As Button = sbar.Controls.OfType(Of Button)().First(Function(b) b.Text = "图片")
+        AnswerDialogs(DialogResult.OK, Sub() item.PerformClick())
+        Dim pic As Infragistics.Win.UltraWinEditors.UltraPictureBox = pform.Controls.OfType(Of Infragistics.Win.UltraWinEditors.UltraPictureBox)().Single()
+        Assert.Equal("05-图片", pic.Tag)
+        Dim save As MenuItem = CType(f.GetType().GetField("_mnudsave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), MenuItem)
+        AnswerDialogs(DialogResult.OK, Sub() save.PerformClick())
+        f.Close()
+        f.Dispose()
+        Dim rows As DataTable = Query("SELECT A01, A02 FROM tzFormz1 WHERE AID='活动开始'")
+        Assert.Equal(before + 1, rows.Rows.Count)
+        Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) r("A01") = pic.Name AndAlso r("A02") = "05-图片")
+    End Sub
+
+End Class

@@ -1,0 +1,101 @@
+' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
+' deleted, and read back by gLoadTGrid; the list exported by gOutGridToExcel and read back as Excel.
+Imports System.Reflection
+
+Public Class GridTests
+
+    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
+        Return frm.Controls.Find(name, True)(0)
+    End Function
+
+    ' A key pressed on a control, as the keyboard would deliver it.
+    Private Shared Sub Press(ByVal c As Control, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyEventArgs(key)})
+    End Sub
+
+    ' F2 opens the active cell's editor; the text is typed and Enter puts it in the cell.
+    Private Shared Sub Type(ByVal g As FlexCell.Grid, ByVal text As String)
+        Press(g, Keys.F2)
+        Dim box As TextBox = g.Controls.OfType(Of TextBox)().Single(Function(t) t.Visible)
+        box.Text = text
+        Press(box, Keys.Enter)
+    End Sub
+
+    Private Shared Sub Answer(ByVal answer As DialogResult, ByVal frm As Form, ByVal button As String)
+        AnswerDialogs(answer, Sub() CType(Ctl(frm, button), Button).PerformClick())
+    End Sub
+
+    Private Shared Function Shown(ByVal g As FlexCell.Grid) As List(Of String)
+        Dim rows As New List(Of String)
+        For r As Integer = 1 To g.Rows - 1
+            rows.Add(g.Cell(r, 2).Text & "|" & g.Cell(r, 3).Text & "|" & g.Cell(r, 4).Text)
+        Next
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub AwardListAddsEditsDeletesSavesAndReloads()
+        UseFreshData()
+        Dim f As New frmMcj
+        f.Show()
+        Dim g As FlexCell.Grid = Ctl(f, "Grid1")
+        Assert.Equal(1, g.Rows)
+        For i As Integer = 1 To 3
+            Answer(DialogResult.OK, f, "cmdAdd")
+            Type(g, "A0" & i) : Press(g, Keys.Right)
+            Type(g, "名" & i) : Press(g, Keys.Right)
+            Type(g, "一厂")
+        Next
+        Answer(DialogResult.OK, f, "cmdSave")
+        Dim saved As DataRowCollection = GetDataFromDB(gstrConnSQL, "SELECT ID,FID,F01,F02 FROM tzMaward ORDER BY ID").Tables(0).Rows
+        Assert.Equal(3, saved.Count)
+        Assert.Equal("名2", saved(1)("F01")) : Assert.Equal("一厂", saved(2)("F02"))
+        Assert.Equal(CStr(saved(0)("ID")), g.Cell(1, 1).Text)
+        ' The third row's name changes; the first row is deleted.
+        Press(g, Keys.Left) : Type(g, "改名")
+        Press(g, Keys.Up) : Press(g, Keys.Up)
+        Answer(DialogResult.Yes, f, "cmdDelete")
+        Assert.Equal(3, g.Rows)
+        Answer(DialogResult.OK, f, "cmdSave")
+        f.Close()
+        f = New frmMcj
+        f.Show()
+        Assert.Equal(New List(Of String) From {"A02|名2|一厂", "A03|改名|一厂"}, Shown(Ctl(f, "Grid1")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AwardListExportsToExcel()
+        UseFreshData()
+        UpdateData(gstrConnSQL, "INSERT INTO tzMaward (FID,F01,F02) VALUES ('B1','王五','二厂')")
+        UpdateData(gstrConnSQL, "INSERT INTO tzMaward (FID,F01,F02) VALUES ('B2','赵六','三厂')")
+        Dim f As New frmMcj
+        f.Show()
+        Dim dir As String = Path.GetDirectoryName(gstrAppPath & "/data/")
+        Dim was As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(dir)
+        ' The save dialog offers Grid1.xls in the current folder; its 保存 button takes it, then the message box closes.
+        Dim answering As New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If Not d.Modal Then Continue For
+                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+        answering.Start()
+        Try
+            gOutGridToExcel(Ctl(f, "Grid1"))
+        Finally
+            answering.Stop()
+            Directory.SetCurrentDirectory(was)
+            f.Close()
+        End Try
+        Dim xls As String = Path.Combine(dir, "Grid1.xls")
+        Assert.True(File.Exists(xls))
+        Dim back As DataTable = GetDataFromDB("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & xls & ";Extended Properties=Excel 8.0;", "select * from [Sheet1$]").Tables(0)
+        Assert.Equal(2, back.Rows.Count)
+        Assert.Equal("王五", back.Rows(0)("姓名")) : Assert.Equal("三厂", back.Rows(1)("单位"))
+        Assert.Equal("B2", back.Rows(1)("证件号"))
+    End Sub
+
+End Class

@@ -1,0 +1,82 @@
+Partial Module mGen
+
+    ''' <summary>
+    ''' 个人奖项第n名: the individual award (tzMawardsetup F04 '2-…') whose order F05 is intSort, as
+    ''' GetAwardTextOn gives the team one: its title, the contestants whose total (总成绩) position F04 is
+    ''' in its list F07 (e.g. "1,2,3"), marked shown, then F02 on its own line. For the award-p[N] labels.
+    ''' </summary>
+    Public Function GetAwardTextPn(ByVal intSort As Integer) As String
+        On Error Resume Next
+        Dim F, C As Object()
+        Dim strPos As String
+
+        For Each F In ScoreRowsP("select F01,F02,F07 from tzMawardsetup WHERE LEFT(F04,1)='2' and F05=?", 3, intSort)
+            GetAwardTextPn = GetAwardTextPn & vbCrLf & Trim(F(0) & "") & ": " & vbCrLf
+            For Each strPos In Split(Trim(F(2) & ""), ",")
+                If IsNumeric(strPos) Then
+                    For Each C In ScoreRowsP("select ID,FID from tzRtotal_P WHERE F02=? AND F04=?", 2, MSG78, CInt(strPos))
+                        GetAwardTextPn = GetAwardTextPn & Trim(C(1) & "") & " "
+                        ScoreRowsP("UPDATE tzRtotal_P SET F05=1 WHERE ID=?", 0, C(0))
+                    Next
+                End If
+            Next
+            GetAwardTextPn = GetAwardTextPn & vbCrLf & Trim(F(1) & "")
+        Next
+        Return GetAwardTextPn
+    End Function
+
+    ' Runs strSQL with its ? marks bound to objValues in order; returns the first intCols columns of
+    ' each row (none for an UPDATE); a failing statement gives what was read before it.
+    Private Function ScoreRowsP(ByVal strSQL As String, ByVal intCols As Integer, ByVal ParamArray objValues() As Object) As List(Of Object())
+        Dim rows As New List(Of Object())
+        Dim cn As New OleDb.OleDbConnection(gstrConnSQL)
+        Dim cm As New OleDb.OleDbCommand(strSQL, cn)
+        Dim rd As OleDb.OleDbDataReader
+        Dim r As Object()
+        Dim i As Integer
+        For i = 0 To objValues.Length - 1
+            cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, objValues(i)))
+        Next
+        Try
+            cn.Open()
+            If intCols = 0 Then
+                cm.ExecuteNonQuery()
+            Else
+                rd = cm.ExecuteReader()
+                Do While rd.Read
+                    ReDim r(intCols - 1)
+                    For i = 0 To intCols - 1
+                        r(i) = rd(i)
+                    Next
+                    rows.Add(r)
+                Loop
+                rd.Close()
+            End If
+        Catch
+        Finally
+            cn.Close()
+        End Try
+        Return rows
+    End Function
+
+    ''' <summary>
+    ''' 帮助文档: opens help\help.htm beside the program at topic 0 主控台, 1 基础设置, 2 活动项目 or
+    ''' 3 界面设计 with the system's browser. Failing that (no browser, no file) it says where the help is.
+    ''' </summary>
+    Public Sub gOpenHelp(ByVal intTopic As Integer)
+        Dim strFile As String = IO.Path.Combine(IO.Path.Combine(gstrAppPath, "help"), "help.htm")
+        Dim strAnchor() As String = {"main", "setup", "project", "design"}
+        If intTopic < 0 Or intTopic > 3 Then intTopic = 0
+        Try
+            If Not IO.File.Exists(strFile) Then Throw New IO.FileNotFoundException(strFile)
+            Try
+                Process.Start(New Uri(strFile).AbsoluteUri & "#" & strAnchor(intTopic))
+            Catch
+                Process.Start(strFile)
+            End Try
+        Catch ex As Exception
+            ShowMsgEIN("无法打开帮助文档：" & strFile)
+        End Try
+    End Sub
+
+End Module
