@@ -7,6 +7,9 @@ Public Class DatabaseTests
 
     Private Class Refused
         Inherits Exception
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
     End Class
 
     Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
@@ -17,36 +20,47 @@ Public Class DatabaseTests
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = typeName)
     End Function
 
-    ' Logs in to 示例活动 with frmMFirst's own OK button. The trial notice is answered; a second message (a
-    ' refusal) stops the login there, before the program's End would close the process. True when refused.
-    Private Shared Function Login(ByVal password As String) As Boolean
-        If OpenForm("frmMain") IsNot Nothing Then OpenForm("frmMain").Dispose()
+    ' Logs in to 示例活动 with frmMFirst's own OK button. The trial notice is answered; any other message (a
+    ' refusal) stops the login there, before the program's End would close the process. Returns that message's
+    ' text, or Nothing when logged in.
+    Private Shared Function Login(ByVal password As String) As String
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()  ' forms left by earlier tests
+            f.Dispose()
+        Next
         Dim first As New frmMFirst()
-        Dim seen As New List(Of Form)
+        Dim failed As Exception = Nothing
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, e) If failed Is Nothing Then failed = e.Exception
         Dim answering As New Timer() With {.Interval = 50}
         AddHandler answering.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-                                           If Not seen.Contains(f) Then seen.Add(f)
-                                           If seen.Count > 1 Then Throw New Refused()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToArray()
+                                           Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                           Dim message As String = If(text Is Nothing, f.Text, CStr(text.GetValue(f)))
+                                           If Not message.StartsWith("试用版只能使用20次") Then Throw New Refused(message)
                                            f.DialogResult = DialogResult.OK
                                        Next
                                    End Sub
-        Dim stopped As Boolean = False
+        Dim stopped As String = Nothing
+        ' Mono hands an exception of Load to Application.ThreadException, else it exits the application (whose
+        ' closing question would then wait for an answer); it is caught here and fails the test.
+        AddHandler Application.ThreadException, onError
         Try
             first.Show()
+            If failed IsNot Nothing Then Throw New InvalidOperationException("frmMFirst did not load (MONO_IOMAP=all?)", failed)
             Member(first, "txtUser").Text = "示例活动"
             Member(first, "txtPassword").Text = password
             answering.Start()
             CType(Member(first, "cmdOK"), Button).PerformClick()
         Catch ex As Refused
-            stopped = True
+            stopped = ex.Message
+        Finally
+            RemoveHandler Application.ThreadException, onError
+            answering.Dispose()
         End Try
-        answering.Dispose()
         ' The stopped message box is closed; Mono's modal loop it leaves unfinished is run out by one more box.
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f.Modal Then f.Dispose() Else f.Enabled = True
         Next
-        If stopped Then AnswerDialogs(DialogResult.OK, Sub() MessageBox.Show(""))
+        If stopped IsNot Nothing Then AnswerDialogs(DialogResult.OK, Sub() MessageBox.Show(""))
         first.Dispose()
         Return stopped
     End Function
@@ -62,7 +76,7 @@ Public Class DatabaseTests
         UpdateData(gstrConnSQL, "UPDATE tzMsysSetup SET A05=7,D18=1280,A15='科技',D02='1-卡片式',A99=20")
         UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=20")
 
-        Assert.False(Login(""))
+        Assert.Null(Login(""))
         Assert.Equal(7, gGBChangeTime)
         Assert.Equal(1280, gScreenWidth)
         Assert.Equal("科技", gBackCss)
@@ -75,12 +89,12 @@ Public Class DatabaseTests
         Assert.Equal({"活动规则", "排号抽签"}, items.ToArray())
         main.Dispose()
 
-        Assert.True(Login(""))
+        Assert.StartsWith("试用次数超过了20次", Login(""))
         Assert.Null(OpenForm("frmMain"))
         AssertCounters(21)
 
         UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=0")
-        Assert.True(Login(""))
+        Assert.StartsWith("试用次数超过了20次", Login(""))
         Assert.Null(OpenForm("frmMain"))
         Assert.Equal(0, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
     End Sub
@@ -88,7 +102,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub WrongPasswordIsRefused()
         UseFreshData()
-        Assert.True(Login("x"))
+        Assert.Equal("密码输入错误。", Login("x"))
         Assert.Null(OpenForm("frmMain"))
         AssertCounters(0)
     End Sub

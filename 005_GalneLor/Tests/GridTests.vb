@@ -36,6 +36,8 @@ Public Class GridTests
     <Fact>
     Public Sub AwardListAddsEditsDeletesSavesAndReloads()
         UseFreshData()
+        ' Logged in as the console: saved rows carry gJoinName, and their IDs are looked up by gUserName.
+        gUserName = "主控台" : gJoinName = gUserName
         Dim f As New frmMcj
         f.Show()
         Dim g As FlexCell.Grid = Ctl(f, "Grid1")

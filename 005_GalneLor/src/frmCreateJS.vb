@@ -101,7 +101,7 @@ Public Class frmCreateJS
             ' actually used.
             If Not mstrCss = "默认" Then
                 Dim strF As String = "&App&\images\back\" & mstrCss
-                If Not System.IO.Directory.Exists(strF) Then   '检查是否存在
+                If Not System.IO.Directory.Exists(Replace(strF, "&App&", mGen.gstrAppPath)) Then   '检查是否存在
                     mstrCss = "默认"
                 End If
             End If
@@ -616,7 +616,7 @@ Public Class frmCreateJS
                 ' again here, and falls back to 默认 when the theme folder is not found.
                 If Not mstrCss = "默认" Then
                     strF = "&App&\images\back\" & mstrCss
-                    If Not System.IO.Directory.Exists(strF) Then   '检查是否存在
+                    If Not System.IO.Directory.Exists(Replace(strF, "&App&", mGen.gstrAppPath)) Then   '检查是否存在
                         mstrCss = "默认"
                     End If
                 End If

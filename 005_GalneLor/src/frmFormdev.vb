@@ -756,7 +756,7 @@ Public Class frmFormdev
         End With
         With Grid2
             .AddItem("", True)
-            intRow = .Rows - 1
+            intRow = .Rows - 1 : .Cell(intRow, 0).Tag = "E"
             .Cell(intRow, 2).Text = mFormID : .Cell(intRow, 3).Text = PFN : .Cell(intRow, 4).Text = strKey
             .Cell(intRow, 5).Text = mAcObj.Text
             .Cell(intRow, 9).Text = mAcObj.Font.Name : .Cell(intRow, 10).Text = mAcObj.Font.Size

@@ -38,8 +38,6 @@ Partial Public Class frmMproject
 
         End If
         Me.Text = mMsg(0)
-        ' The captions are simplified Chinese already, and StrConv's Chinese conversion throws under Mono.
-        If gLanguageID > 0 Then
         gSetLanguage(TabPage1)
         gSetLanguage(TabPage2)
         gSetLanguage(TabPage3)
@@ -47,7 +45,6 @@ Partial Public Class frmMproject
         gSetLanguage(TabPage5)
         gSetLanguage(G21)
         gSetLanguage(G31)
-        End If
         cmdAdd.Text = GalneLor.mMSG.MSG23
         cmdDelete.Text = GalneLor.mMSG.MSG24
         cmdOK.Text = GalneLor.mMSG.MSG28

@@ -251,7 +251,7 @@ Partial Public Class frmMsetup
             .Cell(0, 2).Text = "界面名称"
             .Cell(0, 3).Text = "顺序号"
             .Cell(0, 4).Text = "备注"
-            .Column(2).CellType = cFlex.CellTypeEnum.None
+            .Column(2).CellType = cFlex.CellTypeEnum.Button
 
             .Column(3).Mask = cFlex.MaskEnum.GeneralNumber
             .Column(3).Alignment = cFlex.AlignmentEnum.RightCenter

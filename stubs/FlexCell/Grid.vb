@@ -734,7 +734,9 @@ Namespace FlexCell
             Return Enumerable.Range(If(withFixed, 0, 1), Cols - If(withFixed, 0, 1)).Where(Function(c) mColList(c).Visible).ToList()
         End Function
 
-        Private Function OutText(r As Integer, c As Integer) As String
+        ' The text written out; shown = True draws check boxes as a tick (HTML and print).
+        Private Function OutText(r As Integer, c As Integer, Optional shown As Boolean = False) As String
+            If shown AndAlso r > 0 AndAlso c > 0 AndAlso Cell(r, c).CellType = CellTypeEnum.CheckBox Then Return If(IsChecked(Cell(r, c).Text), "√", "")
             Return If(c = 0 AndAlso r > 0 AndAlso DisplayRowNumber, r.ToString(), Cell(r, c).Text)
         End Function
 
@@ -778,13 +780,13 @@ Namespace FlexCell
             If fileName = "" Then Return False
             Try
                 Using w As New StreamWriter(fileName, False, New Text.UTF8Encoding(False))
-                    w.Write("<html>" & vbCrLf & "<head>" & vbCrLf & "<title>" & Net.WebUtility.HtmlEncode(Name) & "</title>" & vbCrLf)
+                    w.Write("<html>" & vbCrLf & "<head>" & vbCrLf & "<title>" & Html(Name) & "</title>" & vbCrLf)
                     w.Write("</head>" & vbCrLf & "<body>" & vbCrLf & "<table border=""1"" cellspacing=""0"" cellpadding=""2"">" & vbCrLf)
                     For r As Integer = 0 To Rows - 1
                         If Not mRowList(r).Visible Then Continue For
                         w.Write("<tr>")
                         For Each c As Integer In ShownColsOf(False)
-                            w.Write(If(r = 0, "<th>", "<td>") & Net.WebUtility.HtmlEncode(OutText(r, c)) & If(r = 0, "</th>", "</td>"))
+                            w.Write(If(r = 0, "<th>", "<td>") & Html(OutText(r, c, True)) & If(r = 0, "</th>", "</td>"))
                         Next
                         w.Write("</tr>" & vbCrLf)
                     Next
@@ -794,6 +796,10 @@ Namespace FlexCell
             Catch
                 Return False
             End Try
+        End Function
+
+        Private Shared Function Html(t As String) As String
+            Return t.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("", "&quot;")
         End Function
 
         Public Sub ExportToXML(fileName As String)
@@ -864,7 +870,7 @@ Namespace FlexCell
                                    For Each c As Integer In cs
                                        Dim rc As New RectangleF(x, y, mColList(c).Width * scale, rh)
                                        e.Graphics.DrawRectangle(Pens.Gray, rc.X, rc.Y, rc.Width, rc.Height)
-                                       e.Graphics.DrawString(OutText(r, c), f, Brushes.Black, rc, sf)
+                                       e.Graphics.DrawString(OutText(r, c, True), f, Brushes.Black, rc, sf)
                                        x += rc.Width
                                    Next
                                    y += rh

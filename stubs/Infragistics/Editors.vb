@@ -92,7 +92,7 @@ Namespace Infragistics.Win.UltraWinEditors
         End Sub
     End Class
 
-    ' The face of an EditorButton: its Appearance image, or a glyph (+, -, ...) when it has none.
+    ' The face of an EditorButton: its Appearance image, or a drawn glyph (+, -, ...) when it has none.
     Friend Class EditorButtonView
         Inherits Button
         Friend ReadOnly Item As EditorButton
@@ -103,18 +103,26 @@ Namespace Infragistics.Win.UltraWinEditors
             Me.Item = item
             TabStop = False
             Width = item.Width
-            Dim img As Image = Nothing
-            If item.Appearance IsNot Nothing Then img = TryCast(item.Appearance.Image, Image)
-            If img IsNot Nothing Then
-                Image = img
-            ElseIf item.Key = "Plus" Then
-                Text = "+"
-            ElseIf item.Key = "Minus" Then
-                Text = "-"
-            Else
-                Text = "..."
-            End If
-            Padding = New Padding(0)
+            If item.Appearance IsNot Nothing Then Image = TryCast(item.Appearance.Image, Image)
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Image IsNot Nothing Then Return
+            Dim c As New Point(Width \ 2, Height \ 2)
+            Using p As New Pen(If(Enabled, ForeColor, SystemColors.GrayText), 2)
+                Select Case Item.Key
+                    Case "Plus"
+                        e.Graphics.DrawLine(p, c.X - 4, c.Y, c.X + 4, c.Y)
+                        e.Graphics.DrawLine(p, c.X, c.Y - 4, c.X, c.Y + 4)
+                    Case "Minus"
+                        e.Graphics.DrawLine(p, c.X - 4, c.Y, c.X + 4, c.Y)
+                    Case Else
+                        For i As Integer = -1 To 1
+                            e.Graphics.FillRectangle(p.Brush, c.X + i * 4 - 1, c.Y + 2, 2, 2)
+                        Next
+                End Select
+            End Using
         End Sub
 
         Private Sub Fire()
