@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' Issue 10, on the sample activity: 分数处理 (gSumResultData with and without the D07 formula, a bad formula,
 ' the ranking shown by 分数查询), 分数修改 (frmMeditfen), the card-mode 提交分数 of frmFpwpfk with its 选手得分
-' box (frmGBMsgBox), and the individual award text of 颁奖典礼 (GetAwardTextPn).
+' box (frmGBMsgBox), the individual award text of 颁奖典礼 (GetAwardTextPn), and the help (gOpenHelp).
 Public Class ScoreTests
     Implements IDisposable
 
@@ -215,6 +215,16 @@ Public Class ScoreTests
         Dim second As String = GetAwardTextPn(2)
         Assert.Contains("X1", second) : Assert.Contains("X3", second) : Assert.DoesNotContain("X2", second)
         Assert.Equal(3, Rows("SELECT ID FROM tzRtotal_P WHERE F02='总成绩' AND F05=1").Count)
+    End Sub
+
+    <Fact>
+    Public Sub HelpOpensAtItsTopic()
+        gstrAppPath = AppDomain.CurrentDomain.BaseDirectory
+        gOpenHelp(2)
+        Dim frm As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text = "帮助文档")
+        Dim txt As TextBox = CType(frm.Controls(0), TextBox)
+        Assert.StartsWith("【活动项目】", txt.Text.Substring(txt.SelectionStart))
+        frm.Close()
     End Sub
 
 End Class

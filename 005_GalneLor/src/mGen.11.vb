@@ -60,20 +60,23 @@ Partial Module mGen
     End Function
 
     ''' <summary>
-    ''' 帮助文档: opens help\help.htm beside the program at topic 0 主控台, 1 基础设置, 2 活动项目 or
-    ''' 3 界面设计 with the system's browser. Failing that (no browser, no file) it says where the help is.
+    ''' 帮助文档: shows help\help.txt beside the program in a window of its own, at topic 0 主控台, 1 基础设置,
+    ''' 2 活动项目 or 3 界面设计. Without the file it says where the help should be.
     ''' </summary>
     Public Sub gOpenHelp(ByVal intTopic As Integer)
-        Dim strFile As String = IO.Path.Combine(IO.Path.Combine(gstrAppPath, "help"), "help.htm")
-        Dim strAnchor() As String = {"main", "setup", "project", "design"}
+        Dim strFile As String = IO.Path.Combine(IO.Path.Combine(gstrAppPath, "help"), "help.txt")
+        Dim strTopic() As String = {"【主控台】", "【基础设置】", "【活动项目】", "【界面设计】"}
         If intTopic < 0 Or intTopic > 3 Then intTopic = 0
         Try
-            If Not IO.File.Exists(strFile) Then Throw New IO.FileNotFoundException(strFile)
-            Try
-                Process.Start(New Uri(strFile).AbsoluteUri & "#" & strAnchor(intTopic))
-            Catch
-                Process.Start(strFile)
-            End Try
+            Dim txtHelp As New TextBox
+            txtHelp.Multiline = True : txtHelp.ReadOnly = True : txtHelp.ScrollBars = ScrollBars.Vertical
+            txtHelp.Dock = DockStyle.Fill : txtHelp.Text = IO.File.ReadAllText(strFile)
+            Dim frmHelp As New Form
+            frmHelp.Text = "帮助文档" : frmHelp.Size = New Size(640, 480)
+            frmHelp.StartPosition = FormStartPosition.CenterScreen : frmHelp.Controls.Add(txtHelp)
+            frmHelp.Show()
+            txtHelp.Select(Math.Max(0, txtHelp.Text.IndexOf(strTopic(intTopic))), 0)
+            txtHelp.ScrollToCaret()
         Catch ex As Exception
             ShowMsgEIN("无法打开帮助文档：" & strFile)
         End Try
