@@ -28,8 +28,20 @@ Public Class JobTests
         Return frm.Controls.Find(name, True)(0)
     End Function
 
+    ' The dialogs the last Click opened, by type name.
+    Private Shared ReadOnly Opened As New List(Of String)
+
     Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
+        Opened.Clear()
+        Dim watch As New Timer() With {.Interval = 10}
+        AddHandler watch.Tick, Sub()
+                                   For Each w As Form In Application.OpenForms
+                                       If w.Modal AndAlso Not Opened.Contains(w.GetType().Name) Then Opened.Add(w.GetType().Name)
+                                   Next
+                               End Sub
+        watch.Start()
         AnswerDialogs(DialogResult.Yes, Sub() CType(Ctl(frm, name), Button).PerformClick())
+        watch.Stop()
     End Sub
 
     Private Shared Sub Handler(ByVal frm As Form, ByVal name As String, ByVal ParamArray args() As Object)
@@ -170,6 +182,8 @@ Public Class JobTests
             Handler(f, "Grid1_EditRow", g, New FlexCell.Grid.EditRowEventArgs With {.Row = g.Rows - 1, .Col = 2})
             Handler(f, "Grid1_CellChange", g, New FlexCell.Grid.CellChangeEventArgs With {.Row = g.Rows - 1, .Col = 2})
         Next
+        ' Saving again regenerates the boards and the order rather than adding to them.
+        Click(f, "btSave")
         Click(f, "btSave")
         Dim u As DataRowCollection = Rows("SELECT FID,F01,F03,F09 FROM tzMuser WHERE LEFT(F03,1)='1' ORDER BY FID")
         Assert.Equal(2, u.Count)
@@ -178,9 +192,14 @@ Public Class JobTests
         Assert.Equal(1, Rows("SELECT ID FROM tzFormz1 WHERE AID='个人成绩公布板' AND A01='P2'").Count)
         Dim order As DataRowCollection = Rows("SELECT F02,F03 FROM tzMsort WHERE F01='统一排号' ORDER BY F03")
         Assert.Equal(2, order.Count) : Assert.Equal("P2", order(1)("F02"))
-        ' Steps 3 and 4 open the project and question dialogs; the project panel follows tzProject.
+        ' Steps 3 and 4 open the project and question dialogs; going back from the last step and on again
+        ' returns to it. The project panel follows tzProject.
         Click(f, "btNext")
-        Click(f, "btNext")
+        Assert.Contains("frmMproject", Opened)
+        For Each b As String In New String() {"btNext", "btPre", "btNext"}
+            Click(f, b)
+        Next
+        Assert.Contains("frmMsubject", Opened)
         Assert.Equal(2, Rows("SELECT ID FROM tzFormz1 WHERE AID='项目面板' AND A02='03-按钮'").Count)
         Assert.True(CType(Ctl(f, "btFinish"), Button).Enabled)
         Click(f, "btFinish")

@@ -33,6 +33,7 @@ Public Class frmCreateJS
             End If
             ' Finish is only available on the last step, so any move back disables it.
             btFinish.Enabled = False
+            btNext.Enabled = True
         End If
     End Sub
     Private Sub loadGrid1(ByVal intP As Integer)
@@ -374,6 +375,7 @@ Public Class frmCreateJS
             strSQL = "select F01,ID from tzMuser where LEFT(F03,1)='1' order by ID"
             MyData = GetDataFromDB(gstrConnSQL, strSQL)
             rowCount = MyData.Tables(0).Rows.Count
+            UpdateData(gstrConnSQL, "DELETE FROM tzMsort WHERE F01='统一排号'")
             For I = 0 To rowCount - 1
                 currRow = MyData.Tables(0).Rows(I)
                 intId = I + 1
