@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports NPOI.HSSF.UserModel
 
 ' The databases (issue 3): the login of frmMFirst on the shipped databases, the Jet SQL the code sends, and the
 ' Excel import of frmMindata, all through the Jet stand-in.

@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.InteropServices.ComTypes
 
 ' Issue 4, on the sample activity: 基础设置's SMS test (btTestSMS) through frmMsetup's own handler and the SMS
 ' modem behind AxVelviVia.AxObrezoSMSControl; a wireless keypad's vote through AxJalveVio.AxTallaRia into

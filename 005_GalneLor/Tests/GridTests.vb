@@ -1,6 +1,5 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; the list exported by gOutGridToExcel and read back as Excel.
-Imports System.Reflection
 
 Public Class GridTests
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ' Jobs of the setup and system menus on the sample activity, through each form's own handlers: 活动生成向导
 ' (frmCreateJS), 题库设置 (frmMsubject), 系统初始化 (frmMdataclear) and 活动初始化 (frmMnew).

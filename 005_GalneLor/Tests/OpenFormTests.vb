@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports Mono.Data.Sqlite
 
 ' Opening the display screens (issue 8): OpenForm and its family in mGen.9.vb, reached from frmMain's menus and
 ' keys and from the page keys of the display forms, on the shipped sample activity.

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ' Issue 10, on the sample activity: 分数处理 (gSumResultData with and without the D07 formula, a bad formula,
 ' the ranking shown by 分数查询), 分数修改 (frmMeditfen), the card-mode 提交分数 of frmFpwpfk with its 选手得分

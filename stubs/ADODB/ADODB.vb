@@ -2,8 +2,6 @@
 ' Connection, Recordset and Stream with the members mGen.3 uses, working over the Jet stand-in (namespace OleDb).
 ' A Recordset reads its rows at Open (a client-side cursor) and Filter narrows them; a Stream gathers bytes, such as
 ' a Field's blob, and saves them to a file.
-Imports System.Data
-Imports System.IO
 
 Namespace ADODB
     Public Enum CursorLocationEnum

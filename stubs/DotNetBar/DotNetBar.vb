@@ -2,8 +2,6 @@
 ' members frmFormdev and mGen.8 use. The side bar shows its panels as headers and the expanded panel's items as
 ' buttons, raising ItemClick with the clicked item as sender; the tab control shows the selected tab's panel beside
 ' a strip of tab headers; the expandable splitter resizes its control when dragged and collapses it when clicked.
-Imports System.ComponentModel
-Imports System.Linq
 
 Namespace DevComponents.DotNetBar
     Public Enum eImagePosition

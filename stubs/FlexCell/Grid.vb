@@ -2,10 +2,6 @@
 ' WinForms grid. Row 0 holds the captions and column 0 the row header; cells are text, combo box, button or check
 ' box cells with number masks and locks. The user edits them and moves between rows, which raises the grid's
 ' events. Exports go to .xls (through NPOI), HTML and XML; printing goes through a PrintDocument.
-Imports System.Drawing.Printing
-Imports System.IO
-Imports System.Linq
-Imports System.Xml
 
 Namespace FlexCell
 

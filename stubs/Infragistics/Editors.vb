@@ -3,8 +3,6 @@
 ' and edit Text/Value; their right-hand buttons raise EditorButtonClick with the button (Key, Editor), auto-repeat
 ' buttons again every Interval while held; the colour picker picks through a ColorDialog; the picture box draws its
 ' Image scaled, with border and shadow.
-Imports System.ComponentModel
-Imports System.Drawing.Drawing2D
 
 Namespace Infragistics.Win
     Public Enum HAlign

@@ -1,6 +1,5 @@
 ' Stand-in for Infragistics.Win.UltraWinTabControl (commercial, served by no registry): a tab control that shows
 ' the selected tab's page under a row of tab headers (no headers in the Wizard style, where the code steps the pages).
-Imports System.ComponentModel
 
 Namespace Infragistics.Win.UltraWinTabControl
     Public Enum UltraTabControlStyle

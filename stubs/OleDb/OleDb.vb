@@ -3,10 +3,6 @@
 ' SQLite through Mono.Data.Sqlite. `Data Source=` names the database file (backslashes mapped to '/'); Jet's
 ' LEFT(x,n) becomes substr(x,1,n); ? marks bind positionally, [brackets] pass through. A connection with
 ' `Extended Properties=Excel 8.0` reads the sheet of an .xls (header row = column names) through NPOI.
-Imports System.Data
-Imports System.IO
-Imports System.Text
-Imports Mono.Data.Sqlite
 
 Namespace OleDb
 
