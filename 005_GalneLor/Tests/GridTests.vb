@@ -1,5 +1,6 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
-' deleted, and read back by gLoadTGrid; the list exported by gOutGridToExcel and read back as Excel.
+' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
+' exported by gOutGridToExcel and read back as Excel.
 
 Public Class GridTests
 
@@ -62,6 +63,27 @@ Public Class GridTests
         f = New frmMcj
         f.Show()
         Assert.Equal(New List(Of String) From {"A02|名2|一厂", "A03|改名|一厂"}, Shown(Ctl(f, "Grid1")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AwardListTakesLettersTypedOnACell()
+        UseFreshData()
+        Dim f As New frmMcj
+        f.Show()
+        Dim g As FlexCell.Grid = Ctl(f, "Grid1")
+        Answer(DialogResult.OK, f, "cmdAdd")
+        g.Focus()
+        ' Each letter is sent as the message loop sends it: to the focused control if it takes letters, else to the
+        ' form's shortcuts 添加(&A), 删除(&D), 保存(&S), 关闭(&C).
+        AnswerDialogs(DialogResult.No, Sub()
+                                           For Each ch As Char In "Adsc01"
+                                               Dim c As Control = f.ActiveControl, m As Message = Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)
+                                               If Not c.PreProcessMessage(m) Then GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {m})
+                                           Next
+                                       End Sub)
+        Press(f.ActiveControl, Keys.Enter)
+        Assert.Equal(2, g.Rows) : Assert.Equal("Adsc01", g.Cell(1, 2).Text)
         f.Close()
     End Sub
 

@@ -587,6 +587,10 @@ Namespace FlexCell
             Return MyBase.IsInputKey(keyData)
         End Function
 
+        Protected Overrides Function IsInputChar(charCode As Char) As Boolean
+            Return True
+        End Function
+
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             MyBase.OnKeyDown(e)
             If Rows < 2 OrElse e.Handled Then Return
