@@ -1,6 +1,6 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
-' exported by gOutGridToExcel and read back as Excel.
+' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML.
 
 Public Class GridTests
 
@@ -119,6 +119,34 @@ Public Class GridTests
         Assert.Equal(2, back.Rows.Count)
         Assert.Equal("王五", back.Rows(0)("姓名")) : Assert.Equal("三厂", back.Rows(1)("单位"))
         Assert.Equal("B2", back.Rows(1)("证件号"))
+    End Sub
+
+    <Fact>
+    Public Sub AwardListExportsToHtml()
+        UseFreshData()
+        UpdateData(gstrConnSQL, "INSERT INTO tzMaward (FID,F01,F02) VALUES ('C1','A&B <C>','""一厂""')")
+        Dim f As New frmMcj
+        f.Show()
+        Dim htm As String = Path.Combine(gstrAppPath, "data", "list.htm")
+        ' The file name is typed in the save dialog's name box and taken by its 保存 button; then the message box closes.
+        Dim answering As New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If Not d.Modal Then Continue For
+                                           For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
+                                               box.Text = htm
+                                           Next
+                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+        answering.Start()
+        Try
+            gOutGridToHMTL(Ctl(f, "Grid1"))
+        Finally
+            answering.Stop()
+            f.Close()
+        End Try
+        Assert.Contains("<tr><td>C1</td><td>A&amp;B &lt;C&gt;</td><td>&quot;一厂&quot;</td>", File.ReadAllText(htm))
     End Sub
 
 End Class

@@ -799,7 +799,7 @@ Namespace FlexCell
         End Function
 
         Private Shared Function Html(t As String) As String
-            Return t.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("", "&quot;")
+            Return t.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;")
         End Function
 
         Public Sub ExportToXML(fileName As String)
