@@ -39,10 +39,13 @@ Public Class EditorTests
         buttons(1).PerformClick()
         Assert.Equal(start + 2, CDbl(t41.Value))
         Assert.Equal(CStr(start + 2), t41.Text)
+        ' A number typed into the 换页时间 spin box is saved too.
+        Ctl(f, "N11").Controls.OfType(Of TextBox)().Single().Text = "8"
         AnswerDialogs(DialogResult.OK, Sub() CType(Ctl(f, "cmdOK"), Button).PerformClick())
         f.Close()
         f.Dispose()
         Assert.Equal(start + 2, CDbl(Query("SELECT D01 FROM tzMsysSetup").Rows(0)(0)))
+        Assert.Equal(8, CInt(Query("SELECT A05 FROM tzMsysSetup").Rows(0)(0)))
         Assert.Equal(start + 2, CDbl(gBasicFen))
     End Sub
 

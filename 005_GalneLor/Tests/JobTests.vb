@@ -135,7 +135,8 @@ Public Class JobTests
         Assert.Equal("地理", Rows("SELECT F01 FROM tzSubject").Cast(Of DataRow)().Single()("F01"))
         ' A second question, then the tree shows the first again.
         Click(f, "cmdAdd")
-        CType(Ctl(f, "T11"), NumericUpDown).Value = 8
+        ' Typed, as a user does.
+        CType(Ctl(f, "T11"), NumericUpDown).Controls.OfType(Of TextBox)().Single().Text = "8"
         CType(Ctl(f, "T12"), TextBox).Text = "数学"
         Click(f, "cmdSave")
         Assert.Equal(2, Rows("SELECT ID FROM tzSubject").Count)
@@ -144,6 +145,10 @@ Public Class JobTests
         tree.SelectedNode = node
         Assert.Equal(7D, CType(Ctl(f, "T11"), NumericUpDown).Value)
         Assert.Equal("地球是圆的", CType(Ctl(f, "T21"), TextBox).Text)
+        ' Saved again, it keeps its number.
+        CType(Ctl(f, "T12"), TextBox).Text = "地理二"
+        Click(f, "cmdSave")
+        Assert.Equal(7, CInt(Rows("SELECT FID FROM tzSubject WHERE F01='地理二'")(0)(0)))
         Click(f, "cmdDelete")
         Assert.Equal("数学", Rows("SELECT F01 FROM tzSubject").Cast(Of DataRow)().Single()("F01"))
         Assert.Equal("数学", CType(Ctl(f, "T12"), TextBox).Text)

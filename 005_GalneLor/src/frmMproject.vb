@@ -308,7 +308,7 @@ Partial Public Class frmMproject
         If UpdateData(gstrConnSQL, strSQL) = True Then ShowData(T12.Text)
         ' The count is read after the insert, so it already includes the new row. For example,
         ' with three earlier stages a successful insert counts four rows and N11 shows 5.
-        N11.Text = ReadDataCount(gstrConnSQL, "select ID from [" & mTableName & "]") + 1
+        N11.Value = ReadDataCount(gstrConnSQL, "select ID from [" & mTableName & "]") + 1
         T13.Value = 9
         N12.Value = 10
         N13.Value = 0

@@ -71,26 +71,26 @@ Partial Public Class frmMsetup
             ' Columns read without & "" must not be null: DBNull throws, and the Catch then skips
             ' every assignment after the failing one, so the order of these lines decides what
             ' still gets filled.
-            T12.Text = mR.Item("A02")
-            T121.Text = mR.Item("A021")
-            T122.Text = mR.Item("A022")
-            T123.Text = mR.Item("A023")
+            T12.Value = mR.Item("A02")
+            T121.Value = mR.Item("A021")
+            T122.Value = mR.Item("A022")
+            T123.Value = mR.Item("A023")
             A15.Text = mR.Item("A15") & ""
-            T13.Text = mR.Item("A03") & ""
+            T13.Value = mR.Item("A03")
 
             C11.Text = mR.Item("A04") & ""
-            N11.Text = mR.Item("A05")
+            N11.Value = mR.Item("A05")
 
             C13.Text = mR.Item("A07") & ""
-            N12.Text = mR.Item("A08")
+            N12.Value = mR.Item("A08")
             N13.Text = mR.Item("A09")
             N14.Text = mR.Item("A10")
-            N15.Text = mR.Item("A11")
+            N15.Value = mR.Item("A11")
             C14.Text = mR.Item("A12") & ""
-            N16.Text = mR.Item("A13")
-            N17.Text = mR.Item("D10")
-            N18.Text = mR.Item("D11")
-            N19.Text = mR.Item("A14")
+            N16.Value = mR.Item("A13")
+            N17.Value = mR.Item("D10")
+            N18.Value = mR.Item("D11")
+            N19.Value = mR.Item("A14")
 
             '----B
             T21.Text = mR.Item("B01") & ""

@@ -152,7 +152,7 @@ Public Class frmMsubject
         ' Appending "" turns a DBNull column into an empty string. The numeric values below have
         ' no such guard, so a null is skipped by On Error Resume Next and the control keeps its
         ' previous value.
-        T11.Text = oData.Item("FID") & "" : T12.Text = oData.Item("F01") & "" : C11.Text = oData.Item("F02") & "" : C12.Text = oData.Item("F04") & "" : C13.Text = oData.Item("F07") & ""
+        T11.Value = oData.Item("FID") : T12.Text = oData.Item("F01") & "" : C11.Text = oData.Item("F02") & "" : C12.Text = oData.Item("F04") & "" : C13.Text = oData.Item("F07") & ""
         T13.Text = oData.Item("F03") & "" : T14.Value = oData.Item("F10") : T15.Text = oData.Item("F00") & "" : T16.Value = oData.Item("F031")
         T21.Text = oData.Item("F06") & ""
         T41.Text = oData.Item("F08") & "" : T51.Text = oData.Item("F09") & ""
@@ -230,7 +230,7 @@ Public Class frmMsubject
         ' C61, N61, T61 and T62 are not cleared here, so a new question keeps the previous display
         ' style. T14's 10 matches its designer default.
         mDataID = 0
-        T11.Text = "" : T12.Text = "" : T13.Text = "" : T14.Text = 10 : T15.Text = "" : T16.Text = 0
+        T11.Value = 0 : T12.Text = "" : T13.Text = "" : T14.Text = 10 : T15.Text = "" : T16.Value = 0
         C11.SelectedIndex = 0
         C12.SelectedIndex = 0
         C13.SelectedIndex = 0 : T21.Text = ""
