@@ -50,6 +50,33 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub PageRowWithOnlyItsScreenPickedIsSaved()
+        UseFreshData()
+        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACESS).Rows(0)(0)
+        Dim f As New frmMsetup
+        AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        Dim g As FlexCell.Grid = Ctl(f, "Grid2")
+        Dim page As TabPage = CType(g.Parent, TabPage)
+        CType(page.Parent, TabControl).SelectedTab = page
+        Application.DoEvents()
+        CType(Ctl(f, "btAdd1"), Button).PerformClick()
+        ' The picker's OK hands back the screen chosen in its list.
+        Dim picking As New Timer() With {.Interval = 50}
+        AddHandler picking.Tick, Sub()
+                                     For Each d As frmGtreedata In Application.OpenForms.OfType(Of frmGtreedata)().ToArray()
+                                         d.Cbo1.Text = "活动开始" : d.cmdOK.PerformClick()
+                                     Next
+                                 End Sub
+        picking.Start()
+        f.GetType().GetMethod("Grid2_ButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {g, New FlexCell.Grid.ButtonClickEventArgs With {.Row = g.Rows - 1, .Col = 2}})
+        picking.Stop()
+        AnswerDialogs(DialogResult.OK, Sub() CType(Ctl(f, "cmdOK"), Button).PerformClick())
+        f.Close()
+        f.Dispose()
+        Assert.Equal(1, Query("SELECT ID FROM tzMinpage WHERE F01='活动开始'").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub SideBarItemAddsAnElementThatSaveStores()
         UseFreshData()
         Dim f As New frmFormdev

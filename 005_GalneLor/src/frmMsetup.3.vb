@@ -230,8 +230,9 @@ Partial Public Class frmMsetup
       GetAllTree(dTree.tvwMnu.Nodes, "F01", "F01", "FUP", "tzForm", "NONE", "ORDER BY F02")
       ReadDataFromDBC(gstrConnSQL, "select F01,F02 from tzForm where F08=0 ORDER BY F02", dTree.Cbo1)
       dTree.ShowDialog()
-      ' The cell is overwritten only when the dialog returns OK and gFindSQL is not empty.
-      If dTree.DialogResult = DialogResult.OK Then If Len(gFindSQL) > 0 Then Grid2.ActiveCell.Text = gFindSQL
+      ' The cell is overwritten, and its row marked for saving, only when the dialog returns OK
+      ' and gFindSQL is not empty.
+      If dTree.DialogResult = DialogResult.OK Then If Len(gFindSQL) > 0 Then Grid2.ActiveCell.Text = gFindSQL : Grid2.Cell(e.Row, 0).Tag = "E"
       dTree.Dispose()
    End Sub
 
