@@ -66,6 +66,24 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub ProjectDialogSavesTheFirstProjectAndDeletesItWithItsElements()
+        UseFreshData()
+        ' The login reads the project list query from DBBasic.
+        mMSG.SQL2 = GetDataFromDB(gstrConnACESS, "SELECT SQL2 FROM tzMsetsystem").Tables(0).Rows(0)(0)
+        Dim f As New frmMproject
+        AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        ' On the empty list a project is added by itself; it saves the order it shows.
+        Dim name As String = Ctl(f, "T12").Text
+        Assert.Equal("2", Ctl(f, "N11").Text)
+        Click(f, "cmdOK")
+        Assert.Equal(2, CInt(Rows("SELECT A03 FROM tzProject")(0)(0)))
+        UpdateData(gstrConnSQL, "INSERT INTO tzFormz1 (AID,A01,A02) VALUES ('" & name & "','title','01-标签')")
+        AnswerDialogs(DialogResult.Yes, Sub() CType(Ctl(f, "cmdDelete"), Button).PerformClick())
+        f.Close()
+        Assert.Equal(0, Rows("SELECT ID FROM tzFormz1 WHERE AID='" & name & "'").Count)
+    End Sub
+
+    <Fact>
     Public Sub ScreenDialogAddsAScreenUnderItsParentAndRenamesIt()
         UseFreshData()
         Dim before As Integer = Rows("SELECT ID FROM tzForm WHERE FUP='中途休息'").Count

@@ -357,7 +357,7 @@ Partial Public Class frmMproject
             UpdateData(gstrConnSQL, strSQL)
             strSQL = "delete from tzForm WHERE F01='" & s & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete tzForm tzFormz1 WHERE AID='" & s & "'"
+            strSQL = "delete from tzFormz1 WHERE AID='" & s & "'"
             UpdateData(gstrConnSQL, strSQL)
 
             ' Panel entries for the stage are matched by the fixed AID value together with the
