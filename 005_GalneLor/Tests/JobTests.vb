@@ -102,6 +102,7 @@ Public Class JobTests
         Assert.Equal(1, Rows("SELECT ID FROM tzSubject WHERE F11=1 AND F02='B'").Count)
         Assert.Equal("", Rows("SELECT F05 FROM tzMaward")(0)(0) & "")
         Assert.Equal(0, CInt(Rows("SELECT F08 FROM tzMuser WHERE FID='X1'")(0)(0)))
+        Assert.Equal(0, Rows("SELECT ID FROM tzMsort").Count)
         Dim s As DataRow = Rows("SELECT SelUser,SelProject,Start FROM tzMsystem")(0)
         Assert.Equal("", s("SelUser")) : Assert.Equal("", s("SelProject")) : Assert.Equal("0", s("Start"))
         ' Re-totalled from what is left: only B's 30.

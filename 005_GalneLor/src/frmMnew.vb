@@ -106,8 +106,8 @@ Public Class frmMnew
         If C1.Checked Then
             '初始化排号抽签数据
             GetStauByList(lstStau, "正在初始化排号抽签数据...")
-            ' Clears the whole draw-order table for every item, not just the checked ones.
-            strSQL = "TRUNCATE TABLE tzMsort"
+            ' Deletes the whole draw-order table for every item, not just the checked ones.
+            strSQL = "DELETE FROM tzMsort"
             UpdateData(gstrConnSQL, strSQL)
             strSQL = "UPDATE tzMuser SET F08='0'"
             UpdateData(gstrConnSQL, strSQL)
