@@ -1,6 +1,7 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
-' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML.
+' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML; and printed by gGridPrint on the
+' PDF printer (CUPS with cups-pdf, as the README and .ci/run set it up).
 
 Public Class GridTests
 
@@ -147,6 +148,35 @@ Public Class GridTests
             f.Close()
         End Try
         Assert.Contains("<tr><td>C1</td><td>A&amp;B &lt;C&gt;</td><td>&quot;一厂&quot;</td>", File.ReadAllText(htm))
+    End Sub
+
+    <Fact>
+    Public Sub AwardListPrintsItsRowsToThePdfPrinter()
+        UseFreshData()
+        For i As Integer = 1 To 3
+            UpdateData(gstrConnSQL, "INSERT INTO tzMaward (FID,F01,F02) VALUES ('C" & i & "','孙" & i & "','四厂')")
+        Next
+        Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim old As New HashSet(Of String)(If(Directory.Exists(pdfs), Directory.GetFiles(pdfs), New String() {}))
+        Dim f As New frmMcj
+        f.Show()
+        gGridPrint(Ctl(f, "Grid1"))
+        f.Close()
+        ' cups-pdf writes the job as a PDF into ~/PDF a moment later.
+        Dim text As String = ""
+        For wait As Integer = 1 To 120
+            Threading.Thread.Sleep(500)
+            Dim pdf As String = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs).FirstOrDefault(Function(p) Not old.Contains(p)), Nothing)
+            If pdf Is Nothing Then Continue For
+            Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                text = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+            End Using
+            If text.Contains("孙3") Then Exit For
+        Next
+        For Each shown As String In {"证件号", "姓名", "C1", "孙1", "C2", "孙2", "C3", "孙3", "四厂"}
+            Assert.Contains(shown, text)
+        Next
     End Sub
 
 End Class

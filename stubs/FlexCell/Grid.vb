@@ -858,17 +858,20 @@ Namespace FlexCell
             mPrintRow = 1
         End Sub
 
-        ' Prints the shown columns scaled to the page width, the caption row on every page.
+        ' Prints the shown columns scaled to the page width, the caption row on every page. Mono's printer
+        ' graphics place text in points whatever the page unit, so a printed page is drawn in points (0.72
+        ' to a hundredth of an inch); a preview keeps the page unit.
         Private Sub Doc_PrintPage(sender As Object, e As PrintPageEventArgs) Handles Doc.PrintPage
             Dim cs As List(Of Integer) = ShownColsOf(False), mb As Rectangle = e.MarginBounds
             Dim scale As Single = Math.Min(1.0F, mb.Width / CSng(Math.Max(1, cs.Sum(Function(c) mColList(c).Width))))
-            Dim y As Single = mb.Top
+            Dim k As Single = If(Doc.PrintController.IsPreview, 1.0F, 0.72F), y As Single = mb.Top * k
+            If k < 1 Then e.Graphics.PageUnit = GraphicsUnit.Point
             Using f As New Font(CellFont.FontFamily, CellFont.SizeInPoints * scale), sf As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter}
                 Dim rh As Single = f.GetHeight(e.Graphics) + 4
                 Dim printRow = Sub(r As Integer)
-                                   Dim x As Single = mb.Left
+                                   Dim x As Single = mb.Left * k
                                    For Each c As Integer In cs
-                                       Dim rc As New RectangleF(x, y, mColList(c).Width * scale, rh)
+                                       Dim rc As New RectangleF(x, y, mColList(c).Width * scale * k, rh)
                                        e.Graphics.DrawRectangle(Pens.Gray, rc.X, rc.Y, rc.Width, rc.Height)
                                        e.Graphics.DrawString(OutText(r, c, True), f, Brushes.Black, rc, sf)
                                        x += rc.Width
@@ -876,7 +879,7 @@ Namespace FlexCell
                                    y += rh
                                End Sub
                 If PageSetup.PrintFixedRow Then printRow(0)
-                Do While mPrintRow < Rows AndAlso y + rh <= mb.Bottom
+                Do While mPrintRow < Rows AndAlso y + rh <= mb.Bottom * k
                     If mRowList(mPrintRow).Visible Then printRow(mPrintRow)
                     mPrintRow += 1
                 Loop
