@@ -34,4 +34,30 @@ Public Class DisplayTests
         End Try
     End Sub
 
+    ' Pictures are stored as the program writes them, "&App&\images\..."; the background and the picture element show.
+    <Fact>
+    Public Sub Fgen_ShowsTheBackgroundAndPictureOfStoredPaths()
+        UseFreshData()
+        Directory.CreateDirectory(Path.Combine(gstrAppPath, "images"))
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(Path.Combine(gstrAppPath, "images", "x.gif"), Imaging.ImageFormat.Gif)
+        End Using
+        Using cn As New SqliteConnection("Data Source=" & Path.Combine(gstrAppPath, "data", gDatabase))
+            cn.Open()
+            Using cm As New SqliteCommand("UPDATE tzForm SET F05='&App&\images\x.gif' WHERE F01='活动开始'; INSERT INTO tzFormz1 (AID,A01,A02,P01,W03,W04) VALUES ('活动开始','pic','05-图片','&App&\images\x.gif',20,20)", cn)
+                cm.ExecuteNonQuery()
+            End Using
+        End Using
+        frmFgen.mFormID = "活动开始"
+        Dim f As New frmFgen()
+        Try
+            f.Show()
+            Assert.NotNull(f.BackgroundImage)
+            Assert.NotNull(CType(f.Controls("pic"), Infragistics.Win.UltraWinEditors.UltraPictureBox).Image)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -18,6 +18,8 @@ Partial Module mGen
                 rPath = gstrAppPath & Mid(rPath, 6, Len(rPath) - 5)
             End If
         End If
+        ' The stored "\" separators become this platform's.
+        rPath = Replace(rPath, "\", IO.Path.DirectorySeparatorChar)
         '------------------------------------------------------
         If Not IO.File.Exists(rPath) Then
             gFilePath = ""
