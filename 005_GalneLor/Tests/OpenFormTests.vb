@@ -237,16 +237,21 @@ Public Class OpenFormTests
     Public Sub OpenEffect_FadesTheScreenIn()
         UseFreshData()
         gFormChangeSeep = 50
-        AddScreen("测试效果", "测试效果上级", "01-普通", 1, "1-图片", 0, "", 1)
+        ' Maximized, an even (size) effect fades too, though Mono reports the screen Normal on some steps.
+        gisAutoScreen = 1
+        AddScreen("测试效果", "测试效果上级", "01-普通", 1, "1-图片", 0, "", 2)
         Try
             Dim f As Form = OpenOne("测试效果")
+            Dim h As Integer = f.Height
             Assert.True(f.Opacity < 1)
             Dim steps As Integer = 1
-            Do While OpenFormStart(f, 1) = 1
+            Do While OpenFormStart(f, 2) = 1
+                Application.DoEvents()
                 steps += 1
                 Assert.True(steps < 10)
             Loop
             Assert.Equal(1.0, f.Opacity)
+            Assert.Equal(h, f.Height)
             Do While OpenFormEnd(f, 1) = 1
                 steps += 1
                 Assert.True(steps < 20)

@@ -4,7 +4,7 @@ Partial Module mGen
 #Region " 打开显示界面 "
 
     ' Steps done by a running open or close effect, per form, and the full height of a form
-    ' that a size effect unfolds or folds.
+    ' that a size effect unfolds or folds (0 for a fade), fixed at the effect's first step.
     Private mOpenSteps As New Dictionary(Of Form, Integer)
     Private mCloseSteps As New Dictionary(Of Form, Integer)
     Private mEffectHeight As New Dictionary(Of Form, Integer)
@@ -189,11 +189,11 @@ Partial Module mGen
     End Function
 
     ' Shows the fraction dblPart (0 to 1) of the form: its height for a size effect, else its
-    ' opacity.
+    ' opacity. The kind is chosen once, as Mono gives a maximized form Normal on some steps.
     Private Sub gEffectApply(ByVal frm As Form, ByVal intEffect As Integer, ByVal dblPart As Double)
         On Error Resume Next
-        If intEffect Mod 2 = 0 And frm.WindowState = FormWindowState.Normal Then
-            If Not mEffectHeight.ContainsKey(frm) Then mEffectHeight(frm) = frm.Height
+        If Not mEffectHeight.ContainsKey(frm) Then mEffectHeight(frm) = IIf(intEffect Mod 2 = 0 And frm.WindowState = FormWindowState.Normal, frm.Height, 0)
+        If mEffectHeight(frm) > 0 Then
             frm.Height = Math.Max(1, CInt(mEffectHeight(frm) * dblPart))
         Else
             frm.Opacity = dblPart
