@@ -10,53 +10,19 @@ Partial Module mGen
         Dim F, C As Object()
         Dim strPos As String
 
-        For Each F In ScoreRowsP("select F01,F02,F07 from tzMawardsetup WHERE LEFT(F04,1)='2' and F05=?", 3, intSort)
+        For Each F In gReadRowsP("select F01,F02,F07 from tzMawardsetup WHERE LEFT(F04,1)='2' and F05=?", 3, intSort)
             GetAwardTextPn = GetAwardTextPn & vbCrLf & Trim(F(0) & "") & ": " & vbCrLf
             For Each strPos In Split(Trim(F(2) & ""), ",")
                 If IsNumeric(strPos) Then
-                    For Each C In ScoreRowsP("select ID,FID from tzRtotal_P WHERE F02=? AND F04=?", 2, MSG78, CInt(strPos))
+                    For Each C In gReadRowsP("select ID,FID from tzRtotal_P WHERE F02=? AND F04=?", 2, MSG78, CInt(strPos))
                         GetAwardTextPn = GetAwardTextPn & Trim(C(1) & "") & " "
-                        ScoreRowsP("UPDATE tzRtotal_P SET F05=1 WHERE ID=?", 0, C(0))
+                        gReadRowsP("UPDATE tzRtotal_P SET F05=1 WHERE ID=?", 0, C(0))
                     Next
                 End If
             Next
             GetAwardTextPn = GetAwardTextPn & vbCrLf & Trim(F(1) & "")
         Next
         Return GetAwardTextPn
-    End Function
-
-    ' Runs strSQL with its ? marks bound to objValues in order; returns the first intCols columns of
-    ' each row (none for an UPDATE); a failing statement gives what was read before it.
-    Private Function ScoreRowsP(ByVal strSQL As String, ByVal intCols As Integer, ByVal ParamArray objValues() As Object) As List(Of Object())
-        Dim rows As New List(Of Object())
-        Dim cn As New OleDb.OleDbConnection(gstrConnSQL)
-        Dim cm As New OleDb.OleDbCommand(strSQL, cn)
-        Dim rd As OleDb.OleDbDataReader
-        Dim r As Object()
-        Dim i As Integer
-        For i = 0 To objValues.Length - 1
-            cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, objValues(i)))
-        Next
-        Try
-            cn.Open()
-            If intCols = 0 Then
-                cm.ExecuteNonQuery()
-            Else
-                rd = cm.ExecuteReader()
-                Do While rd.Read
-                    ReDim r(intCols - 1)
-                    For i = 0 To intCols - 1
-                        r(i) = rd(i)
-                    Next
-                    rows.Add(r)
-                Loop
-                rd.Close()
-            End If
-        Catch
-        Finally
-            cn.Close()
-        End Try
-        Return rows
     End Function
 
     ''' <summary>

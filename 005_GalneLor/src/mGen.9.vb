@@ -202,7 +202,7 @@ Partial Module mGen
     End Sub
 
     ' Runs a query whose ? marks take objValues in order and returns the first intCols columns
-    ' of each row.
+    ' of each row; with intCols 0 it runs an UPDATE and returns none.
     Private Function gReadRowsP(ByVal strSQL As String, ByVal intCols As Integer, ByVal ParamArray objValues() As Object) As List(Of Object())
         Dim rows As New List(Of Object())
         Dim cn As New OleDb.OleDbConnection(gstrConnSQL)
@@ -215,6 +215,7 @@ Partial Module mGen
         Next
         Try
             cn.Open()
+            If intCols = 0 Then cm.ExecuteNonQuery() : Exit Try
             rd = cm.ExecuteReader()
             Do While rd.Read
                 ReDim r(intCols - 1)
