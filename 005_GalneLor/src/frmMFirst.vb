@@ -136,7 +136,7 @@ Partial Public Class frmMFirst
     Private Sub frmMFirst_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         On Error Resume Next
         If MsgBox(mMessages(18), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "BelroLia") = MsgBoxResult.Yes Then
-            System.Windows.Forms.Application.Exit()
+            End
             eventArgs.Cancel = False
         Else
             eventArgs.Cancel = True

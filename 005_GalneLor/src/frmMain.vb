@@ -64,7 +64,7 @@ Public Class frmMain
         If ans1 = vbYes Then
             ' gDelFile runs only when the user confirms, before the application shuts down.
             Call gDelFile()
-            Application.Exit()
+            End
             e.Cancel = False
         Else
             ' Cancelling keeps the main window open.

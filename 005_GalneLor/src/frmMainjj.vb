@@ -36,7 +36,7 @@ Public Class frmMainjj
         On Error Resume Next
         If MsgBox("真的要退出星海活动管理系统吗？", (vbYesNo + vbDefaultButton2 + vbQuestion), "请回答") = vbYes Then
             Call gDelFile()
-            Application.Exit()
+            End
         Else
             e.Cancel = True
         End If
