@@ -26,6 +26,27 @@ Public Class GridTests
         AnswerDialogs(answer, Sub() CType(Ctl(frm, button), Button).PerformClick())
     End Sub
 
+    ' Runs export; the save dialog it opens gets fileName typed in its name box and takes it with its 保存 button,
+    ' then the message box closes.
+    Private Shared Sub SaveAs(ByVal fileName As String, ByVal export As Action)
+        Dim answering As New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If Not d.Modal Then Continue For
+                                           For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
+                                               box.Text = fileName
+                                           Next
+                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+        answering.Start()
+        Try
+            export()
+        Finally
+            answering.Stop()
+        End Try
+    End Sub
+
     Private Shared Function Shown(ByVal g As FlexCell.Grid) As List(Of String)
         Dim rows As New List(Of String)
         For r As Integer = 1 To g.Rows - 1
@@ -95,26 +116,9 @@ Public Class GridTests
         UpdateData(gstrConnSQL, "INSERT INTO tzMaward (FID,F01,F02) VALUES ('B2','赵六','三厂')")
         Dim f As New frmMcj
         f.Show()
-        Dim dir As String = Path.GetDirectoryName(gstrAppPath & "/data/")
-        Dim was As String = Directory.GetCurrentDirectory()
-        Directory.SetCurrentDirectory(dir)
-        ' The save dialog offers Grid1.xls in the current folder; its 保存 button takes it, then the message box closes.
-        Dim answering As New Timer With {.Interval = 50}
-        AddHandler answering.Tick, Sub()
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If Not d.Modal Then Continue For
-                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-        answering.Start()
-        Try
-            gOutGridToExcel(Ctl(f, "Grid1"))
-        Finally
-            answering.Stop()
-            Directory.SetCurrentDirectory(was)
-            f.Close()
-        End Try
-        Dim xls As String = Path.Combine(dir, "Grid1.xls")
+        Dim xls As String = Path.Combine(gstrAppPath, "data", "Grid1.xls")
+        SaveAs(xls, Sub() gOutGridToExcel(Ctl(f, "Grid1")))
+        f.Close()
         Assert.True(File.Exists(xls))
         Dim back As DataTable = GetDataFromDB("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & xls & ";Extended Properties=Excel 8.0;", "select * from [Sheet1$]").Tables(0)
         Assert.Equal(2, back.Rows.Count)
@@ -129,24 +133,8 @@ Public Class GridTests
         Dim f As New frmMcj
         f.Show()
         Dim htm As String = Path.Combine(gstrAppPath, "data", "list.htm")
-        ' The file name is typed in the save dialog's name box and taken by its 保存 button; then the message box closes.
-        Dim answering As New Timer With {.Interval = 50}
-        AddHandler answering.Tick, Sub()
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If Not d.Modal Then Continue For
-                                           For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-                                               box.Text = htm
-                                           Next
-                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-        answering.Start()
-        Try
-            gOutGridToHMTL(Ctl(f, "Grid1"))
-        Finally
-            answering.Stop()
-            f.Close()
-        End Try
+        SaveAs(htm, Sub() gOutGridToHMTL(Ctl(f, "Grid1")))
+        f.Close()
         Assert.Contains("<tr><td>C1</td><td>A&amp;B &lt;C&gt;</td><td>&quot;一厂&quot;</td>", File.ReadAllText(htm))
     End Sub
 
