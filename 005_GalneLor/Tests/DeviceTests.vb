@@ -7,24 +7,6 @@ Public Class DeviceTests
 
     Private Shared ReadOnly Outbox As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sms-outbox.txt")
 
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
-        Return frm.Controls.Find(name, True)(0)
-    End Function
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim cn As New OleDb.OleDbConnection(gstrConnSQL)
-        Dim cm As New OleDb.OleDbCommand(sql, cn)
-        For i As Integer = 0 To values.Length - 1
-            cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, values(i)))
-        Next
-        cn.Open()
-        Try
-            cm.ExecuteNonQuery()
-        Finally
-            cn.Close()
-        End Try
-    End Sub
-
     ' Clicks btTestSMS on its tab; the number prompt gets number, every message box OK. Returns "caption|text"
     ' of each dialog shown.
     Private Shared Function TestSMS(ByVal f As Form, ByVal number As String) As List(Of String)

@@ -2,17 +2,9 @@
 ' 活动项目 (frmMproject), 界面属性 (frmFormset) and 创建选题板界面 (frmFormcreate).
 Public Class DialogTests
 
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
-        Return frm.Controls.Find(name, True)(0)
-    End Function
-
     Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
         AnswerDialogs(DialogResult.OK, Sub() CType(Ctl(frm, name), Button).PerformClick())
     End Sub
-
-    Private Shared Function Rows(ByVal sql As String) As DataRowCollection
-        Return GetDataFromDB(gstrConnSQL, sql).Tables(0).Rows
-    End Function
 
     <Fact>
     Public Sub UserDialogSavesAContestantAndAJudge()

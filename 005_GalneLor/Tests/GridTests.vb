@@ -5,10 +5,6 @@
 
 Public Class GridTests
 
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
-        Return frm.Controls.Find(name, True)(0)
-    End Function
-
     ' A key pressed on a control, as the keyboard would deliver it.
     Private Shared Sub Press(ByVal c As Control, ByVal key As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyEventArgs(key)})

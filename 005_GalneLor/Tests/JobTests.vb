@@ -8,25 +8,6 @@ Public Class JobTests
         gBasicFen = 0 : gisFBJF = 0
     End Sub
 
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDb.OleDbConnection(gstrConnSQL)
-            Dim cm As New OleDb.OleDbCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, values(i)))
-            Next
-            cn.Open()
-            cm.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Rows(ByVal sql As String) As DataRowCollection
-        Return GetDataFromDB(gstrConnSQL, sql).Tables(0).Rows
-    End Function
-
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
-        Return frm.Controls.Find(name, True)(0)
-    End Function
-
     ' The dialogs the last Click opened, by type name.
     Private Shared ReadOnly Opened As New List(Of String)
 

@@ -11,33 +11,11 @@ Public Class ScoreTests
         frmFpwpfk.mViewType = 0 : frmFpwpfk.mPdelMax = 0 : frmFpwpfk.mPdelMin = 0 : frmFpwpfk.mPhzType = ""
     End Sub
 
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim cn As New OleDb.OleDbConnection(gstrConnSQL)
-        Dim cm As New OleDb.OleDbCommand(sql, cn)
-        For i As Integer = 0 To values.Length - 1
-            cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, values(i)))
-        Next
-        cn.Open()
-        Try
-            cm.ExecuteNonQuery()
-        Finally
-            cn.Close()
-        End Try
-    End Sub
-
-    Private Shared Function Rows(ByVal sql As String) As DataRowCollection
-        Return GetDataFromDB(gstrConnSQL, sql).Tables(0).Rows
-    End Function
-
     ' Total (总成绩) row of a contestant: score, position F04, dense rank F06.
     Private Shared Function Total(ByVal fid As String) As DataRow
         Dim r As DataRowCollection = Rows("SELECT F03,F04,F06,F01 FROM tzRtotal_P WHERE F02='总成绩' AND FID='" & fid & "'")
         Assert.Equal(1, r.Count)
         Return r(0)
-    End Function
-
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Object
-        Return frm.Controls.Find(name, True)(0)
     End Function
 
     ' Three contestants in two teams, two projects: X1 80 (50+30) and 70, X2 90 and 90, X3 60 and 90.

@@ -45,4 +45,26 @@ Public Module TestSupport
         End Try
     End Sub
 
+    ' A control of frm found by name among all its controls.
+    Public Function Ctl(ByVal frm As Form, ByVal name As String) As Object
+        Return frm.Controls.Find(name, True)(0)
+    End Function
+
+    ' The rows a query of the activity database gives.
+    Public Function Rows(ByVal sql As String) As DataRowCollection
+        Return GetDataFromDB(gstrConnSQL, sql).Tables(0).Rows
+    End Function
+
+    ' Runs one statement of the activity database through the program's OleDb, its values as ? parameters in order.
+    Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDb.OleDbConnection(gstrConnSQL)
+            Dim cm As New OleDb.OleDbCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cm.Parameters.Add(New OleDb.OleDbParameter("@p" & i, values(i)))
+            Next
+            cn.Open()
+            cm.ExecuteNonQuery()
+        End Using
+    End Sub
+
 End Module
