@@ -1,7 +1,7 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
-' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML; and printed by gGridPrint on the
-' PDF printer (CUPS with cups-pdf, as the README and .ci/run set it up).
+' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML; and printed by gGridPrint, after a
+' gGridPV preview, on the PDF printer (CUPS with cups-pdf, as the README and .ci/run set it up).
 
 Public Class GridTests
 
@@ -144,6 +144,17 @@ Public Class GridTests
         Dim old As New HashSet(Of String)(If(Directory.Exists(pdfs), Directory.GetFiles(pdfs), New String() {}))
         Dim f As New frmMcj
         f.Show()
+        ' A preview first, closed once its page is drawn: the print after it still reaches the printer.
+        Dim closing As New Timer With {.Interval = 50}
+        AddHandler closing.Tick, Sub()
+                                     For Each d As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().Where(Function(w) w.Visible).ToArray()
+                                         d.PrintPreviewControl.Refresh()
+                                         d.DialogResult = DialogResult.Cancel
+                                     Next
+                                 End Sub
+        closing.Start()
+        gGridPV(Ctl(f, "Grid1"))
+        closing.Dispose()
         gGridPrint(Ctl(f, "Grid1"))
         f.Close()
         ' cups-pdf writes the job as a PDF into ~/PDF a moment later.

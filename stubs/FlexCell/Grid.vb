@@ -844,10 +844,13 @@ Namespace FlexCell
             End Using
         End Sub
 
+        ' Mono leaves the preview's controller on the document, so the document gets its own back.
         Public Sub PrintPreview()
+            Dim pc As PrintController = Doc.PrintController
             Using d As New PrintPreviewDialog With {.Document = Doc}
                 d.ShowDialog()
             End Using
+            Doc.PrintController = pc
         End Sub
 
         Public Sub Print()
