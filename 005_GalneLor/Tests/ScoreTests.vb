@@ -1,6 +1,6 @@
 
 ' Issue 10, on the sample activity: 分数处理 (gSumResultData with and without the D07 formula, a bad formula,
-' the ranking shown by 分数查询), 分数修改 (frmMeditfen), the card-mode 提交分数 of frmFpwpfk with its 选手得分
+' the ranking shown by 分数查询), 分数修改 (frmMeditfen), the card-mode 提交分数 and 指定选手 of frmFpwpfk with its 选手得分
 ' box (frmGBMsgBox), the individual award text of 颁奖典礼 (GetAwardTextPn), and the help (gOpenHelp).
 Public Class ScoreTests
     Implements IDisposable
@@ -155,6 +155,16 @@ Public Class ScoreTests
         Dim d As DataRowCollection = Rows("SELECT F04,F05,F08 FROM tzRdetail WHERE FID='X1' AND F01='演讲' AND F02='第1题'")
         Assert.Equal(1, d.Count)
         Assert.Equal("2-评委评分", d(0)("F04")) : Assert.Equal(80.0, CDbl(d(0)("F05")), 3) : Assert.Equal(80.0, CDbl(d(0)("F08")), 3)
+
+        ' 指定选手: X2, then X1 again shows X1's cards with the dropped ones marked.
+        For Each xs As String In New String() {"X2", "X1"}
+            menu("mnuXS").MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = xs).PerformClick()
+        Next
+        For i As Integer = 1 To 5
+            Assert.Equal(marks(i - 1), Ctl(f, "eva" & i).Text)
+        Next
+        Assert.Equal(Color.Blue, Ctl(f, "eva4").BackColor) : Assert.Equal(Color.Red, Ctl(f, "eva5").BackColor)
+        Assert.Equal("去掉最低分:60；去掉最高分:95；最后得分是:80", Ctl(f, "lblFen").Text)
 
         ' 打开成绩公布板 (F5) shows the contestant, the dropped scores and the final score.
         Dim shown As New List(Of String)

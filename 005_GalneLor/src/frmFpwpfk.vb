@@ -133,6 +133,7 @@ Public Class frmFpwpfk
     Private Sub OpenFormClick(ByVal sender As Object, ByVal e As System.EventArgs)
         '切换选手
         mTiXS = sender.text
+        LoadGrid3()
         Call LoadGrid(mTiXS)
     End Sub
     Private Sub LoadGrid(ByVal strXS As String)
