@@ -98,11 +98,24 @@ Public Class EditorTests
         Assert.Equal("05-图片", pic.Tag)
         Dim save As MenuItem = CType(f.GetType().GetField("_mnudsave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), MenuItem)
         AnswerDialogs(DialogResult.OK, Sub() save.PerformClick())
-        f.Close()
-        f.Dispose()
         Dim rows As DataTable = Query("SELECT A01, A02 FROM tzFormz1 WHERE AID='活动开始'")
         Assert.Equal(before + 1, rows.Rows.Count)
         Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) r("A01") = pic.Name AndAlso r("A02") = "05-图片")
+        ' Dragged and resized on the canvas: a click selects it, and its MouseUp writes the new place into the
+        ' property grid, which 保存 stores. The other elements keep theirs.
+        Dim others As String = "SELECT A01, W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01<>'" & pic.Name & "' ORDER BY A01"
+        Dim kept As String = String.Join(";", Query(others).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)))
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        For Each handler As String In {"OnMouseDown", "OnClick", "OnMouseUp"}
+            If handler = "OnMouseUp" Then pic.Bounds = New Rectangle(pic.Left + 100, pic.Top + 50, pic.Width + 40, pic.Height + 20)
+            GetType(Control).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pic, {If(handler = "OnClick", EventArgs.Empty, mouse)})
+        Next
+        AnswerDialogs(DialogResult.OK, Sub() save.PerformClick())
+        f.Close()
+        f.Dispose()
+        Dim placed As DataRow = Query("SELECT W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01='" & pic.Name & "'").Rows(0)
+        Assert.Equal({pic.Top, pic.Left, pic.Width, pic.Height}, placed.ItemArray.Select(Function(v) CInt(v)).ToArray())
+        Assert.Equal(kept, String.Join(";", Query(others).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray))))
     End Sub
 
 End Class

@@ -210,6 +210,11 @@ Namespace FlexCell
         Friend Function RowIndex(rw As Row) As Integer
             Return mRowList.IndexOf(rw)
         End Function
+
+        ' CellChanging is raised whenever a cell's text changes, by the user or by code; the handler reads the new text.
+        Friend Sub TextChangedAt(cl As Cell)
+            If CellChangingEvent IsNot Nothing AndAlso cl.Row >= 0 Then RaiseEvent CellChanging(Me, New CellChangingEventArgs With {.Row = cl.Row, .Col = cl.Col})
+        End Sub
 #End Region
 
 #Region "Rows"
@@ -634,14 +639,11 @@ Namespace FlexCell
             Return True
         End Function
 
-        ' Moves the active cell, raising CellChanging for the cell left and EnterRow for a new row.
+        ' Moves the active cell, raising EnterRow for a new row.
         Private Sub MoveTo(r As Integer, c As Integer, extend As Boolean)
             EndEdit(True)
             If r < 1 OrElse c < 1 OrElse r >= Rows OrElse c >= Cols Then Return
-            Dim oldR As Integer = mActRow, oldC As Integer = mActCol
-            If (r <> oldR OrElse c <> oldC) AndAlso oldR >= 1 AndAlso oldC >= 1 Then
-                RaiseEvent CellChanging(Me, New CellChangingEventArgs With {.Row = oldR, .Col = oldC})
-            End If
+            Dim oldR As Integer = mActRow
             mActRow = r : mActCol = c
             If Not extend OrElse SelectionMode = 3 Then mAncRow = r : mAncCol = c
             If r <> oldR Then RaiseEvent EnterRow(Me, New EnterRowEventArgs With {.Row = r})
@@ -694,7 +696,7 @@ Namespace FlexCell
             Invalidate()
         End Sub
 
-        ' A change made by the user: the text changes, then EditRow and CellChange are raised.
+        ' A change made by the user: the text changes (raising CellChanging), then EditRow and CellChange are raised.
         Private Sub SetByUser(r As Integer, c As Integer, t As String)
             If r < 1 OrElse r >= Rows OrElse c < 1 OrElse c >= Cols Then Return
             Dim cl As Cell = Cell(r, c), d As Double

@@ -39,8 +39,10 @@ Namespace FlexCell
                 Return mText
             End Get
             Set(value As String)
+                Dim changed As Boolean = mText <> If(value, "")
                 mText = If(value, "")
                 G.Redraw()
+                If changed Then G.TextChangedAt(Me)
             End Set
         End Property
 
