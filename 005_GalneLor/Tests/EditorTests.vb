@@ -3,10 +3,6 @@
 ' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1.
 Public Class EditorTests
 
-    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Control
-        Return frm.Controls.Find(name, True)(0)
-    End Function
-
     Private Shared Function Query(ByVal sql As String, Optional ByVal conn As String = Nothing) As DataTable
         Dim ds As New DataSet
         Using cn As New OleDb.OleDbConnection(If(conn, gstrConnSQL))
@@ -40,7 +36,7 @@ Public Class EditorTests
         Assert.Equal(start + 2, CDbl(t41.Value))
         Assert.Equal(CStr(start + 2), t41.Text)
         ' A number typed into the 换页时间 spin box is saved too.
-        Ctl(f, "N11").Controls.OfType(Of TextBox)().Single().Text = "8"
+        CType(Ctl(f, "N11"), Control).Controls.OfType(Of TextBox)().Single().Text = "8"
         AnswerDialogs(DialogResult.OK, Sub() CType(Ctl(f, "cmdOK"), Button).PerformClick())
         f.Close()
         f.Dispose()
@@ -103,19 +99,19 @@ Public Class EditorTests
         Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) r("A01") = pic.Name AndAlso r("A02") = "05-图片")
         ' Dragged and resized on the canvas: a click selects it, and its MouseUp writes the new place into the
         ' property grid, which 保存 stores. The other elements keep theirs.
-        Dim others As String = "SELECT A01, W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01<>'" & pic.Name & "' ORDER BY A01"
-        Dim kept As String = String.Join(";", Query(others).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)))
+        Dim others As Func(Of String) = Function() String.Join(";", Query("SELECT A01, W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01<>'" & pic.Name & "' ORDER BY A01").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)))
+        Dim kept As String = others()
+        Dim raise = Sub(handler As String, args As EventArgs) GetType(Control).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pic, {args})
         Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
-        For Each handler As String In {"OnMouseDown", "OnClick", "OnMouseUp"}
-            If handler = "OnMouseUp" Then pic.Bounds = New Rectangle(pic.Left + 100, pic.Top + 50, pic.Width + 40, pic.Height + 20)
-            GetType(Control).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pic, {If(handler = "OnClick", EventArgs.Empty, mouse)})
-        Next
+        raise("OnMouseDown", mouse) : raise("OnClick", EventArgs.Empty)
+        pic.Bounds = New Rectangle(pic.Left + 100, pic.Top + 50, pic.Width + 40, pic.Height + 20)
+        raise("OnMouseUp", mouse)
         AnswerDialogs(DialogResult.OK, Sub() save.PerformClick())
         f.Close()
         f.Dispose()
         Dim placed As DataRow = Query("SELECT W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01='" & pic.Name & "'").Rows(0)
         Assert.Equal({pic.Top, pic.Left, pic.Width, pic.Height}, placed.ItemArray.Select(Function(v) CInt(v)).ToArray())
-        Assert.Equal(kept, String.Join(";", Query(others).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray))))
+        Assert.Equal(kept, others())
     End Sub
 
 End Class

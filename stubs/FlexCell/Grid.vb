@@ -213,7 +213,9 @@ Namespace FlexCell
 
         ' CellChanging is raised whenever a cell's text changes, by the user or by code; the handler reads the new text.
         Friend Sub TextChangedAt(cl As Cell)
-            If CellChangingEvent IsNot Nothing AndAlso cl.Row >= 0 Then RaiseEvent CellChanging(Me, New CellChangingEventArgs With {.Row = cl.Row, .Col = cl.Col})
+            If CellChangingEvent Is Nothing Then Return
+            Dim r As Integer = cl.Row
+            If r >= 0 Then RaiseEvent CellChanging(Me, New CellChangingEventArgs With {.Row = r, .Col = cl.Col})
         End Sub
 #End Region
 
