@@ -136,10 +136,15 @@ Public Class ScoreTests
             Exec("INSERT INTO tzFormz1 (AID,A01,A02,A03,F01,F02,W01,W02,W03,W04) VALUES (?,?,?,?,?,?,?,?,?,?)",
                  "评委打分卡片录入", "eva" & i, "01-标签", "J" & i, "宋体", 12, 100, 80 * i, 60, 30)
         Next
+        ' F04..F07 are bold, italic, underline, strikeout: card 1 bold and underlined, card 2 italic and struck out.
+        Exec("UPDATE tzFormz1 SET F04=1,F06=1 WHERE A01='eva1'")
+        Exec("UPDATE tzFormz1 SET F05=1,F07=1 WHERE A01='eva2'")
         frmFpwpfk.mProject = "演讲" : frmFpwpfk.mTiLabel = "第1题" : frmFpwpfk.mTiXS = "X1"
         frmFpwpfk.mViewType = 0 : frmFpwpfk.mPdelMax = 1 : frmFpwpfk.mPdelMin = 1 : frmFpwpfk.mPhzType = "1"
         Dim f As New frmFpwpfk
         AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        Assert.Equal(FontStyle.Bold Or FontStyle.Underline, CType(Ctl(f, "eva1"), Control).Font.Style)
+        Assert.Equal(FontStyle.Italic Or FontStyle.Strikeout, CType(Ctl(f, "eva2"), Control).Font.Style)
         For i As Integer = 1 To 5
             Ctl(f, "eva" & i).Text = marks(i - 1)
         Next

@@ -435,11 +435,12 @@ Public Class frmFpwpfk
                     Dim intItalic As Integer 'I字体-类型
                     Dim intDelete As Integer 'D字体-类型
                     strFonttype = dr("F01") & ""
-                    intSize = dr("F02")
-                    intBold = dr("F04")
-                    intUnder = dr("F05")
-                    intItalic = dr("F06")
-                    intDelete = dr("F07")
+                    intSize = Val(dr("F02") & "")
+                    intBold = Val(dr("F04") & "")
+                    intUnder = Val(dr("F05") & "")
+                    intItalic = Val(dr("F06") & "")
+                    intDelete = Val(dr("F07") & "")
+                    ' F05 (intUnder) is the italic flag and F06 (intItalic) the underline flag.
                     If intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
                         cc.Font = New Font(strFonttype, intSize)
                     ElseIf intBold = 1 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
@@ -455,13 +456,15 @@ Public Class frmFpwpfk
                     ElseIf intBold = 0 And intUnder = 1 And intItalic = 1 And intDelete = 0 Then '-011
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
                     ElseIf intBold = 0 And intUnder = 1 And intItalic = 0 And intDelete = 1 Then '-101
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
+                        cc.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
                     ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 0 Then '-010
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline)
                     ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 1 Then '-110
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
                     ElseIf intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 1 Then '-100
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
+                    Else
+                        cc.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intUnder = 1, FontStyle.Italic, 0) Or IIf(intItalic = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
                     '文字颜色
                     Dim strColor1 As String
