@@ -85,6 +85,24 @@ Public Class OpenFormTests
         End Try
     End Sub
 
+    ' F04..F07 are bold, italic, underline, strikeout; an entrance card's labels show their text in that style.
+    <Fact>
+    Public Sub EntranceCard_LabelsTakeTheirTextAndFontFlags()
+        UseFreshData()
+        AddScreen("测试出场牌", "测试类型", "18-出场牌", 1, "1-图片")
+        Exec("INSERT INTO tzFormz1 (AID,A01,A02,A03,F01,F02,F04,F05,F06,F07,W03,W04) VALUES ('测试出场牌','斜删','01-标签','选手介绍','宋体',20,0,1,0,1,200,40)")
+        Exec("INSERT INTO tzFormz1 (AID,A01,A02,A03,F01,F02,F04,F05,F06,F07,W03,W04) VALUES ('测试出场牌','粗下','01-标签','评委介绍','宋体',20,1,0,1,0,200,40)")
+        Try
+            Dim f As Form = OpenOne("测试出场牌")
+            Dim label As Func(Of String, Control) = Function(n) CType(Ctl(f, n), Control)
+            Assert.Equal(FontStyle.Italic Or FontStyle.Strikeout, label("斜删").Font.Style)
+            Assert.Equal(FontStyle.Bold Or FontStyle.Underline, label("粗下").Font.Style)
+            Assert.Equal("选手介绍", label("斜删").Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub JudgesCard_TakesTheLiveSelectionOfTzMsystem()
         UseFreshData()
