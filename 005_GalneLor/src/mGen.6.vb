@@ -44,8 +44,8 @@ Partial Module mGen
 			Dim iFontSize As Integer
 			Dim strForeColor, strBackColor, strCtrlName, strText, strTag As String
 
-			' The style, colour and tag variables are declared outside the loop. A statement that
-			' fails for one row leaves the value from the previous row in place.
+			' The style, colour and tag variables are declared outside the loop. Each row sets
+			' them again, an empty size or style flag as 0.
 			For Each dr In tmpDs.Tables(0).Rows
 
 				strOnType = CStr(dr.Item("A02") & "")
@@ -199,13 +199,13 @@ Partial Module mGen
 						End If
 
 						strFontName = CStr(dr.Item("F01") & "")
-						iFontSize = CInt(dr.Item("F02"))
-						iStyle1 = CInt(dr.Item("F04")) '粗体
-						iStyle2 = CInt(dr.Item("F05")) '斜体
-						iStyle3 = CInt(dr.Item("F06")) '下划线
-						iStyle4 = CInt(dr.Item("F07")) '删除线
-						' Only these ten flag combinations set a font. Bold with underline
-						' (1,0,1,0), for example, keeps the inherited font.
+						iFontSize = Val(dr.Item("F02") & "")
+						iStyle1 = Val(dr.Item("F04") & "") '粗体
+						iStyle2 = Val(dr.Item("F05") & "") '斜体
+						iStyle3 = Val(dr.Item("F06") & "") '下划线
+						iStyle4 = Val(dr.Item("F07") & "") '删除线
+						' These eleven flag combinations set a font, and the final Else builds any
+						' other mix, such as bold with underline (1,0,1,0), from the four flags.
 						If iStyle1 = 0 And iStyle2 = 0 And iStyle3 = 0 And iStyle4 = 0 Then
 							.Font = New System.Drawing.Font(strFontName, iFontSize)
 						ElseIf iStyle1 = 1 And iStyle2 = 0 And iStyle3 = 0 And iStyle4 = 0 Then
@@ -228,6 +228,8 @@ Partial Module mGen
 							.Font = New System.Drawing.Font(strFontName, iFontSize, System.Drawing.FontStyle.Underline Or System.Drawing.FontStyle.Strikeout)
 						ElseIf iStyle1 = 0 And iStyle2 = 0 And iStyle3 = 0 And iStyle4 = 1 Then
 							.Font = New System.Drawing.Font(strFontName, iFontSize, System.Drawing.FontStyle.Strikeout)
+						Else
+							.Font = New System.Drawing.Font(strFontName, iFontSize, CType(IIf(iStyle1 = 1, System.Drawing.FontStyle.Bold, 0) Or IIf(iStyle2 = 1, System.Drawing.FontStyle.Italic, 0) Or IIf(iStyle3 = 1, System.Drawing.FontStyle.Underline, 0) Or IIf(iStyle4 = 1, System.Drawing.FontStyle.Strikeout, 0), System.Drawing.FontStyle))
 						End If
 
 						strForeColor = CStr(dr.Item("F03") & "")

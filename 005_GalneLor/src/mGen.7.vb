@@ -208,14 +208,14 @@ Partial Module mGen
                         End Select
                     End If
                     mF01 = Trim(F.Item("F01") & "")
-                    mF02 = F.Item("F02")
-                    mF04 = F.Item("F04")
-                    mF05 = F.Item("F05")
-                    mF07 = F.Item("F07")
-                    mF06 = F.Item("F06")
-                    ' Only the eleven flag combinations listed set a font. Any other mix, such as
-                    ' bold with underline but no italic (1,0,1,0), leaves the control's inherited
-                    ' font.
+                    mF02 = Val(F.Item("F02") & "")
+                    mF04 = Val(F.Item("F04") & "")
+                    mF05 = Val(F.Item("F05") & "")
+                    mF07 = Val(F.Item("F07") & "")
+                    mF06 = Val(F.Item("F06") & "")
+                    ' The eleven flag combinations listed set a font, and the final Else builds
+                    ' any other mix, such as bold with underline but no italic (1,0,1,0), from
+                    ' the four flags.
                     If mF04 = 0 And mF05 = 0 And mF06 = 0 And mF07 = 0 Then
                         mCtl.Font = New Font(mF01, mF02)
                     ElseIf mF04 = 1 And mF05 = 0 And mF06 = 0 And mF07 = 0 Then
@@ -238,6 +238,8 @@ Partial Module mGen
                         mCtl.Font = New Font(mF01, mF02, FontStyle.Underline Or FontStyle.Strikeout)
                     ElseIf mF04 = 0 And mF05 = 0 And mF06 = 0 And mF07 = 1 Then
                         mCtl.Font = New Font(mF01, mF02, FontStyle.Strikeout)
+                    Else
+                        mCtl.Font = New Font(mF01, mF02, CType(IIf(mF04 = 1, FontStyle.Bold, 0) Or IIf(mF05 = 1, FontStyle.Italic, 0) Or IIf(mF06 = 1, FontStyle.Underline, 0) Or IIf(mF07 = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
 
                     aTText = Hex2(Trim(F.Item("F03") & ""))
