@@ -418,6 +418,7 @@ Public Class frmFpwpfk
                                 tText = dr("P01") & ""
                                 If Len(tText) > 0 Then
                                     .Image = Image.FromFile(mGen.gFilePath(tText))
+                                    AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
                                 End If
                                 .DrawBorderShadow = dr("P05")
                             End With

@@ -208,6 +208,7 @@ Public Class frmFpxin
                                 ' A missing image raises an error, and On Error Resume Next goes
                                 ' on with the next statement.
                                 If Len(LT) > 0 Then .Image = Image.FromFile(gFilePath(LT))
+                                AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
                                 .DrawBorderShadow = (r1("P05"))
                             End With
                     End Select

@@ -62,6 +62,7 @@ Partial Module mGen
 							With lbl
 								strPic = CStr(dr.Item("P01") & "")
 								If Len(strPic) > 0 Then .Image = System.Drawing.Image.FromFile(gFilePath(strPic))
+								AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
 								If Left(strOnType, 2) = "03" Then .Cursor = System.Windows.Forms.Cursors.Hand
 
 								strAlign = CStr(dr.Item("F08") & "")
@@ -148,6 +149,7 @@ Partial Module mGen
 							With pic
 								strPic = CStr(dr.Item("P01") & "")
 								If Len(strPic) > 0 Then .Image = System.Drawing.Image.FromFile(gFilePath(strPic))
+								AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
 								.DrawBorderShadow = dr.Item("P05")
 							End With
 

@@ -65,6 +65,7 @@ Partial Module mGen
                                 mP01Name = Trim(F.Item("P01") & "")
                                 If Len(mP01Name) > 0 Then
                                     .Image = Image.FromFile(gFilePath(mP01Name))
+                                    AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
                                 End If
                                 ' "03" only gets the hand cursor. Only "11" rows get a click
                                 ' handler.
@@ -150,6 +151,7 @@ Partial Module mGen
                                 mP01Name = Trim(F.Item("P01") & "")
                                 If Len(mP01Name) > 0 Then
                                     .Image = Image.FromFile(gFilePath(mP01Name))
+                                    AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
 
                                 End If
                                 .DrawBorderShadow = F.Item("P05")
