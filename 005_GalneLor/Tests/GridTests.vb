@@ -1,6 +1,7 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
-' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML; and printed by gGridPrint, after a
+' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML (a save gSaveGrid cannot write, or
+' a cancelled HTML export, reports no success); and printed by gGridPrint, after a
 ' gGridPV preview, on the PDF printer (CUPS with cups-pdf, as the README and .ci/run set it up).
 
 Public Class GridTests
@@ -20,27 +21,6 @@ Public Class GridTests
 
     Private Shared Sub Answer(ByVal answer As DialogResult, ByVal frm As Form, ByVal button As String)
         AnswerDialogs(answer, Sub() CType(Ctl(frm, button), Button).PerformClick())
-    End Sub
-
-    ' Runs export; the save dialog it opens gets fileName typed in its name box and takes it with its 保存 button,
-    ' then the message box closes.
-    Private Shared Sub SaveAs(ByVal fileName As String, ByVal export As Action)
-        Dim answering As New Timer With {.Interval = 50}
-        AddHandler answering.Tick, Sub()
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If Not d.Modal Then Continue For
-                                           For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-                                               box.Text = fileName
-                                           Next
-                                           If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-        answering.Start()
-        Try
-            export()
-        Finally
-            answering.Stop()
-        End Try
     End Sub
 
     Private Shared Function Shown(ByVal g As FlexCell.Grid) As List(Of String)
@@ -113,7 +93,12 @@ Public Class GridTests
         Dim f As New frmMcj
         f.Show()
         Dim xls As String = Path.Combine(gstrAppPath, "data", "Grid1.xls")
-        SaveAs(xls, Sub() gOutGridToExcel(Ctl(f, "Grid1")))
+        Assert.Equal({"成功导出成EXCEL文件。"}, AnswerFile(xls, Sub() gOutGridToExcel(Ctl(f, "Grid1"))))
+        ' gSaveGrid: a name the grid cannot be saved under (a folder's) is reported as failed, and no file name is returned.
+        Directory.CreateDirectory(Path.Combine(gstrAppPath, "data", "list.flx"))
+        Dim saved As String = "?"
+        Assert.Equal({"数据保存失败。"}, AnswerFile(Path.Combine(gstrAppPath, "data", "list"), Sub() saved = gSaveGrid(Ctl(f, "Grid1"))))
+        Assert.Null(saved)
         f.Close()
         Assert.True(File.Exists(xls))
         Dim back As DataTable = GetDataFromDB("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & xls & ";Extended Properties=Excel 8.0;", "select * from [Sheet1$]").Tables(0)
@@ -129,7 +114,9 @@ Public Class GridTests
         Dim f As New frmMcj
         f.Show()
         Dim htm As String = Path.Combine(gstrAppPath, "data", "list.htm")
-        SaveAs(htm, Sub() gOutGridToHMTL(Ctl(f, "Grid1")))
+        Assert.Equal({"成功导出成HTML文件。"}, AnswerFile(htm, Sub() gOutGridToHMTL(Ctl(f, "Grid1"))))
+        ' Cancelling the save dialog exports nothing and says nothing.
+        Assert.Empty(AnswerFile(Nothing, Sub() gOutGridToHMTL(Ctl(f, "Grid1"))))
         f.Close()
         Assert.Contains("<tr><td>C1</td><td>A&amp;B &lt;C&gt;</td><td>&quot;一厂&quot;</td>", File.ReadAllText(htm))
     End Sub

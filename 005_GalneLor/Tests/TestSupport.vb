@@ -45,6 +45,37 @@ Public Module TestSupport
         End Try
     End Sub
 
+    ' Runs action on this thread; a file dialog that opens meanwhile gets fileName typed in its name box and is taken
+    ' with its accept button, or is cancelled when fileName is Nothing; a message box is closed. Returns the messages.
+    Public Function AnswerFile(ByVal fileName As String, ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim answering As New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If Not d.Modal Then Continue For
+                                           Dim text As FieldInfo = d.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                           If text IsNot Nothing Then
+                                               shown.Add(CStr(text.GetValue(d))) : d.DialogResult = DialogResult.OK
+                                           ElseIf fileName Is Nothing Then
+                                               d.DialogResult = DialogResult.Cancel
+                                           Else
+                                               For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
+                                                   box.Text = fileName
+                                               Next
+                                               If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+                                           End If
+                                       Next
+                                   End Sub
+        answering.Start()
+        Try
+            action()
+        Finally
+            answering.Stop()
+            answering.Dispose()
+        End Try
+        Return shown
+    End Function
+
     ' A control of frm found by name among all its controls.
     Public Function Ctl(ByVal frm As Form, ByVal name As String) As Object
         Return frm.Controls.Find(name, True)(0)

@@ -27,7 +27,7 @@ Partial Module mGen
                 If Len(SaveFilex.FileName) > 0 Then
                     Call MsgBar(mMSG.MSG20, True)
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-                    FileOpen(1, SaveFilex.FileName, OpenMode.Output)
+                    FileOpen(i, SaveFilex.FileName, OpenMode.Output)
 
                     'Array for multicolumn lenght
                     ppp = New System.Data.DataSet
@@ -104,15 +104,15 @@ Partial Module mGen
             Call MsgBar()
         Catch
             FileClose(i)
-            Call MsgBar()
+            Call ShowMsgEIN("数据导出失败。")
         End Try
     End Sub
     '功能：从FlexCell Grid中导出数据，提供选择器
     '参 数 列 表：Grid名
     '返 回 值：导出文件名(路径)
     Public Function gSaveGrid(ByRef Fgrid As FlexCell.Grid) As String
-        ' Errors are not raised to the caller; the remaining statements still run.
-        On Error Resume Next
+        ' Errors are not raised to the caller; a failed save shows a message and returns nothing.
+        On Error GoTo SaveErr
         Dim strFname As String
         Dim SaveXLSFile As New SaveFileDialog
         SaveXLSFile.Filter = "Cell Files (*.flx)|*.flx|Excel Files (*.xls)|*.xls|Xml Files (*.xml)|*.xml|Html Files (*.htm)|*.htm"
@@ -130,7 +130,7 @@ Partial Module mGen
                 ElseIf SaveXLSFile.FilterIndex = 2 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".xls" Then strFname = strFname & ".xls"
-                    Fgrid.ExportToExcel((strFname), True, False)
+                    If Not Fgrid.ExportToExcel((strFname), True, False) Then GoTo SaveErr
                 ElseIf SaveXLSFile.FilterIndex = 3 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".xml" Then strFname = strFname & ".xml"
@@ -148,6 +148,10 @@ Partial Module mGen
         End If
 
         SaveXLSFile.Dispose()
+        Exit Function
+SaveErr:
+        SaveXLSFile.Dispose()
+        Call ShowMsgEIN("数据保存失败。")
     End Function
     '功能：从FlexCell  Grid中导出数据至HTML文件
     '参 数 列 表：Grid名
@@ -189,12 +193,14 @@ Partial Module mGen
                         FileClose(iFileA)
                         FileClose(iFileB)
                         Kill(strOutFile & ".tmp")
+                        Call ShowMsgIN("成功导出成HTML文件。")
+                    Else
+                        Call ShowMsgEIN("数据导出成HTML文件失败。")
                     End If
 
                 End If
             End If
             SaveHTMlFile.Dispose()
-            Call ShowMsgIN("成功导出成HTML文件。")
         Catch ex
             Call ShowMsgEIN("数据导出成HTML文件失败。")
         End Try
@@ -233,7 +239,7 @@ Partial Module mGen
                 If Len(SaveFilex.FileName) > 0 Then
                     Cursor.Current = Cursors.WaitCursor
 
-                    FileOpen(1, SaveFilex.FileName, OpenMode.Output)
+                    FileOpen(i, SaveFilex.FileName, OpenMode.Output)
 
                     'Array for multicolumn lenght
                     l = CInt(intCols)
@@ -259,6 +265,7 @@ Partial Module mGen
             End If
         Catch
             FileClose(i)
+            Call ShowMsgEIN("数据导出失败。")
         End Try
     End Sub
     Public Sub gOuDataFromExcel(ByVal strEfile As String, ByVal intCols As Integer, ByVal UpdateDataTable As DataTable, ByVal TableName As String)
@@ -300,10 +307,9 @@ Partial Module mGen
                 SqlValue = Mid(SqlValue, 1, Len(SqlValue) - 1)
 
                 sqlStr = "INSERT INTO " & TableName & " (" & SqlField & ") VALUES (" & SqlValue & ")"
-                UpdateData(gstrConnSQL, sqlStr)
                 ' iRow starts at 1, so three imported rows leave it at 4 and the message shows 3.
-                ' It counts rows for which an INSERT was issued.
-                iRow = iRow + 1
+                ' It counts rows whose INSERT succeeded.
+                If UpdateData(gstrConnSQL, sqlStr) Then iRow = iRow + 1
             End If
         Next
         Call ShowMsgIN("成功导出 " & CStr(iRow - 1) & " 行数据至目标表中。")
