@@ -128,34 +128,45 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ExcelImportBringsRowsIntoTheDrawList()
         UseFreshData()
-        Dim xls As String = Path.Combine(gstrAppPath, "list.xls")
-        Dim book As New HSSFWorkbook()
-        Dim sheet = book.CreateSheet("Sheet1")
-        Dim rows()() As Object = {New Object() {"证件号", "姓名", "单位名称", "电话号码"},
-                                  New Object() {"A001", "张三", "一中", 13800000001.0}, New Object() {"", "无号", "二中", 1.0},
-                                  New Object() {"A002", "李四", "二中", 13800000002.0}}
-        For r As Integer = 0 To rows.Length - 1
-            Dim row = sheet.CreateRow(r)
-            For c As Integer = 0 To 3
-                If TypeOf rows(r)(c) Is Double Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(CStr(rows(r)(c)))
-            Next
-        Next
-        Using f As New FileStream(xls, FileMode.Create)
-            book.Write(f)
-        End Using
+        Dim write = Function(name As String, rows()() As Object) As String
+                        Dim book As New HSSFWorkbook()
+                        Dim sheet = book.CreateSheet("Sheet1")
+                        For r As Integer = 0 To rows.Length - 1
+                            Dim row = sheet.CreateRow(r)
+                            For c As Integer = 0 To rows(r).Length - 1
+                                If TypeOf rows(r)(c) Is Double Then row.CreateCell(c).SetCellValue(CDbl(rows(r)(c))) Else row.CreateCell(c).SetCellValue(CStr(rows(r)(c)))
+                            Next
+                        Next
+                        Using f As New FileStream(Path.Combine(gstrAppPath, name), FileMode.Create)
+                            book.Write(f)
+                        End Using
+                        Return Path.Combine(gstrAppPath, name)
+                    End Function
+        Dim other As String = write("other.xls", {New Object() {"证件号", "姓名", "家庭地址", "备注"}, New Object() {"B001", "王五", "东街", "无"}})
+        Dim xls As String = write("list.xls", {New Object() {"证件号", "姓名", "单位名称", "电话号码"},
+                                               New Object() {"A001", "张三", "一中", 13800000001.0}, New Object() {"", "无号", "二中", 1.0},
+                                               New Object() {"A002", "李四", "二中", 13800000002.0}})
 
         frmMindata.mTableName = "tzMaward"
         Dim frm As New frmMindata()
         frm.Show()
-        Member(frm, "TF1").Text = xls
-        CType(Member(frm, "lstSelect"), ListBox).Items.AddRange(New Object() {"证件号", "姓名", "单位名称", "电话号码"})
-        AnswerDialogs(DialogResult.OK, Sub() CType(Member(frm, "cmdOK"), Button).PerformClick())
+        Dim pick = Sub(file As String) AnswerFile(file, Sub() CType(Member(frm, "TF1"), Control).Controls.OfType(Of Button)().Single().PerformClick())
+        Dim importAll = Function() AnswerFile(Nothing, Sub() CType(Member(frm, "cmdOK"), Button).PerformClick())
+        ' 备注 has no field in the draw list, so no row goes in, and the message says so.
+        pick(other)
+        CType(Member(frm, "bt1"), Button).PerformClick()
+        Assert.Equal({"成功导出 0 行数据至目标表中。"}, importAll())
+        ' Another file drops the fields picked from the first; adding all twice picks each field once.
+        pick(xls)
+        CType(Member(frm, "bt1"), Button).PerformClick()
+        CType(Member(frm, "bt1"), Button).PerformClick()
+        Assert.Equal({"成功导出 2 行数据至目标表中。"}, importAll())
         frm.Dispose()
 
-        Dim t As DataTable = GetDataFromDB(gstrConnSQL, "SELECT FID,F01,F02,F04 FROM tzMaward ORDER BY ID").Tables(0)
+        Dim t As DataTable = GetDataFromDB(gstrConnSQL, "SELECT FID,F01,F02,F04,F03 FROM tzMaward ORDER BY ID").Tables(0)
         Assert.Equal(2, t.Rows.Count)
-        Assert.Equal(New Object() {"A001", "张三", "一中", "13800000001"}, t.Rows(0).ItemArray)
-        Assert.Equal(New Object() {"A002", "李四", "二中", "13800000002"}, t.Rows(1).ItemArray)
+        Assert.Equal(New Object() {"A001", "张三", "一中", "13800000001", ""}, t.Rows(0).ItemArray)
+        Assert.Equal(New Object() {"A002", "李四", "二中", "13800000002", ""}, t.Rows(1).ItemArray)
     End Sub
 
 End Class

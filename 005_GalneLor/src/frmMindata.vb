@@ -74,6 +74,7 @@ Public Class frmMindata
                     Dim intC As Integer = dsA.Tables(0).Columns.Count
                     Dim intI As Integer
                     lst1.Items.Clear()
+                    lstSelect.Items.Clear()
                     For intI = 0 To intC - 1
                         lst1.Items.Add(dsA.Tables(0).Columns(intI).Caption)
                     Next
@@ -89,12 +90,12 @@ Public Class frmMindata
             Case 1 '所有
                 Dim intI As Integer
                 For intI = 0 To lst1.Items.Count - 1
-                    lstSelect.Items.Add(Me.lst1.Items.Item(intI))
+                    If Not lstSelect.Items.Contains(Me.lst1.Items.Item(intI)) Then lstSelect.Items.Add(Me.lst1.Items.Item(intI))
                 Next
             Case 2
                 Dim intI As Integer
                 For intI = 0 To lst1.SelectedItems.Count - 1
-                    lstSelect.Items.Add(Me.lst1.SelectedItems.Item(intI))
+                    If Not lstSelect.Items.Contains(Me.lst1.SelectedItems.Item(intI)) Then lstSelect.Items.Add(Me.lst1.SelectedItems.Item(intI))
                 Next
             Case 3 '单项
                 Dim intI As Integer
@@ -157,8 +158,8 @@ Public Class frmMindata
         Dim strC As String = ""
         Dim strV As String = ""
         Dim strF As String
-        ' intK starts at 1, so intK - 1 is the number of inserts issued; 10 rows with 3 blank
-        ' first cells report 7.
+        ' intK starts at 1, so intK - 1 is the number of inserts that succeeded; 10 rows with 3
+        ' blank first cells report 7.
         intK = 1
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' Maximum is one above the row count, so with 10 rows the bar stops at 10 of 11 before
@@ -189,8 +190,7 @@ Public Class frmMindata
                 strV = Mid(strV, 1, Len(strV) - 1)
                 strSQL = "INSERT INTO " & TableName & " (" & strC & ") VALUES (" & strV & ")"
                 '导入数据
-                UpdateData(gstrConnSQL, strSQL)
-                intK = intK + 1
+                If UpdateData(gstrConnSQL, strSQL) Then intK = intK + 1
                 If PB.Value < (intC + 1) Then
                     PB.Value = PB.Value + 1
                 End If
