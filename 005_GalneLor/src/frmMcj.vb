@@ -109,8 +109,11 @@ Public Class frmMcj
             ' Each selected row is deleted by its ID before the selection is removed from the
             ' grid.
             For j = lngR To lngR1
-                strSQL = "DELETE FROM " & mTableName & " WHERE ID=" & CInt(Grid1.Cell(j, 1).Text)
-                UpdateData(gstrConnSQL, strSQL)
+                strSQL = "DELETE FROM " & mTableName & " WHERE ID=" & Val(Grid1.Cell(j, 1).Text)
+                If Not UpdateData(gstrConnSQL, strSQL) Then
+                    ShowMsgEIN("数据删除失败。")
+                    Exit Sub
+                End If
             Next
             Grid1.Selection.DeleteByRow()
         End If
@@ -166,7 +169,7 @@ Public Class frmMcj
         objrec = New DataSet
         objrec = GetDataFromDB(gstrConnSQL, strSQL)
         For Each objRs In objrec.Tables(0).Rows
-            strGroupName = CStr(objRs(0))
+            strGroupName = objRs(0) & ""
             xTNode = New TreeNode(strGroupName)
             xTNode.Tag = "Root1"                '将标志写入TAG属性。
             mRoot.Nodes.Add(xTNode)

@@ -163,7 +163,7 @@ Partial Class frmMgrid
         '
         Me.mnuP1.Index = 2
         Me.mnuP1.MergeOrder = 2
-        Me.mnuP1.Shortcut = System.Windows.Forms.Shortcut.CtrlP
+        Me.mnuP1.Shortcut = System.Windows.Forms.Shortcut.CtrlU
         Me.mnuP1.Text = "页面设置"
         '
         'mnuP2
