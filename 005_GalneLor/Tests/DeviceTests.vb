@@ -66,11 +66,21 @@ Public Class DeviceTests
         Dim shown As List(Of String) = TestSMS(f, "13800138000")
         Dim modem As AxVelviVia.AxObrezoSMSControl = CType(Ctl(f, "ObrezoSMSControl1"), AxVelviVia.AxObrezoSMSControl)
         Assert.False(modem.IsOpen)
+        ' With a port, a modem that fails while it sends (its outbox cannot be written) is no success.
+        Ctl(f, "T03").Text = "1"
+        Directory.CreateDirectory(Outbox)
+        Dim failed As List(Of String)
+        Try
+            failed = TestSMS(f, "13800138000")
+        Finally
+            Directory.Delete(Outbox)
+        End Try
         f.Close()
         f.Dispose()
         Assert.False(File.Exists(Outbox))
         Assert.Single(shown)
         Assert.StartsWith("提示|设备打开失败", shown(0))
+        Assert.EndsWith("|发送失败", failed.Last())
     End Sub
 
     <Fact>

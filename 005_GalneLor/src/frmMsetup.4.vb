@@ -7,8 +7,8 @@ Partial Public Class frmMsetup
     Inherits System.Windows.Forms.Form
 
     Private Sub btTestSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTestSMS.Click
-        ' Any runtime error resumes at the next statement, so a failed assignment or send raises
-        ' no exception here.
+        ' A failed assignment resumes at the next statement; a failure while opening the port or
+        ' sending ends at SendFailed.
         On Error Resume Next
 
         Dim str As String
@@ -17,6 +17,7 @@ Partial Public Class frmMsetup
         ObrezoSMSControl1.Settings = Trim(T04.Text)
         ObrezoSMSControl1.AutoDelMsg = False
         ObrezoSMSControl1.IsFlash = False
+        On Error GoTo SendFailed
 
         ' An open port is reused; otherwise OpenCom is tried. Both OpenCom and SendMsg return 0 on
         ' success.
@@ -50,6 +51,9 @@ Partial Public Class frmMsetup
             End If
 
         End If
+        Exit Sub
+SendFailed:
+        MsgBox("发送失败")
 
     End Sub
 
