@@ -137,6 +137,15 @@ Public Class JobTests
         AnswerDialogs(DialogResult.Yes, Sub() f.Close())
     End Sub
 
+    ' A file the database does not take (no SQL Server answers here) gets no id.
+    <Fact>
+    Public Sub AFileThatIsNotStoredGetsNoId()
+        UseFreshData()
+        Dim name As String = Path.Combine(gstrAppPath, "说明.txt")
+        File.WriteAllText(name, "说明")
+        Assert.Equal("", gWriteFile(name, "tzSubject", "F06"))
+    End Sub
+
     <Fact>
     Public Sub WizardClearsSetsThemeSavesContestantsAndFinishes()
         SeedActivity()

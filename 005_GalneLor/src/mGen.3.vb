@@ -205,10 +205,10 @@ Partial Module mGen
             If Len(txtB.Text) > 0 Then
                 fileName = txtB.Text
                 If File.Exists(fileName) Then
-                    Dim fs As New FileStream(fileName, FileMode.Open)
+                    Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                     Dim fileExt As String = System.IO.Path.GetExtension(fileName)
                     Dim len0 As Long = fs.Length
-                    Dim bytes2(0 To len0) As Byte
+                    Dim bytes2(0 To len0 - 1) As Byte
                     fs.Read(bytes2, 0, len0)
                     fs.Close()
                     ' New files pass 1 here. gWriteFileInTextBox passes 0 when a row with the id
@@ -231,19 +231,20 @@ Partial Module mGen
 
     ''' <summary>
     ''' Always stores into tzPfiles, with mTableName as tName. Returns the new id, or "" when the
-    ''' file is missing. An empty fileName still returns a fresh id without storing anything.
+    ''' file is missing or cannot be stored. An empty fileName still returns a fresh id without
+    ''' storing anything.
     ''' </summary>
     Public Function gWriteFile(ByVal fileName As String, ByVal mTableName As String, ByVal strF As String) As String
-        On Error Resume Next
+        On Error GoTo WriteFailed
         Dim strFID As String = gGetFileID()
         If Len(fileName) > 0 Then
             If File.Exists(fileName) Then
-                Dim fs As New FileStream(fileName, FileMode.Open)
+                Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                 Dim fileExt As String = System.IO.Path.GetExtension(fileName)
                 Dim len0 As Integer = fs.Length
-                Dim bytes2(0 To len0) As Byte
+                Dim bytes2(0 To len0 - 1) As Byte
                 fs.Read(bytes2, 0, len0)
-                UpdateFile(bytes2, "tzPfiles", mTableName, strF, strFID, fileExt, 1)
+                If Not UpdateFile(bytes2, "tzPfiles", mTableName, strF, strFID, fileExt, 1) Then strFID = ""
                 fs.Close()
             Else
                 ShowMsgEIN("指定路径找不到文件。")
@@ -252,6 +253,9 @@ Partial Module mGen
             End If
         End If
         gWriteFile = strFID
+        Exit Function
+WriteFailed:
+        gWriteFile = ""
     End Function
 
     ''' <summary>
@@ -266,15 +270,14 @@ Partial Module mGen
         If objD.ShowDialog() = DialogResult.OK Then
             Dim fileName As String = objD.FileName
             If File.Exists(fileName) Then
-                Dim fs As New FileStream(fileName, FileMode.Open)
+                Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                 Dim fileExt As String = System.IO.Path.GetExtension(fileName)
                 Dim len0 As Long = fs.Length
-                Dim bytes2(0 To len0) As Byte
+                Dim bytes2(0 To len0 - 1) As Byte
                 fs.Read(bytes2, 0, len0)
                 If Len(txtBox.Text) = 0 Then
                     strFID = gGetFileID()
-                    UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1)
-                    txtBox.Text = strFID
+                    If UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
                 Else
                     sqlstr = "select ID from tzPfiles WHERE tName='" & Replace(tableName, "'", "''") & "' and tFileID='" & Replace(txtBox.Text, "'", "''") & "'"
                     ' The row count for this table and id decides between storing under a new id
@@ -282,8 +285,7 @@ Partial Module mGen
                     lngRecCount = ReadDataCount(gstrConnSQL, sqlstr)
                     If lngRecCount = 0 Then
                         strFID = gGetFileID()
-                        UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1)
-                        txtBox.Text = strFID
+                        If UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
                     Else
                         UpdateFile(bytes2, "tzPfiles", tableName, strF, txtBox.Text, fileExt, 0)
                     End If
