@@ -269,18 +269,18 @@ Partial Public Class frmMsetup
          If Len(FullName) > 0 Then
             Dim lLen As Long
 
-            Dim fs As New FileStream(FullName, FileMode.Open)
+            Dim fs As New FileStream(FullName, FileMode.Open, FileAccess.Read)
             Dim lFileExtName As String = Path.GetExtension(FullName)
 
             lLen = fs.Length
 
-            Dim by(CInt(lLen)) As Byte
+            Dim by(CInt(lLen) - 1) As Byte
             fs.Read(by, 0, CInt(lLen))
             ' An empty box gets a new ID and flag 1. An existing ID is reused with flag 0. The
             ' file is stored under column D08.
             If Len(T43.Text) = 0 Then
                T43.Text = gGetFileID()
-               UpdateFile(by, "tzPfiles", mTableName, "D08", T43.Text, lFileExtName, 1)
+               If Not UpdateFile(by, "tzPfiles", mTableName, "D08", T43.Text, lFileExtName, 1) Then T43.Text = ""
             Else
                UpdateFile(by, "tzPfiles", mTableName, "D08", T43.Text, lFileExtName, 0)
             End If
@@ -300,17 +300,17 @@ Partial Public Class frmMsetup
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
-                Dim fs As New FileStream(FullName, FileMode.Open)
+                Dim fs As New FileStream(FullName, FileMode.Open, FileAccess.Read)
                 Dim lFileExtName As String = Path.GetExtension(FullName)
 
                 lLen = fs.Length
 
-                Dim by(CInt(lLen)) As Byte
+                Dim by(CInt(lLen) - 1) As Byte
                 fs.Read(by, 0, CInt(lLen))
                 ' Same as T43, but stored under column D09.
                 If Len(T44.Text) = 0 Then
                     T44.Text = gGetFileID()
-                    UpdateFile(by, "tzPfiles", mTableName, "D09", T44.Text, lFileExtName, 1)
+                    If Not UpdateFile(by, "tzPfiles", mTableName, "D09", T44.Text, lFileExtName, 1) Then T44.Text = ""
                 Else
                     UpdateFile(by, "tzPfiles", mTableName, "D09", T44.Text, lFileExtName, 0)
                 End If
@@ -330,17 +330,17 @@ Partial Public Class frmMsetup
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
-                Dim fs As New FileStream(FullName, FileMode.Open)
+                Dim fs As New FileStream(FullName, FileMode.Open, FileAccess.Read)
                 Dim lFileExtName As String = Path.GetExtension(FullName)
 
                 lLen = fs.Length
 
-                Dim by(CInt(lLen)) As Byte
+                Dim by(CInt(lLen) - 1) As Byte
                 fs.Read(by, 0, CInt(lLen))
                 ' Same as T43, but stored under column D091.
                 If Len(T45.Text) = 0 Then
                     T45.Text = gGetFileID()
-                    UpdateFile(by, "tzPfiles", mTableName, "D091", T45.Text, lFileExtName, 1)
+                    If Not UpdateFile(by, "tzPfiles", mTableName, "D091", T45.Text, lFileExtName, 1) Then T45.Text = ""
                 Else
                     UpdateFile(by, "tzPfiles", mTableName, "D091", T45.Text, lFileExtName, 0)
                 End If

@@ -308,16 +308,16 @@ Public Class frmMsubject
                 ' every format change.
                 If OP1.Checked = True Then  '放在数据库中
                     Dim fsize As Long
-                    Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                    Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     Dim ext As String = System.IO.Path.GetExtension(fileName)
                     fsize = fs.Length
-                    Dim btFileContent(fsize) As Byte
+                    Dim btFileContent(fsize - 1) As Byte
                     fs.Read(btFileContent, 0, fsize)
                     ' An empty T21 means no file yet, so a new ID is made and the last argument 1
                     ' inserts the file. Otherwise 0 overwrites the existing file.
                     If Len(Me.T21.Text) = 0 Then
                         Me.T21.Text = gGetFileID()
-                        mGen.UpdateFile(btFileContent, "tzPfiles", mTableName, "F06", Me.T21.Text, ext, 1)  '新的文件
+                        If Not mGen.UpdateFile(btFileContent, "tzPfiles", mTableName, "F06", Me.T21.Text, ext, 1) Then Me.T21.Text = ""  '新的文件
                     Else
                         Call mGen.UpdateFile(btFileContent, "tzPfiles", mTableName, "F06", Me.T21.Text, ext, 0)
                     End If
@@ -402,6 +402,7 @@ Public Class frmMsubject
         End Select
         InForm = mGen.gstrAppPath & "\images\forms\" & InForm
         If System.IO.File.Exists(InForm) = True Then
+            If Me.FP.Image IsNot Nothing Then Me.FP.Image.Dispose()
             Me.FP.Image = Image.FromFile(InForm)
         End If
         Me.cmdSave.Enabled = True
