@@ -44,6 +44,8 @@ namespace VelviVia{
         {
             lock (this)
             {
+                // The list is null before the first add and after the last removal: nothing to remove.
+                if (m_aEventSinkHelpers == null) return;
                 int aCnt = m_aEventSinkHelpers.Count;
                 // aCnt is read before RemoveAt, so aCnt == 1 below means the list held only this
                 // sink and is now empty.

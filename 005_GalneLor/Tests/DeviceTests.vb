@@ -74,6 +74,13 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub SmsEventProviderTakesARemoveWithNoHandlerAdded()
+        Dim t As Type = GetType(VelviVia.__ObrezoSMSControl_Event).Assembly.GetType("VelviVia.__ObrezoSMSControl_EventProvider")
+        Dim provider As VelviVia.__ObrezoSMSControl_Event = CType(Activator.CreateInstance(t, New Object() {Nothing}), VelviVia.__ObrezoSMSControl_Event)
+        provider.remove_ReceiveMsg(Sub() Return)
+    End Sub
+
+    <Fact>
     Public Sub KeypadVoteIsStoredForTheJudgeOfThatKeypad()
         UseFreshData()
         Exec("INSERT INTO tzProject (A02,A04) VALUES (?,?)", "键盘评分", "2-评委打分(2-无线评分器评分)")
