@@ -40,7 +40,7 @@ Module mAPI
     Public Const EM_GETTEXTMODE = WM_USER + 90
     Public Const EM_AUTOURLDETECT = WM_USER + 91
 
-    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Long
+    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Integer
     Private Const CB_GETCURSEL As Integer = 327
     Private Const CB_SETCURSEL As Integer = 334
     Private Const LB_SETCURSEL As Integer = 390
@@ -75,7 +75,7 @@ Module mAPI
     ''' </summary>
     Const MS_DELAY As Integer = 50
 
-    Public Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Public Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
     Public Sub PlaySoundFile(ByVal fileName As String)
         ' Any error here is ignored, so a sound that cannot play never stops the caller.
         On Error Resume Next
