@@ -105,6 +105,25 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub ListHelperWithNothingSelectedLeavesTheList()
+        Dim lst As New ListBox()
+        lst.Items.AddRange(New Object() {"a", "b"})
+        gMoveList(lst, "dn")
+        gMoveList(lst, "del")
+        Assert.Equal(New Object() {"a", "b"}, lst.Items.Cast(Of Object)().ToArray())
+        lst.SelectedIndex = 0
+        gMoveList(lst, "dn")
+        Assert.Equal(New Object() {"b", "a"}, lst.Items.Cast(Of Object)().ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub GetDateCountsFromTheMonthBefore()
+        Assert.Equal(#2/15/2024#, GetDate(#3/15/2024#, 0))
+        Assert.Equal(#1/13/2024#, GetDate(#2/10/2024#, 3))
+        Assert.Equal(#12/5/2023#, GetDate(#1/5/2024#, 0))
+    End Sub
+
+    <Fact>
     Public Sub BoardDialogMakesAButtonPerQuestion()
         UseFreshData()
         UpdateData(gstrConnSQL, "INSERT INTO tzProject (A01,A02,A03) VALUES ('','知识问答',4)")

@@ -206,7 +206,7 @@ outmyproc: '
         ElseIf mm - 1 = 0 Then
             yy = yy - 1 : jj = tmpd : mm = 12
         End If
-        Dim DT1 As DateTime = CDate(yy & "-" & mm - 1 & "-" & jj)
+        Dim DT1 As DateTime = CDate(yy & "-" & mm & "-" & jj)
         For i = 0 To 31
             DD(i) = DateAdd("y", i, DT1)
             If i = n Then
@@ -312,7 +312,7 @@ outmyproc: '
     End Sub
     '由文件路径寻找出文件节点
     Public Sub gInTreefl1(ByRef tvwDept As TreeView, ByRef lblName As String, ByRef FL As String, ByRef tName As String, ByRef strWhere As String)
-        On Error Resume Next
+        On Error GoTo ErrTree
         Dim Sqlstr As String
         MsgBar(MSG17, True)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -343,10 +343,13 @@ outmyproc: '
         OleDbConnection1.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
+        Exit Sub
+ErrTree:
+        ShowError()
     End Sub
     '由文件路径寻找出文件节点
     Public Sub gInTreefl(ByRef tvwDept As TreeView, ByRef lblName As String, ByRef FL As String, ByRef FX As String, ByRef tName As String, ByRef strWhere As String)
-        On Error Resume Next
+        On Error GoTo ErrTree
         Dim Sqlstr As String
         MsgBar(MSG17, True)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -396,10 +399,13 @@ outmyproc: '
         OleDbConnection1.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
+        Exit Sub
+ErrTree:
+        ShowError()
     End Sub
     '由文件路径寻找出文件节点
     Public Sub gInTreefl2(ByRef tvwDept As TreeView, ByRef lblName As String, ByRef FL As String, ByRef FX As String, ByRef tName As String, ByRef strWhere As String)
-        On Error Resume Next
+        On Error GoTo ErrTree
         Dim Sqlstr As String
         MsgBar(MSG17, True)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -449,6 +455,9 @@ outmyproc: '
         OleDbConnection1.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
+        Exit Sub
+ErrTree:
+        ShowError()
     End Sub
 
 #Region "打开之前，删除文件目录中的文件"

@@ -50,14 +50,14 @@ Partial Module mGen
                     lstBox.SelectedIndex = intIndex - 1
                 End If
             Case "dn"
-                If intIndex < lstBox.Items.Count - 1 Then
+                If intIndex >= 0 And intIndex < lstBox.Items.Count - 1 Then
                     strTemp = lstBox.Items(intIndex + 1)
                     lstBox.Items(intIndex + 1) = strChoice
                     lstBox.Items(intIndex) = strTemp
                     lstBox.SelectedIndex = intIndex + 1
                 End If
             Case "del"
-                lstBox.Items.Remove(lstBox.Items(intIndex))
+                If intIndex >= 0 Then lstBox.Items.Remove(lstBox.Items(intIndex))
             Case "clear"
                 lstBox.Items.Clear()
         End Select
@@ -199,7 +199,7 @@ Partial Module mGen
                     ' comparison with the previous score is enough to detect a tie.
                     For Each ARow In ADataSet.Tables(0).Rows
                         sngNew = ARow("F03")
-                        If sngNew <> sngOld Then
+                        If sngNew <> sngOld Or intIndex = 0 Then
                             sngOld = sngNew
                             intIndex2 = intIndex2 + 1
                             intIndex = intIndex + 1

@@ -169,7 +169,8 @@ Partial Module mGen
         Dim i As Integer '返回值,长度
         Dim x As Integer '截取字符的位置
         i = 256
-        If mAPI.GetComputerName(strInfo, i) = -1 Then
+        strInfo = New String(VB.Chr(0), i)
+        If mAPI.GetComputerName(strInfo, i) = 0 Then
             GetComName = ""
             Exit Function
         End If
@@ -463,13 +464,12 @@ Partial Module mGen
         End Try
     End Function
     '返回记录数
-    Public Function ReadDataCount(ByVal strConnect As String, ByVal sqlstr As String) As Int16
+    Public Function ReadDataCount(ByVal strConnect As String, ByVal sqlstr As String) As Integer
         Dim ds As New DataSet
         Try
             ds.Clear()
             ds = GetDataFromDB(strConnect, sqlstr)
-            ' Rows.Count is narrowed to Int16, so more than 32767 rows overflows and is reported
-            ' as 0, the same as an empty result or a failed query.
+            ' A failed query is reported as 0, the same as an empty result.
             ReadDataCount = ds.Tables(0).Rows.Count
         Catch ex As Exception
             ReadDataCount = 0
@@ -656,8 +656,8 @@ Partial Module mGen
     '取语言
     '==========================================================================
     Public Function GetLanguage(ByVal strChr As String) As String
-        ' Empty input and any gLanguageID other than 0 or 1 give Nothing rather than the input
-        ' text.
+        ' English (2) keeps the text as it is. Empty input and any gLanguageID other than 0, 1 or 2
+        ' give Nothing rather than the input text.
         If Len(strChr) > 0 Then
             ' Where StrConv cannot convert Chinese (it throws under Mono), the text stays as it is.
             On Error Resume Next
@@ -668,6 +668,8 @@ Partial Module mGen
                 Case 1 '"繁体"
                     GetLanguage = strChr
                     GetLanguage = StrConv(strChr, VbStrConv.TraditionalChinese)
+                Case 2 '"英文"
+                    GetLanguage = strChr
             End Select
         End If
     End Function
