@@ -167,7 +167,7 @@ Partial Module mGen
 
                             Select Case strType
                                 Case "num"
-                                    dtCommand.Parameters.Add("@" & strColTag, OleDb.OleDbType.Integer).Value = curTmp
+                                    dtCommand.Parameters.Add(New OleDb.OleDbParameter("@" & strColTag, CDbl(curTmp)))
 
 
                                 Case "dt"
@@ -189,8 +189,11 @@ Partial Module mGen
                         'Insert new row
                         dtCommand.CommandType = CommandType.Text
                         dtCommand.CommandText = strSQL
-                        dtCommand.ExecuteNonQuery()
-                        dtConnect.Close()
+                        Try
+                            dtCommand.ExecuteNonQuery()
+                        Finally
+                            dtConnect.Close()
+                        End Try
                         .Cell(i, 0).Tag = ""
                         .Cell(i, 1).Tag = dtNow
 
@@ -227,7 +230,7 @@ Partial Module mGen
 
                         Select Case strType
                             Case "num"
-                                dtCommand.Parameters.Add("@" & strColTag, OleDb.OleDbType.Integer).Value = curTmp
+                                dtCommand.Parameters.Add(New OleDb.OleDbParameter("@" & strColTag, CDbl(curTmp)))
 
 
                             Case "dt"
@@ -244,8 +247,11 @@ Partial Module mGen
                     strSQL = strSQL & "LEuser=@LEuser,LEtime=@LEtime WHERE ID=" & lngID
                     dtCommand.CommandType = CommandType.Text
                     dtCommand.CommandText = strSQL
-                    dtCommand.ExecuteNonQuery()
-                    dtConnect.Close()
+                    Try
+                        dtCommand.ExecuteNonQuery()
+                    Finally
+                        dtConnect.Close()
+                    End Try
                     .Cell(i, 0).Tag = ""
                 End If
             Next
