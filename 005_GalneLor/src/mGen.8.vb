@@ -301,7 +301,7 @@ Partial Module mGen
             intIndex2 = 0
             For Each ARow In ADataSet.Tables(0).Rows
                 sngNew = ARow("F03")
-                If sngNew <> sngOld Then
+                If sngNew <> sngOld Or intIndex = 0 Then
                     sngOld = sngNew
                     intIndex2 = intIndex2 + 1
                     intIndex = intIndex + 1
@@ -350,7 +350,7 @@ Partial Module mGen
                 intIndex2 = 0
                 For Each ARow In ADataSet.Tables(0).Rows
                     sngNew = ARow("F03")
-                    If sngNew <> sngOld Then
+                    If sngNew <> sngOld Or intIndex = 0 Then
                         sngOld = sngNew
                         intIndex2 = intIndex2 + 1
                         intIndex = intIndex + 1
