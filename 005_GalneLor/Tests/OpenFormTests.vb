@@ -196,18 +196,48 @@ Public Class OpenFormTests
         Exec("INSERT INTO tzMuser (FID,F01,F02,F03,F08) VALUES ('D01','甲','','1-选手',0)")
         Exec("INSERT INTO tzMuser (FID,F01,F02,F03,F08) VALUES ('D02','乙','','1-选手',0)")
         Exec("INSERT INTO tzProject (A01,A02,A03,A04,A09,B01) VALUES ('','抽签项目',-100,'1-主持人打分',0,'0-指定答题')")
+        ' A buzzer project, not listed for drawing, between two listed ones.
+        Exec("INSERT INTO tzProject (A01,A02,A03,A04,A09,B01) VALUES ('','抢答项目',-90,'1-主持人打分',0,'1-抢答题')")
+        Exec("INSERT INTO tzProject (A01,A02,A03,A04,A09,B01) VALUES ('','抽签项目二',-80,'1-主持人打分',0,'0-指定答题')")
         Try
             Dim f As Form = OpenOne("排号抽签")
             Assert.IsType(Of frmFcc)(f)
+            Dim project = Function() f.Controls.Find("lblProject", True)(0).Text
             PressKey(f, Keys.Enter)                ' shows the first project
-            Dim project As String = f.Controls.Find("lblProject", True)(0).Text
-            Assert.Equal("抽签项目", project)
+            Assert.Equal("抽签项目", project())
             PressKey(f, Keys.Enter)                ' starts the numbers running
             f.GetType().GetMethod("Timer1_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
             PressKey(f, Keys.Enter)                ' stops on the number shown
             Dim drawn As String = CStr(ReadDataOne(gstrConnSQL, "select F02 from tzMsort where F01='抽签项目' and F03=1"))
             Assert.Contains(drawn, New String() {"D01", "D02"})
             Assert.Equal(1, CInt(ReadDataOne(gstrConnSQL, "select F08 from tzMuser where FID='" & drawn & "'")))
+            ' PageDown and PageUp move among the listed projects only; back on the first, the one drawn stays out of its pool.
+            PressKey(f, Keys.PageDown)
+            Assert.Equal("抽签项目二", project())
+            PressKey(f, Keys.PageUp)
+            Assert.Equal("抽签项目", project())
+            Assert.Equal(1, CInt(ReadDataOne(gstrConnSQL, "select F08 from tzMuser where FID='" & drawn & "'")))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ' A timed page turn (F12 "1", F13 seconds) on a page with a closing effect: once the page turns, its timer stops.
+    <Fact>
+    Public Sub TimedPageTurn_StopsItsTimerOnceThePageCloses()
+        UseFreshData()
+        AddScreen("翻页甲", "测试自动翻页", "01-普通", 1, "1-图片")
+        AddScreen("翻页乙", "测试自动翻页", "01-普通", 2, "1-图片")
+        AddScreen("翻页介绍", "测试介绍", "14-活动项目介绍", 1)
+        Exec("UPDATE tzForm SET F10=1,F12='1-自动翻页',F13=0 WHERE F01 IN ('翻页甲','翻页介绍')")
+        Try
+            For Each key As String In New String() {"翻页甲", "翻页介绍"}
+                Dim f As Form = OpenOne(key)
+                Dim turn As List(Of Form) = Opened(Sub() f.GetType().GetMethod("Timer2_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty}))
+                Assert.Equal(If(key = "翻页甲", 1, 0), turn.Count)
+                Assert.False(CType(f.GetType().GetProperty("Timer2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Timer).Enabled)
+                CloseAll()
+            Next
         Finally
             CloseAll()
         End Try

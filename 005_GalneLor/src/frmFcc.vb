@@ -107,9 +107,10 @@ Public Class frmFcc
         Me.lblProject.Text = strP
         Dim intB As Integer
         intB = ReadDataCount(gstrConnSQL, "select ID from tzMsort where F01='" & SqlText(strP) & "'")
-        ' With no draws yet for this item, every participant's F08 is reset so the whole pool is
-        ' available again. Each item is drawn independently of the others.
-        If intB = 0 Then UpdateData(gstrConnSQL, "update tzMuser set F08=0")
+        ' Every participant's F08 is reset and those already drawn for this item are taken out
+        ' again, so each item is drawn from its own pool, independently of the others.
+        UpdateData(gstrConnSQL, "update tzMuser set F08=0")
+        frmFormset.RunSQL("update tzMuser set F08=1 WHERE FID IN (select F02 from tzMsort where F01=?)", strP)
         intB = ReadDataCount(gstrConnSQL, "select ID from tzMsort where F01='" & SqlText(strP) & "'")
 
         Dim EndHtml5 As String
@@ -236,7 +237,7 @@ Public Class frmFcc
     End Sub
 
     ''' <summary>
-    ''' Returns the item just before this one in A03 order. If there is none, it returns mProject,
+    ''' Returns the listed item just before this one in A03 order. If there is none, it returns mProject,
     ''' which callers have already set to the current item, so the view stays put.
     ''' </summary>
     Private Function GetPreProject(ByVal strP As String) As String
@@ -248,7 +249,7 @@ Public Class frmFcc
         Dim intF As Integer
         intF = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
         Dim strsql As String
-        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='1' AND A03<" & intF & " order by A03 desc"
+        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03<" & intF & " order by A03 desc"
 
         Dim strM As String
         strM = ReadDataOne(gstrConnSQL, strsql)
@@ -260,7 +261,7 @@ Public Class frmFcc
     End Function
 
     ''' <summary>
-    ''' Returns the item just after this one in A03 order. If there is none, it falls back to
+    ''' Returns the listed item just after this one in A03 order. If there is none, it falls back to
     ''' mProject in the same way.
     ''' </summary>
     Private Function GetNextProject(ByVal strP As String) As String
@@ -272,7 +273,7 @@ Public Class frmFcc
         Dim intF As Integer
         intF = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
         Dim strsql As String
-        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='1' AND A03>" & intF & " order by A03"
+        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03>" & intF & " order by A03"
 
         Dim strM As String
         strM = ReadDataOne(gstrConnSQL, strsql)
@@ -437,6 +438,8 @@ Public Class frmFcc
                 End If
             Case Keys.Escape
                 Call closeForm()
+            Case Else
+                ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
 
         End Select
     End Function
