@@ -151,7 +151,7 @@ Partial Public Class frmFgen
 	''' <summary>
 	''' With no closing effect (F10 = 0) the form closes at once. Otherwise TimerEnd runs the effect
 	''' and closes the form when it ends. The opening timer is stopped first so both effects never
-	''' run together.
+	''' run together, and the page-turn timer so it cannot open the next page again meanwhile.
 	''' </summary>
 	Private Sub closeForm()
         If mintJOUT = 0 Then
@@ -160,6 +160,7 @@ Partial Public Class frmFgen
             CloseFormInt(mintJOUT)
             misEnd = 1
             TimerStart.Enabled = False
+            Timer2.Enabled = False
             TimerEnd.Enabled = True
             TimerEnd.Interval = 1
         End If
@@ -258,6 +259,8 @@ Partial Public Class frmFgen
 				
 			Case Keys.Escape, Keys.Enter
 				closeForm()
+			Case Else
+				ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
 		End Select
 	End Function
 	

@@ -149,7 +149,8 @@ Public Class frmFjxjs
         On Error Resume Next
 
         ' A zero exit effect closes at once. Otherwise TimerStart is stopped so an unfinished
-        ' entry effect cannot run alongside the exit effect.
+        ' entry effect cannot run alongside the exit effect, and Timer2 so the page change cannot
+        ' start the exit effect again.
         If mintJOUT = 0 Then
             Me.Close()
             Exit Sub
@@ -157,6 +158,7 @@ Public Class frmFjxjs
         CloseFormInt(mintJOUT)
         misEnd = 1
         TimerStart.Enabled = False
+        Timer2.Enabled = False
         TimerEnd.Enabled = True
         TimerEnd.Interval = 1
     End Sub
@@ -210,8 +212,7 @@ Public Class frmFjxjs
         End If
     End Sub
     ''' <summary>
-    ''' No return value is ever set, so this returns False and every key still goes on to normal
-    ''' processing, including the menu shortcuts.
+    ''' Keys not handled here go to the base method, which runs the context menu's shortcuts.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         On Error Resume Next
@@ -226,6 +227,8 @@ Public Class frmFjxjs
                 End If
             Case Keys.Down, Keys.Escape, Keys.Enter
                 Call closeForm()
+            Case Else
+                ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
         End Select
     End Function
 
