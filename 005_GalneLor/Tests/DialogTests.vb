@@ -47,6 +47,13 @@ Public Class DialogTests
         Ctl(f, "C31").Text = "2-电脑随机跳动题号选题(0-单个题目)"
         Ctl(f, "T13").Value = 3
         Click(f, "cmdOK")
+        ' Declining to make the contestants' list again keeps it, and the grid draws again.
+        UpdateData(gstrConnSQL, "INSERT INTO tzMuser (FID,F01,F03) VALUES ('X01','张三','1-选手')")
+        Dim g As FlexCell.Grid = Ctl(f, "Grid2")
+        CType(Ctl(f, "TabControl1"), TabControl).SelectedTab = g.Parent
+        Click(f, "btAll")
+        AnswerDialogs(DialogResult.No, Sub() CType(Ctl(f, "btAll"), Button).PerformClick())
+        Assert.Equal(2, g.Rows) : Assert.True(g.AutoRedraw)
         f.Close()
         Dim p As DataRowCollection = Rows("SELECT A04,C01 FROM tzProject WHERE A02='测试项目'")
         Assert.Equal(1, p.Count)

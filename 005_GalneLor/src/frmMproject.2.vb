@@ -360,6 +360,7 @@ Partial Public Class frmMproject
                     ' One row is kept, the header.
                     .Rows = 1
                 Else
+                    .AutoRedraw = True
                     Exit Sub
                 End If
             End If
