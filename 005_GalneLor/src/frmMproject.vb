@@ -370,9 +370,9 @@ Partial Public Class frmMproject
 
             Dim dsData As New DataSet
             dsData = GetDataFromDB(gstrConnSQL, GalneLor.mMSG.SQL2)
+            lstProject.Items.Clear()
             If dsData.Tables(0).Rows.Count > 0 Then
                 Dim rData As DataRow, strP As String
-                lstProject.Items.Clear()
                 For Each rData In dsData.Tables(0).Rows
                     strP = rData.Item("A02") & ""
                     lstProject.Items.Add(strP)
