@@ -30,7 +30,7 @@ Partial Public Class frmMproject
     End Sub
 
     Private Sub btCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCreate.Click
-        On Error Resume Next
+        On Error GoTo ErrCreate
         Dim strProject, strB, strCho, strSQL As String
         Dim i11, i21, i31, i41 As Integer
         Dim filmcls As frmFormcreate
@@ -117,6 +117,9 @@ Partial Public Class frmMproject
             Case Else
                 ShowMsgEIN("此活动项目不需要设计界面。")
         End Select
+        Exit Sub
+ErrCreate:
+        ShowError()
     End Sub
 
 End Class
