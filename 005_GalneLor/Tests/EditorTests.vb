@@ -1,6 +1,7 @@
 ' Issue 6, on the sample activity: 基础设置 (frmMsetup)'s base-score editor T41, whose Plus/Minus buttons go through
 ' the form's own EditorButtonClick handler, saved by 确定 into tzMsysSetup.D01; 界面设计 (frmFormdev)'s side bar,
-' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1.
+' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1; the designer's settings, copy,
+' paste, delete and close.
 Public Class EditorTests
 
     Private Shared Function Query(ByVal sql As String, Optional ByVal conn As String = Nothing) As DataTable
@@ -112,6 +113,88 @@ Public Class EditorTests
         Dim placed As DataRow = Query("SELECT W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01='" & pic.Name & "'").Rows(0)
         Assert.Equal({pic.Top, pic.Left, pic.Width, pic.Height}, placed.ItemArray.Select(Function(v) CInt(v)).ToArray())
         Assert.Equal(kept, others())
+    End Sub
+
+    ' 界面设计 on a screen of the tree (a top node or its child), its side bar shown.
+    Private Shared Function OpenDesigner(ByVal screen As String) As frmFormdev
+        Dim f As New frmFormdev
+        AnswerDialogs(DialogResult.OK, Sub() f.Show())
+        SelectScreen(f, screen)
+        CType(Ctl(f, "Tableft"), DevComponents.DotNetBar.TabControl).SelectedTabIndex = 1
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub SelectScreen(ByVal f As frmFormdev, ByVal screen As String)
+        Dim tree As TreeView = Ctl(f, "tvwMnu")
+        tree.SelectedNode = tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.Text = screen)
+    End Sub
+
+    Private Shared Sub AddElement(ByVal f As frmFormdev, ByVal text As String)
+        Dim item As Button = CType(Ctl(f, "SBar"), Control).Controls.OfType(Of Button)().First(Function(b) b.Text = text)
+        AnswerDialogs(DialogResult.OK, Sub() item.PerformClick())
+    End Sub
+
+    Private Shared Function MenuOf(ByVal f As frmFormdev, ByVal name As String) As MenuItem
+        Return CType(f.GetType().GetField("_" & name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MenuItem)
+    End Function
+
+    <Fact>
+    Public Sub SettingsChosenInTheDesignerComeBackOnTheRebuiltScreen()
+        UseFreshData()
+        Dim f As frmFormdev = OpenDesigner("活动开始")
+        AddElement(f, "线条") : AddElement(f, "文本框")
+        ' A drop-down of the property sheet lists its own row's choices only, however often it opens.
+        Dim g1 As FlexCell.Grid = Ctl(f, "Grid1")
+        Dim drop = Sub(r As Integer) f.GetType().GetMethod("Grid1_ComboDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {g1, New FlexCell.Grid.ComboDropDownEventArgs With {.Row = r, .Col = 3}})
+        drop(6) : drop(20) : drop(20)
+        Dim scroll As String() = g1.ComboBox(0).Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
+        Assert.Equal(4, scroll.Length)
+        ' The text box, added last, is selected: 水平滚动 is picked for it, and the font dialog's bold and
+        ' underline flags are set on its row.
+        g1.Cell(20, 3).Text = scroll.Single(Function(t) t.EndsWith("-水平滚动"))
+        Dim g2 As FlexCell.Grid = Ctl(f, "Grid2")
+        Dim row As Integer = Enumerable.Range(1, g2.Rows - 1).Single(Function(r) g2.Cell(r, 4).Text = "02-文本框")
+        g2.Cell(row, 12).Text = "1" : g2.Cell(row, 14).Text = "1"
+        AnswerDialogs(DialogResult.OK, Sub() MenuOf(f, "mnudsave").PerformClick())
+        Dim pform As Control = Ctl(f, "PForm")
+        Dim box As TextBox = pform.Controls.OfType(Of TextBox)().Single()
+        Dim line As Label = pform.Controls.OfType(Of Label)().Single(Function(l) CStr(l.Tag) = "04-线条")
+        f.Close()
+        f.Dispose()
+        Assert.Equal(ScrollBars.Horizontal, box.ScrollBars)
+        Assert.True(box.Font.Bold AndAlso box.Font.Underline)
+        Assert.Equal(Color.Black.ToArgb(), line.BackColor.ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub PasteDeleteAndCloseActOnTheRightElements()
+        UseFreshData()
+        Dim f As frmFormdev = OpenDesigner("项目面板")
+        Dim pform As Control = Ctl(f, "PForm")
+        Dim g2 As FlexCell.Grid = Ctl(f, "Grid2")
+        Dim count As Func(Of String, Integer) = Function(screen) Query("SELECT ID FROM tzFormz1 WHERE AID='" & screen & "'").Rows.Count
+        Dim pick = Sub(name As String) GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pform.Controls(name), {EventArgs.Empty})
+        ' The title is copied; 个人成绩公布板, with a title of its own, gets no paste, and 项目面板 gets it after
+        ' the reloads.
+        pick("title")
+        MenuOf(f, "mnuCopy").PerformClick()
+        SelectScreen(f, "个人成绩公布板")
+        AnswerDialogs(DialogResult.OK, Sub() MenuOf(f, "mnuPase").PerformClick())
+        Assert.Equal(1, count("个人成绩公布板"))
+        SelectScreen(f, "项目面板")
+        AnswerDialogs(DialogResult.OK, Sub() MenuOf(f, "mnuPase").PerformClick())
+        Assert.Equal(2, count("项目面板"))
+        ' The title deleted, then 删除 again: the copy keeps its row.
+        pick("title")
+        AnswerDialogs(DialogResult.Yes, Sub() MenuOf(f, "mnuddelete").PerformClick())
+        AnswerDialogs(DialogResult.Yes, Sub() MenuOf(f, "mnuddelete").PerformClick())
+        Assert.Equal(2, g2.Rows)
+        ' A label added and the window closed: No to giving up the change saves it.
+        AddElement(f, "标签")
+        AnswerDialogs(DialogResult.No, Sub() f.Close())
+        f.Dispose()
+        Assert.Equal(2, count("项目面板"))
     End Sub
 
 End Class

@@ -24,6 +24,7 @@ Public Class frmFormdev
     Dim mMsg(10) As String
     Dim mAcObj As Control           '元素
     Dim mAcObjCopy As Control
+    Dim mFormIDCopy As String       '复制元素的界面
     '鼠标指针的位置
     Enum EnumMousePointPosition
         MouseSizeNone = 0           '无
@@ -325,8 +326,8 @@ Public Class frmFormdev
             .Cell(0, 24).Text = "滚动方式" : .Column(24).CellType = 1
             With .ComboBox(24).Items
                 .Add("0-不滚动")
-                .Add("1-水平滚动")
-                .Add("2-垂直滚动")
+                .Add("1-垂直滚动")
+                .Add("2-水平滚动")
                 .Add("3-水平垂直滚动")
             End With
             .Cell(0, 25).Text = "顶端位置" : .Column(25).Mask = 6
@@ -357,7 +358,7 @@ Public Class frmFormdev
 
         '送出是否取消的信息
 
-        If mbAddNewFlag = True Then
+        If mbEditFlag = True Then
             '是否保存记录
             If ShowMsgQ(MSG75) = False Then
                 cmdSave_Click(True)
@@ -402,7 +403,7 @@ Public Class frmFormdev
         Dim FID As String
         ' Names are the time to the second as 14 digits, so two elements created within the same
         ' second get the same name.
-        FID = Now.ToString("yyyyMMddhhmmss")
+        FID = Now.ToString("yyyyMMddHHmmss")
         Return FID
     End Function
     Private Function SqlStr(ByVal strValue As String) As String
@@ -414,9 +415,16 @@ Public Class frmFormdev
     Private Sub CopyObject()
 
         ' Row 0 is the header, so 0 means nothing has been copied yet.
-        If mAcRowCopy = 0 Then Exit Sub
+        If mAcRowCopy = 0 Or mFormIDCopy <> mFormID Then Exit Sub
         Dim i, j As Integer
         Dim RAID As String
+        ' Only the copied screen's elements are pasted, and a reload since the copy may have
+        ' moved the row, so it is found again by the copied element's name.
+        For i = 1 To Grid2.Rows - 1
+            If Grid2.Cell(i, 3).Text = mAcObjCopy.Name Then j = i
+        Next
+        If j = 0 Then Exit Sub
+        mAcRowCopy = j
         RAID = GetPFID()
         With Grid2
             .AddItem("", True)
@@ -590,9 +598,8 @@ Public Class frmFormdev
                         Dim Fn As String
                         Dim Fs, F4, F5, F6, F7 As Integer
                         ' F02 is the size, and F04–F07 are the bold, italic, underline and
-                        ' strikeout flags as 0 or 1. Only the combinations listed below are
-                        ' mapped. Any other, such as bold with underline only, keeps the control's
-                        ' default font.
+                        ' strikeout flags as 0 or 1. Any combination not listed below, such as
+                        ' bold with underline only, gets its style built from the four flags.
                         Fn = dr("F01") & "" : Fs = dr("F02") : F4 = dr("F04") : F5 = dr("F05") : F6 = dr("F06") : F7 = dr("F07")
                         If F4 = 0 And F5 = 0 And F6 = 0 And F7 = 0 Then
                             .Font = New Font(Fn, Fs)
@@ -616,6 +623,8 @@ Public Class frmFormdev
                             .Font = New Font(Fn, Fs, FontStyle.Underline Or FontStyle.Strikeout)
                         ElseIf F4 = 0 And F5 = 0 And F6 = 0 And F7 = 1 Then
                             .Font = New Font(Fn, Fs, FontStyle.Strikeout)
+                        Else
+                            .Font = New Font(Fn, Fs, CType(IIf(F4 = 1, FontStyle.Bold, 0) Or IIf(F5 = 1, FontStyle.Italic, 0) Or IIf(F6 = 1, FontStyle.Underline, 0) Or IIf(F7 = 1, FontStyle.Strikeout, 0), FontStyle))
                         End If
                         InStrtmps = dr("F03") & ""
                         If Len(InStrtmps) > 0 Then
@@ -762,11 +771,11 @@ Public Class frmFormdev
             .Cell(intRow, 9).Text = mAcObj.Font.Name : .Cell(intRow, 10).Text = mAcObj.Font.Size
             ' These defaults must match how createForm reads them. "255, 0, 0, 0" is opaque black
             ' text, the style flags are 0, alignment "1-中" is centred, and background "0, 23, 56,
-            ' 78" has alpha 0 and is read as transparent.
+            ' 78" has alpha 0 and is read as transparent; a line keeps its opaque black instead.
             .Cell(intRow, 11).Text = "255, 0, 0, 0" : .Cell(intRow, 12).Text = CInt(0)
             .Cell(intRow, 13).Text = CInt(0) : .Cell(intRow, 14).Text = CInt(0) : .Cell(intRow, 15).Text = CInt(0)
             .Cell(intRow, 16).Text = "1-中" : .Cell(intRow, 17).Text = "1-中"
-            .Cell(intRow, 22).Text = CInt(0) : .Cell(intRow, 23).Text = "0, 23, 56, 78"
+            .Cell(intRow, 22).Text = CInt(0) : .Cell(intRow, 23).Text = IIf(Microsoft.VisualBasic.Left(strKey, 2) = "04", "255, 0, 0, 0", "0, 23, 56, 78")
             .Cell(intRow, 24).Text = "0-不滚动"
             ' Columns 25–28 follow W01–W04: top, left, width, height.
             .Cell(intRow, 25).Text = CInt(mAcObj.Top) : .Cell(intRow, 26).Text = CInt(mAcObj.Left)
@@ -844,6 +853,8 @@ Public Class frmFormdev
 
         Dim RID As String
         Dim cmdSQL As String
+        ' Only an element selected on the canvas is deleted: none is after a delete or a reload.
+        If mAcRow = 0 Or Not PForm.Controls.Contains(mAcObj) Then Exit Sub
         If ShowMsgQ("界面元素删除后不可恢复，真的要删除吗？") = False Then Exit Sub
         ' This deletes by screen and element name, then removes the control and the grid row.
         ' mAcObj and mAcRow must refer to the same element.
@@ -915,8 +926,9 @@ Public Class frmFormdev
                 cmdSave_Click(True)
 
             Case 4
-                ' Only the row index is kept; the values are read from that row at paste time.
-                mAcRowCopy = mAcRow
+                ' The row index and the element are kept; the values are read from the element's
+                ' row at paste time.
+                mAcRowCopy = mAcRow : mAcObjCopy = mAcObj : mFormIDCopy = mFormID
                 mnuPase.Enabled = True
                 PForm.ContextMenu = conMnu
             Case 5
@@ -1463,6 +1475,7 @@ Public Class frmFormdev
         ' Rows 6, 7, 11, 12 and 20 are entry, exit, horizontal, vertical and scroll. These lists
         ' must match Grid2's combos for columns 7, 8, 16, 17 and 24, because values move between
         ' the grids as text and createForm reads only the leading digit.
+        Grid1.ComboBox(0).Items.Clear()
         Select Case e.Row
             Case 6
                 Grid1.ComboBox(0).DropDownWidth = 0
@@ -1489,8 +1502,8 @@ Public Class frmFormdev
             Case 20
                 Grid1.ComboBox(0).DropDownWidth = 0
                 Grid1.ComboBox(0).Items.Add("0-不滚动")
-                Grid1.ComboBox(0).Items.Add("1-水平滚动")
-                Grid1.ComboBox(0).Items.Add("2-垂直滚动")
+                Grid1.ComboBox(0).Items.Add("1-垂直滚动")
+                Grid1.ComboBox(0).Items.Add("2-水平滚动")
                 Grid1.ComboBox(0).Items.Add("3-水平垂直滚动")
         End Select
     End Sub
@@ -1511,7 +1524,7 @@ Public Class frmFormdev
                 chCol = mAcRow
                 ' "E" in column 0's tag marks the row as changed; Grid2_EditRow and CopyObject set
                 ' the same marker.
-                Grid2.Cell(chCol, 0).Tag = "E"
+                Grid2.Cell(chCol, 0).Tag = "E" : mbEditFlag = True
 
                 ' In Grid1, F01 holds a composite "name,size,bold,italic,underline,strikeout"
                 ' string that has no single Grid2 column. Fonts reach Grid2 only through the font
