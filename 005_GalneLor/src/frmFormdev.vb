@@ -414,12 +414,13 @@ Public Class frmFormdev
     '复制
     Private Sub CopyObject()
 
-        ' Row 0 is the header, so 0 means nothing has been copied yet.
+        ' Row 0 is the header, so 0 means nothing has been copied yet. An element is pasted only
+        ' on its own screen.
         If mAcRowCopy = 0 Or mFormIDCopy <> mFormID Then Exit Sub
         Dim i, j As Integer
         Dim RAID As String
-        ' Only the copied screen's elements are pasted, and a reload since the copy may have
-        ' moved the row, so it is found again by the copied element's name.
+        ' A reload since the copy may have moved the row, so it is found again by the copied
+        ' element's name.
         For i = 1 To Grid2.Rows - 1
             If Grid2.Cell(i, 3).Text = mAcObjCopy.Name Then j = i
         Next
