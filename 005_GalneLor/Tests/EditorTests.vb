@@ -1,6 +1,7 @@
 ' Issue 6, on the sample activity: 基础设置 (frmMsetup)'s base-score editor T41, whose Plus/Minus buttons go through
 ' the form's own EditorButtonClick handler, saved by 确定 into tzMsysSetup.D01; 界面设计 (frmFormdev)'s side bar,
-' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1.
+' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1; its 复制 (frmMdatacopy), which
+' copies a screen's design rows.
 Public Class EditorTests
 
     Private Shared Function Query(ByVal sql As String, Optional ByVal conn As String = Nothing) As DataTable
@@ -112,6 +113,35 @@ Public Class EditorTests
         Dim placed As DataRow = Query("SELECT W01, W02, W03, W04 FROM tzFormz1 WHERE AID='活动开始' AND A01='" & pic.Name & "'").Rows(0)
         Assert.Equal({pic.Top, pic.Left, pic.Width, pic.Height}, placed.ItemArray.Select(Function(v) CInt(v)).ToArray())
         Assert.Equal(kept, others())
+    End Sub
+
+    <Fact>
+    Public Sub CopyScreenCopiesTheDesignAndReportsAFailedCopy()
+        UseFreshData()
+        gUserName = "主控台" : gJoinName = gUserName
+        Dim copy = Function(source As String, target As String) As DialogResult
+                       Dim f As New frmMdatacopy
+                       f.Show()
+                       CType(Ctl(f, "CB1"), ComboBox).SelectedItem = source
+                       Ctl(f, "CB2").Text = target
+                       AnswerDialogs(DialogResult.Yes, Sub() CType(Ctl(f, "cmdOK"), Button).PerformClick())
+                       Dim result As DialogResult = f.DialogResult
+                       f.Close()
+                       Return result
+                   End Function
+        Dim design = Function(screen As String) Query("SELECT ID FROM tzFormz1 WHERE AID='" & screen & "'").Rows.Count
+        Assert.Equal(DialogResult.OK, copy("项目面板", "项目面板二"))
+        Assert.Equal(1, design("项目面板二"))
+        ' Onto itself, the design is kept.
+        copy("个人成绩公布板", "个人成绩公布板")
+        Assert.Equal(1, design("个人成绩公布板"))
+        ' On a locked table, a target whose old design cannot be deleted gets no second copy, and a new screen
+        ' whose design cannot be written is not reported as copied.
+        Exec("CREATE TRIGGER locked BEFORE DELETE ON tzFormz1 BEGIN SELECT RAISE(ABORT,'locked'); END")
+        copy("项目面板", "团体成绩公布板")
+        Assert.Equal(1, design("团体成绩公布板"))
+        Exec("CREATE TRIGGER locked2 BEFORE INSERT ON tzFormz1 BEGIN SELECT RAISE(ABORT,'locked'); END")
+        Assert.NotEqual(DialogResult.OK, copy("项目面板", "项目面板三"))
     End Sub
 
 End Class

@@ -39,6 +39,11 @@ Public Class frmMdatacopy
             ShowMsgEIN("复制源界面或目标界面均不可为空。")
             Return
         End If
+        ' Copying a screen onto itself would delete its design before copying it.
+        If Sa = Sb Then
+            ShowMsgEIN("复制源界面与目标界面不可相同。")
+            Return
+        End If
 
         ' Quotes are doubled so a name containing an apostrophe stays one string literal.
         Ia = ReadDataCount(gstrConnSQL, "select ID from tzForm where F01='" & Replace(Sb, "'", "''") & "'")
@@ -47,8 +52,13 @@ Public Class frmMdatacopy
         If Ia = 0 Then
             If gCopyTable("tzForm", "F01", Sa, Sb) Then
                 Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
-                ShowMsgIN("界面复制成功，请从界面属性窗口打开修改其顺序号。")
-                Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                ' gCopyTableZ reports nothing, so the target's design rows are counted against the source's.
+                If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sa, "'", "''") & "'") Then
+                    ShowMsgIN("界面复制成功，请从界面属性窗口打开修改其顺序号。")
+                    Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                Else
+                    ShowMsgEIN("界面复制失败。")
+                End If
             Else
                 ShowMsgEIN("界面复制失败。")
             End If
@@ -61,14 +71,23 @@ Public Class frmMdatacopy
         Ia = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'")
         If Ia > 0 Then
             If ShowMsgQ("要复制界面已设计，复制过程会删除原设计，继续吗？") Then
-                Call UpdateData(gstrConnSQL, "delete from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'")
+                ' A failed delete stops here, so the copy is not added to the old design.
+                If Not UpdateData(gstrConnSQL, "delete from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") Then
+                    ShowMsgEIN("界面复制失败。")
+                    Return
+                End If
             Else
                 Return
             End If
         End If
         ' This path does not set DialogResult, so the dialog stays open after copying.
         Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
-        ShowMsgIN("界面复制成功。")
+        ' The target has no design rows before the copy, so all were copied when the counts agree.
+        If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sa, "'", "''") & "'") Then
+            ShowMsgIN("界面复制成功。")
+        Else
+            ShowMsgEIN("界面复制失败。")
+        End If
     End Sub
 
     Private Sub CB2_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles CB2.EditorButtonClick
