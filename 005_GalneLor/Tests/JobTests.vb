@@ -76,6 +76,7 @@ Public Class JobTests
         cxm.SetItemChecked(cxm.Items.IndexOf("B"), False)
         CType(Ctl(f, "C1"), CheckBox).Checked = True
         Click(f, "cmdOK")
+        Assert.Equal("活动初始化过程全部完成.", CType(Ctl(f, "lstStau"), ListBox).Items.Cast(Of String)().Last())
         f.Close()
         Assert.Equal("B", Rows("SELECT F01 FROM tzRdetail").Cast(Of DataRow)().Single()("F01"))
         Assert.Equal("B", Rows("SELECT F01 FROM tzRdetailz1").Cast(Of DataRow)().Single()("F01"))
@@ -89,6 +90,13 @@ Public Class JobTests
         ' Re-totalled from what is left: only B's 30.
         Assert.Equal(30.0, CDbl(Rows("SELECT F03 FROM tzRtotal_P WHERE F02='总成绩' AND FID='X1'")(0)(0)), 3)
         Assert.Equal(0, Rows("SELECT ID FROM tzRtotal_P WHERE F02='A'").Count)
+        ' A step that fails, here on a locked table, is reported instead of the completion.
+        Exec("CREATE TRIGGER locked BEFORE DELETE ON tzRdetail BEGIN SELECT RAISE(ABORT,'locked'); END")
+        f = New frmMnew
+        f.Show()
+        Click(f, "cmdOK")
+        Assert.Equal("活动初始化过程未能全部完成.", CType(Ctl(f, "lstStau"), ListBox).Items.Cast(Of String)().Last())
+        f.Close()
     End Sub
 
     <Fact>

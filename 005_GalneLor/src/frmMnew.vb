@@ -21,14 +21,15 @@ Public Class frmMnew
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' With Resume Next, a failed statement is skipped, so later steps and the final message
-        ' still run.
+        ' With Resume Next, a failed statement is skipped, so later steps still run; a failed step
+        ' sets blnErr, and the final message then reports the failure.
         On Error Resume Next
         If Not ShowMsgQ("初始化活动过程将会清空活动过程中产生的重要数据，不可恢复。继续吗？") Then Exit Sub
         Dim Li As Integer = 9
         Dim strSQL As String
         Dim strTemp As String = "'"
         Dim i As Integer
+        Dim blnErr As Boolean = False
         For i = 0 To CXM.CheckedItems.Count - 1
             strTemp = strTemp + (Replace(CStr(CXM.CheckedItems(i)), "'", "''") & "','")
         Next
@@ -40,10 +41,10 @@ Public Class frmMnew
             GetStauByList(lstStau, "正在初始化评委评分表...")
 
             strSQL = "delete from tzRdetailz1 where F01 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             strSQL = "delete from tzRdetailz1z1 where F01 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "评委评分表初始化完成.")
@@ -51,7 +52,7 @@ Public Class frmMnew
             '初始化成绩明细表
             GetStauByList(lstStau, "正在初始化成绩明细表...")
             strSQL = "delete from tzRdetail where F01 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "成绩明细表初始化完成.")
@@ -59,10 +60,10 @@ Public Class frmMnew
             '初始化个人表
             GetStauByList(lstStau, "正在初始化个人成绩汇总表...")
             strSQL = "delete from tzRtotal_P where F02 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             ' These rows are deleted whenever any item is checked, whatever the selection.
             strSQL = "delete from tzRtotal_P where F02 IN ('基础分','总成绩')"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "个人成绩汇总表初始化完成.")
@@ -70,10 +71,10 @@ Public Class frmMnew
             '初始化团体表
             GetStauByList(lstStau, "正在初始化团体成绩汇总表...")
             strSQL = "delete from tzRtotal_O where F02 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             strSQL = "delete from tzRtotal_O where F02 IN ('基础分','总成绩')"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "团体成绩汇总表初始化完成.")
@@ -81,11 +82,11 @@ Public Class frmMnew
             '更新tzSubject表
             GetStauByList(lstStau, "正在初始化题库题目选中状态...")
             strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02 IN (" & strTemp & ")"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             ' Rows under this item are reset together with the chosen items.
             strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02='撞大运'"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "题库题目选中状态初始化完成.")
         Else
@@ -98,7 +99,7 @@ Public Class frmMnew
             '初始化抽奖名单
             GetStauByList(lstStau, "正在初始化抽奖名单...")
             strSQL = "UPDATE tzMaward SET F05='',F06='',F07=''"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "抽奖名单初始化完成.")
@@ -108,9 +109,9 @@ Public Class frmMnew
             GetStauByList(lstStau, "正在初始化排号抽签数据...")
             ' Deletes the whole draw-order table for every item, not just the checked ones.
             strSQL = "DELETE FROM tzMsort"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             strSQL = "UPDATE tzMuser SET F08='0'"
-            UpdateData(gstrConnSQL, strSQL)
+            If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             If PB.Value < Li + 1 Then PB.Value += 1
             GetStauByList(lstStau, "排号抽签数据初始化完成.")
         End If
@@ -118,17 +119,17 @@ Public Class frmMnew
         '初始化系统参数
         GetStauByList(lstStau, "正在初始化系统参数...")
         strSQL = "UPDATE tzMsystem SET SelUser='',SelTi='',SelProject='',Start='0',DTiType='',JFType='',SSGB='0'"
-        UpdateData(gstrConnSQL, strSQL)
+        If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
         If PB.Value < Li + 1 Then PB.Value += 1
         GetStauByList(lstStau, "系统参数初始化完成.")
 
 
-        GetStauByList(lstStau, "活动初始化过程全部完成.")
+        GetStauByList(lstStau, IIf(blnErr, "活动初始化过程未能全部完成.", "活动初始化过程全部完成."))
 
         PB.Value = 0
 
         gSumResultData()
-        ShowMsgIN("活动初始化过程完成。")
+        If blnErr Then ShowMsgEIN("活动初始化过程未能全部完成，部分数据未能初始化，请重试。") Else ShowMsgIN("活动初始化过程完成。")
     End Sub
 
 End Class
