@@ -105,7 +105,7 @@ Partial Public Class frmMFirst
 
         Filesdbfs = gstrAppPath & "\data"
 
-        Filedbfs = Directory.GetFileSystemEntries(Filesdbfs)
+        Filedbfs = Directory.GetFiles(Filesdbfs, "*.mdb")
         For Each FLDB In Filedbfs
             FileDBF = Path.GetFileName(FLDB)
             If FileDBF <> "DBBasic.mdb" Then

@@ -21,6 +21,7 @@ Public Class frmMain
         If gisAutoScreen = 0 Then
             Me.Height = gScreenHeight
             Me.Width = gScreenWidth
+            mnuMax.Checked = False
         Else
             Me.WindowState = FormWindowState.Maximized
         End If
@@ -110,8 +111,8 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' No return value is ever set, so this returns False for every key, including the ones handled
-    ''' below.
+    ''' The keys handled below return True; any other key goes to the base method, which runs the
+    ''' menu shortcuts.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         On Error Resume Next
@@ -148,7 +149,10 @@ Public Class frmMain
             Case Keys.Escape
                 ' Escape goes through the Closing handler, so the exit confirmation still applies.
                 Me.Close()
+            Case Else
+                Return MyBase.ProcessCmdKey(msg, keyData)
         End Select
+        Return True
     End Function
 
     Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
@@ -249,8 +253,8 @@ Public Class frmMain
     Private Sub mnuMax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMax.Click
         On Error Resume Next
         Cursor.Current = Cursors.WaitCursor
-        ' The check mark tracks the window state, so the next click reverses it.
-        If mnuMax.Checked = True Then
+        ' The window state decides, and the check mark follows it, so the next click reverses it.
+        If Me.WindowState = FormWindowState.Maximized Then
             mnuMax.Checked = False
             Me.WindowState = FormWindowState.Normal
         Else

@@ -34,7 +34,7 @@ Public Class frmMeditfen
             Exit Sub
         End If
 
-        If Not IsNumeric(N11.Text) And Len(N11.Text) > 0 Then
+        If Not IsNumeric(N11.Text) Then
             Call ShowMsgEIN(MSG12)
             N11.Focus()
             Exit Sub
