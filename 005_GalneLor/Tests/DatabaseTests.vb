@@ -136,17 +136,7 @@ Public Class DatabaseTests
         gInTreefl1(tree, "全部", "F02", "tzMaward", "")
         Assert.Equal("一中", tree.Nodes(0).Nodes(0).Text)
         ' A query that fails leaves the root alone, and says so.
-        Dim shown As New List(Of String)
-        Dim answering As New Timer() With {.Interval = 50}
-        AddHandler answering.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-                                           shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                           f.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-        answering.Start()
-        gInTreefl1(tree, "全部", "F02", "tzNoSuchTable", "")
-        answering.Dispose()
+        Dim shown As List(Of String) = AnswerFile(Nothing, Sub() gInTreefl1(tree, "全部", "F02", "tzNoSuchTable", ""))
         Assert.Empty(tree.Nodes(0).Nodes)
         Assert.Equal({"系统运行时发现错误，原因不明，请与管理员联系解决。"}, shown.ToArray())
     End Sub
