@@ -31,8 +31,7 @@ Public Class DatabaseTests
         Dim answering As New Timer() With {.Interval = 50}
         AddHandler answering.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToArray()
-                                           Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                           Dim message As String = If(text Is Nothing, f.Text, CStr(text.GetValue(f)))
+                                           Dim message As String = If(MessageText(f), f.Text)
                                            If Not message.StartsWith("试用版只能使用20次") Then Throw New Refused(message)
                                            f.DialogResult = DialogResult.OK
                                        Next

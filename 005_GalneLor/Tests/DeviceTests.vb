@@ -14,25 +14,12 @@ Public Class DeviceTests
         Dim bt As Button = CType(Ctl(f, "btTestSMS"), Button)
         Dim page As TabPage = CType(bt.Parent, TabPage)
         CType(page.Parent, TabControl).SelectedTab = page
-        Dim answering As New Timer()
-        answering.Interval = 50
-        AddHandler answering.Tick, Sub()
-                                       For Each w As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If Not w.Modal Then Continue For
-                                           Dim box As TextBox = w.Controls.OfType(Of TextBox)().FirstOrDefault()
-                                           Dim text As FieldInfo = w.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                           shown.Add(w.Text & "|" & If(text Is Nothing, "", CStr(text.GetValue(w))))
-                                           If box IsNot Nothing Then box.Text = number
-                                           w.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-        answering.Start()
-        Try
-            bt.PerformClick()
-        Finally
-            answering.Stop()
-            answering.Dispose()
-        End Try
+        AnswerEachModal(Sub(w)
+                            Dim box As TextBox = w.Controls.OfType(Of TextBox)().FirstOrDefault()
+                            shown.Add(w.Text & "|" & MessageText(w))
+                            If box IsNot Nothing Then box.Text = number
+                            w.DialogResult = DialogResult.OK
+                        End Sub, Sub() bt.PerformClick())
         Return shown
     End Function
 

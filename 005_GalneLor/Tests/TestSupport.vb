@@ -27,13 +27,12 @@ Public Module TestSupport
         Return gstrConnSQL
     End Function
 
-    ' Runs action on this thread; every modal message box or dialog that opens meanwhile is closed with answer.
-    Public Sub AnswerDialogs(ByVal answer As DialogResult, ByVal action As Action)
-        Dim answering As New Timer()
-        answering.Interval = 50
+    ' Runs action on this thread; every 50 ms meanwhile, each modal window open is handed to answer.
+    Public Sub AnswerEachModal(ByVal answer As Action(Of Form), ByVal action As Action)
+        Dim answering As New Timer With {.Interval = 50}
         AddHandler answering.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If f.Modal Then f.DialogResult = answer
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                           answer(f)
                                        Next
                                    End Sub
         answering.Start()
@@ -45,34 +44,34 @@ Public Module TestSupport
         End Try
     End Sub
 
+    ' The text of a message box, or Nothing for any other window.
+    Public Function MessageText(ByVal f As Form) As String
+        Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return If(text Is Nothing, Nothing, CStr(text.GetValue(f)))
+    End Function
+
+    ' Runs action on this thread; every modal message box or dialog that opens meanwhile is closed with answer.
+    Public Sub AnswerDialogs(ByVal answer As DialogResult, ByVal action As Action)
+        AnswerEachModal(Sub(f) f.DialogResult = answer, action)
+    End Sub
+
     ' Runs action on this thread; a file dialog that opens meanwhile gets fileName typed in its name box and is taken
     ' with its accept button, or is cancelled when fileName is Nothing; a message box is closed. Returns the messages.
     Public Function AnswerFile(ByVal fileName As String, ByVal action As Action) As List(Of String)
         Dim shown As New List(Of String)
-        Dim answering As New Timer With {.Interval = 50}
-        AddHandler answering.Tick, Sub()
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If Not d.Modal Then Continue For
-                                           Dim text As FieldInfo = d.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                           If text IsNot Nothing Then
-                                               shown.Add(CStr(text.GetValue(d))) : d.DialogResult = DialogResult.OK
-                                           ElseIf fileName Is Nothing Then
-                                               d.DialogResult = DialogResult.Cancel
-                                           Else
-                                               For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-                                                   box.Text = fileName
-                                               Next
-                                               If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
-                                           End If
-                                       Next
-                                   End Sub
-        answering.Start()
-        Try
-            action()
-        Finally
-            answering.Stop()
-            answering.Dispose()
-        End Try
+        AnswerEachModal(Sub(d)
+                            Dim text As String = MessageText(d)
+                            If text IsNot Nothing Then
+                                shown.Add(text) : d.DialogResult = DialogResult.OK
+                            ElseIf fileName Is Nothing Then
+                                d.DialogResult = DialogResult.Cancel
+                            Else
+                                For Each box As ComboBox In d.Controls.OfType(Of ComboBox)().Where(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
+                                    box.Text = fileName
+                                Next
+                                If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+                            End If
+                        End Sub, action)
         Return shown
     End Function
 
