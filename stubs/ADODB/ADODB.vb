@@ -1,5 +1,5 @@
 ' Stand-in for ADODB (Microsoft ActiveX Data Objects 2.x interop), which needs COM and the Jet OLE DB provider:
-' Connection, Recordset and Stream with the members mGen.3 uses, working over the Jet stand-in (namespace OleDb).
+' Connection, Recordset and Stream with the members mGen.FilesAndLists uses, working over the Jet stand-in (namespace OleDb).
 ' A Recordset reads its rows at Open (a client-side cursor) and Filter narrows them; a Stream gathers bytes, such as
 ' a Field's blob, and saves them to a file.
 

@@ -1,5 +1,5 @@
 ' Stand-in for DevComponents DotNetBar (commercial, served by no registry): plain WinForms controls with only the
-' members frmFormdev and mGen.8 use. The side bar shows its panels as headers and the expanded panel's items as
+' members frmFormdev and mGen.Totals use. The side bar shows its panels as headers and the expanded panel's items as
 ' buttons, raising ItemClick with the clicked item as sender; the tab control shows the selected tab's panel beside
 ' a strip of tab headers; the expandable splitter resizes its control when dragged and collapses it when clicked.
 
