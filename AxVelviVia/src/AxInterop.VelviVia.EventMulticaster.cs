@@ -7,9 +7,8 @@ namespace AxVelviVia {
         }
 
         public virtual void ReceiveMsg() {
-            System.EventArgs e = new System.EventArgs();
             // Sender is parent, so handlers see the host wrapper, not this object.
-            parent.RaiseOnReceiveMsg(parent, e);
+            parent.RaiseOnReceiveMsg(parent, new System.EventArgs());
         }
     }
 }
