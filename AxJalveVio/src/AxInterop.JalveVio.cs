@@ -1,10 +1,8 @@
-using Microsoft.Win32;
 using System;
 using System.Runtime.InteropServices;
 using System.Runtime.CompilerServices;
 using System.ComponentModel;
 using System.Windows.Forms;
-using System.Drawing.Design;
 using AxHost = AxHostStandIn.AxHost;
 
 namespace AxJalveVio
