@@ -11,10 +11,8 @@ namespace VelviVia{
 
         private void Init()
         {
-            UCOMIConnectionPoint tmpConnectionPoint = null;
             Guid tmpIID = new Guid(new byte[] { 0x47, 0xEA, 120, 0xA1, 220, 0x6F, 144, 0x42, 0x92, 0x89, 0x12, 220, 9, 2, 0xA2, 0x74 });
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpIID, out tmpConnectionPoint);
-            m_ConnectionPoint = tmpConnectionPoint;
+            m_ConnectionPointContainer.FindConnectionPoint(ref tmpIID, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         public void add_ReceiveMsg(__ObrezoSMSControl_ReceiveMsgEventHandler handler)
@@ -46,20 +44,20 @@ namespace VelviVia{
             {
                 // The list is null before the first add and after the last removal: nothing to remove.
                 if (m_aEventSinkHelpers == null) return;
-                int aCnt = m_aEventSinkHelpers.Count;
-                // aCnt is read before RemoveAt, so aCnt == 1 below means the list held only this
+                int count = m_aEventSinkHelpers.Count;
+                // count is read before RemoveAt, so count == 1 below means the list held only this
                 // sink and is now empty.
-                for (int cnt = 0; cnt < aCnt; cnt++)
+                for (int i = 0; i < count; i++)
                 {
-                    __ObrezoSMSControl_SinkHelper tmpSinkHelper = (__ObrezoSMSControl_SinkHelper)(m_aEventSinkHelpers[cnt]);
+                    __ObrezoSMSControl_SinkHelper tmpSinkHelper = (__ObrezoSMSControl_SinkHelper)(m_aEventSinkHelpers[i]);
                     if (tmpSinkHelper.m_ReceiveMsgDelegate != null)
                     {
                         if (tmpSinkHelper.m_ReceiveMsgDelegate.Equals(handler))
                         {
 
-                            m_aEventSinkHelpers.RemoveAt(cnt);
+                            m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(tmpSinkHelper.m_dwCookie);
-                            if (aCnt == 1)
+                            if (count == 1)
                             {
                                 // this was the last sink, so we need to release our connection point.
                                 Marshal.ReleaseComObject(m_ConnectionPoint);
