@@ -2,7 +2,6 @@ using System;
 using System.Runtime.InteropServices;
 using System.Threading;
 using System.Collections;
-using System.Runtime.InteropServices.ComTypes;
 
 namespace JalveVio
 {
@@ -19,11 +18,9 @@ namespace JalveVio
 
         private void Init()
         {
-            UCOMIConnectionPoint pCP = null;
-            Guid g = new Guid(new byte[] { 0xB8, 0x97, 0x04, 0x5B, 0x5E, 0x73, 0xF9, 0x42, 0xAE, 0x7E, 0xE2, 0x0C, 0xE9, 0x9A, 0x4D, 0x8D });
+            Guid iid = new Guid(new byte[] { 0xB8, 0x97, 0x04, 0x5B, 0x5E, 0x73, 0xF9, 0x42, 0xAE, 0x7E, 0xE2, 0x0C, 0xE9, 0x9A, 0x4D, 0x8D });
             // Every later Advise and Unadvise goes through the connection point found for this ID.
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            m_ConnectionPoint = (UCOMIConnectionPoint)pCP;
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out m_ConnectionPoint);
             m_aEventSinkHelpers = new ArrayList();
         }
 
@@ -68,8 +65,8 @@ namespace JalveVio
             {
                 if (m_aEventSinkHelpers != null)
                 {
-                    var c = m_aEventSinkHelpers.Count;
-                    for (int i = 0; i < c; i++)
+                    var count = m_aEventSinkHelpers.Count;
+                    for (int i = 0; i < count; i++)
                     {
                         __TallaRia_SinkHelper helper = (__TallaRia_SinkHelper)m_aEventSinkHelpers[i];
                         // Each helper holds just one delegate kind, so helpers for the other
@@ -81,9 +78,9 @@ namespace JalveVio
                             // removed even if Unadvise throws.
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
-                            if (c == 1)
+                            if (count == 1)
                             {
-                                // c is the count taken before RemoveAt, so 1 means the list is now
+                                // count is taken before RemoveAt, so 1 means the list is now
                                 // empty. Releasing and nulling here sends the next add back
                                 // through Init.
                                 Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -135,15 +132,15 @@ namespace JalveVio
             {
                 if (m_aEventSinkHelpers != null)
                 {
-                    var c = m_aEventSinkHelpers.Count;
-                    for (int i = 0; i < c; i++)
+                    var count = m_aEventSinkHelpers.Count;
+                    for (int i = 0; i < count; i++)
                     {
                         __TallaRia_SinkHelper helper = (__TallaRia_SinkHelper)m_aEventSinkHelpers[i];
                         if (helper.m_KeyEventDelegate != null && helper.m_KeyEventDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
-                            if (c == 1)
+                            if (count == 1)
                             {
                                 Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
@@ -194,15 +191,15 @@ namespace JalveVio
             {
                 if (m_aEventSinkHelpers != null)
                 {
-                    var c = m_aEventSinkHelpers.Count;
-                    for (int i = 0; i < c; i++)
+                    var count = m_aEventSinkHelpers.Count;
+                    for (int i = 0; i < count; i++)
                     {
                         __TallaRia_SinkHelper helper = (__TallaRia_SinkHelper)m_aEventSinkHelpers[i];
                         if (helper.m_BaseEventDelegate != null && helper.m_BaseEventDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
-                            if (c == 1)
+                            if (count == 1)
                             {
                                 Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;

@@ -1,6 +1,6 @@
-// Interop types of the keypad base station control (JalveVio) that the first commit lacks: the default
-// interface the wrapper calls, the source interface its events come through, the event interface, delegates
-// and sink helper the event provider uses, and the provider's other partial half.
+// Interop types of the keypad base station control (JalveVio): the default interface the wrapper calls, the
+// source interface its events come through, the event interface, delegates and sink helper the event provider
+// uses, and the provider's other partial half.
 using System;
 using System.Runtime.InteropServices;
 
