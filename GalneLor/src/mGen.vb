@@ -92,14 +92,8 @@ Partial Module mGen
     Public gSMS06 As String
     '=============排名设置==========
     Public gPFQ01, gPFQ02, gPFQ09 As Integer
-    ''' <summary>
-    ''' Both names are Integer.
-    ''' </summary>
     Public gHideCJS, gHideCJE As Integer
     Public gCLSleep As Single
-    ''' <summary>
-    ''' Both names are String.
-    ''' </summary>
     Public gCLbackL, gCLbackR As String
     Public gGBT, gGBL, gGBW, gGBH As Integer
     '系统入口
