@@ -31,9 +31,9 @@ Partial Module mGen
         Dim j As Integer
         For k = 0 To conMnu.MenuItems.Count - 1
             conMnu.MenuItems.Item(k).Text = GetLanguage(conMnu.MenuItems.Item(k).Text)
-            If DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Count > 0 Then
-                For j = 0 To DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Count - 1
-                    DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Item(j).Text = GetLanguage(DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Item(j).Text)
+            If conMnu.MenuItems.Item(k).MenuItems.Count > 0 Then
+                For j = 0 To conMnu.MenuItems.Item(k).MenuItems.Count - 1
+                    conMnu.MenuItems.Item(k).MenuItems.Item(j).Text = GetLanguage(conMnu.MenuItems.Item(k).MenuItems.Item(j).Text)
                 Next j
             End If
         Next
@@ -235,18 +235,15 @@ outmyproc: '
     End Function
     '小时数
     Public Function Timeh(ByVal T1 As String, ByVal T2 As String) As Single
-        Dim YR As Single = DateDiff(DateInterval.Hour, CDate(T1), CDate(T2))
-        Timeh = YR
+        Timeh = DateDiff(DateInterval.Hour, CDate(T1), CDate(T2))
     End Function
     '分钟数
     Public Function Times(ByVal T1 As String, ByVal T2 As String) As Long
-        Dim YR As Long = DateDiff(DateInterval.Minute, CDate(T1), CDate(T2))
-        Times = YR
+        Times = DateDiff(DateInterval.Minute, CDate(T1), CDate(T2))
     End Function
     '秒数
     Public Function Timess(ByVal T1 As String, ByVal T2 As String) As Long
-        Dim YR As Long = DateDiff(DateInterval.Second, CDate(T1), CDate(T2))
-        Timess = YR
+        Timess = DateDiff(DateInterval.Second, CDate(T1), CDate(T2))
     End Function
     '通过TREEVIEW：遍历子节点
     Public Sub gClearTreeNodes(ByRef Nds As TreeNodeCollection)
