@@ -324,12 +324,12 @@ outmyproc: '
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
         Do While (myDR.Read())
             nod = New TreeNode(myDR.Item(0))
@@ -337,7 +337,7 @@ outmyproc: '
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 2
         Loop
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
@@ -361,14 +361,14 @@ ErrTree:
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
-        Dim myDR1 As DataRow
+        Dim myRow As DataRow
         Dim dsdtl As New DataSet
         Dim nodfl As TreeNode
         Dim Sqlstr1 As String
@@ -382,10 +382,10 @@ ErrTree:
             dsdtl.Clear()
             dsdtl = GetDataFromDB(gstrConnSQL, Sqlstr1)
             If dsdtl.Tables(0).Rows.Count > 0 Then
-                For Each myDR1 In dsdtl.Tables(0).Rows
-                    nodfl = New TreeNode(myDR1.Item(1))
+                For Each myRow In dsdtl.Tables(0).Rows
+                    nodfl = New TreeNode(myRow.Item(1))
                     nodfl.ImageIndex = 2
-                    nodfl.Tag = CStr(myDR1.Item(0))
+                    nodfl.Tag = CStr(myRow.Item(0))
                     nod.Nodes.Add(nodfl)
                 Next
             End If
@@ -393,7 +393,7 @@ ErrTree:
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 0
         End While
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
@@ -417,14 +417,14 @@ ErrTree:
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
-        Dim myDR1 As DataRow
+        Dim myRow As DataRow
         Dim dsdtl As New DataSet
         Dim nodfl As TreeNode
         Dim Sqlstr1 As String
@@ -438,8 +438,8 @@ ErrTree:
             dsdtl.Clear()
             dsdtl = GetDataFromDB(gstrConnSQL, Sqlstr1)
             If dsdtl.Tables(0).Rows.Count > 0 Then
-                For Each myDR1 In dsdtl.Tables(0).Rows
-                    nodfl = New TreeNode(myDR1.Item(0))
+                For Each myRow In dsdtl.Tables(0).Rows
+                    nodfl = New TreeNode(myRow.Item(0))
                     nodfl.ImageIndex = 2
                     nodfl.Tag = "record"
                     nod.Nodes.Add(nodfl)
@@ -449,7 +449,7 @@ ErrTree:
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 0
         End While
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
