@@ -29,9 +29,9 @@ Partial Module mGen
         If bytes.Length > 0 Then
             ' The stream wraps the same array and is writable. After Write the Position sits at
             ' the end, so a reader has to seek back to 0 first.
-            Dim himemorystream As New MemoryStream(bytes, True)
-            himemorystream.Write(bytes, 0, bytes.Length)
-            ReadImageFDB = himemorystream
+            Dim memStream As New MemoryStream(bytes, True)
+            memStream.Write(bytes, 0, bytes.Length)
+            ReadImageFDB = memStream
         End If
         myConnection.Close()
     End Function
@@ -207,13 +207,13 @@ Partial Module mGen
                 If File.Exists(fileName) Then
                     Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                     Dim fileExt As String = System.IO.Path.GetExtension(fileName)
-                    Dim len0 As Long = fs.Length
-                    Dim bytes2(0 To len0 - 1) As Byte
-                    fs.Read(bytes2, 0, len0)
+                    Dim fileLength As Long = fs.Length
+                    Dim fileBytes(0 To fileLength - 1) As Byte
+                    fs.Read(fileBytes, 0, fileLength)
                     fs.Close()
                     ' New files pass 1 here. gWriteFileInTextBox passes 0 when a row with the id
                     ' already exists.
-                    If UpdateFile(bytes2, DBT, TN, strF, strFID, fileExt, 1) Then
+                    If UpdateFile(fileBytes, DBT, TN, strF, strFID, fileExt, 1) Then
                         txtB.Text = strFID
                         gWriteFileToUT = True
                     Else
@@ -241,10 +241,10 @@ Partial Module mGen
             If File.Exists(fileName) Then
                 Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                 Dim fileExt As String = System.IO.Path.GetExtension(fileName)
-                Dim len0 As Integer = fs.Length
-                Dim bytes2(0 To len0 - 1) As Byte
-                fs.Read(bytes2, 0, len0)
-                If Not UpdateFile(bytes2, "tzPfiles", mTableName, strF, strFID, fileExt, 1) Then strFID = ""
+                Dim fileLength As Integer = fs.Length
+                Dim fileBytes(0 To fileLength - 1) As Byte
+                fs.Read(fileBytes, 0, fileLength)
+                If Not UpdateFile(fileBytes, "tzPfiles", mTableName, strF, strFID, fileExt, 1) Then strFID = ""
                 fs.Close()
             Else
                 ShowMsgEIN("指定路径找不到文件。")
@@ -272,12 +272,12 @@ WriteFailed:
             If File.Exists(fileName) Then
                 Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                 Dim fileExt As String = System.IO.Path.GetExtension(fileName)
-                Dim len0 As Long = fs.Length
-                Dim bytes2(0 To len0 - 1) As Byte
-                fs.Read(bytes2, 0, len0)
+                Dim fileLength As Long = fs.Length
+                Dim fileBytes(0 To fileLength - 1) As Byte
+                fs.Read(fileBytes, 0, fileLength)
                 If Len(txtBox.Text) = 0 Then
                     strFID = gGetFileID()
-                    If UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
+                    If UpdateFile(fileBytes, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
                 Else
                     sqlstr = "select ID from tzPfiles WHERE tName='" & Replace(tableName, "'", "''") & "' and tFileID='" & Replace(txtBox.Text, "'", "''") & "'"
                     ' The row count for this table and id decides between storing under a new id
@@ -285,9 +285,9 @@ WriteFailed:
                     lngRecCount = ReadDataCount(gstrConnSQL, sqlstr)
                     If lngRecCount = 0 Then
                         strFID = gGetFileID()
-                        If UpdateFile(bytes2, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
+                        If UpdateFile(fileBytes, "tzPfiles", tableName, strF, strFID, fileExt, 1) Then txtBox.Text = strFID
                     Else
-                        UpdateFile(bytes2, "tzPfiles", tableName, strF, txtBox.Text, fileExt, 0)
+                        UpdateFile(fileBytes, "tzPfiles", tableName, strF, txtBox.Text, fileExt, 0)
                     End If
                 End If
                 fs.Close()
