@@ -31,7 +31,7 @@ Partial Module mGen
                             For j = 2 To .Cols - 1
                                 strColTag = .Cell(0, j).Tag
                                 strField = strField & strColTag & ","
-                                If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                                If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                     If .Cell(i, j).Text = "" Then
                                         .Cell(i, j).Text = 0
                                     End If
@@ -70,7 +70,7 @@ Partial Module mGen
                         lngID = .Cell(i, 1).Text
                         For j = 2 To .Cols - 1
                             strColTag = .Cell(0, j).Tag
-                            If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                            If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = 0
                                 End If
@@ -149,12 +149,12 @@ Partial Module mGen
                             strValue = strValue & "@" & strColTag & ","
 
 
-                            If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                            If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = 0
                                 End If
                                 strType = "num"
-                            ElseIf .Column(j).CellType = 3 Then
+                            ElseIf .Column(j).CellType = FlexCell.Grid.CellTypeEnum.Calendar Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = Today.Date
                                 End If
@@ -212,12 +212,12 @@ Partial Module mGen
                     For j = 2 To .Cols - 1
                         strColTag = .Cell(0, j).Tag
                         strSQL = strSQL & strColTag & "=@" & strColTag & ","
-                        If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                        If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                             If .Cell(i, j).Text = "" Then
                                 .Cell(i, j).Text = 0
                             End If
                             strType = "num"
-                        ElseIf .Column(j).CellType = 3 Then
+                        ElseIf .Column(j).CellType = FlexCell.Grid.CellTypeEnum.Calendar Then
                             If .Cell(i, j).Text = "" Then
                                 .Cell(i, j).Text = Today.Date
                             End If
