@@ -360,29 +360,29 @@ Partial Module mGen
 
     Public Sub gINtext(ByVal T1 As System.Windows.Forms.TextBox)
         On Error Resume Next
-        Dim fsourcename, str1, destName As String
-        Dim fileNum, fileLenght As Integer
-        Dim intMaxLenght As Integer
-        intMaxLenght = T1.MaxLength
+        Dim fsourcename, strLine, strText As String
+        Dim fileNum, fileLength As Integer
+        Dim intMaxLength As Integer
+        intMaxLength = T1.MaxLength
         Dim DLG As New System.Windows.Forms.OpenFileDialog
         DLG.Filter = "Text Files (*.txt)|*.txt"
         If DLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Len(DLG.FileName) > 0 Then
                 fsourcename = DLG.FileName
-                fileLenght = FileLen(fsourcename)
-                If (fileLenght > intMaxLenght) Then
+                fileLength = FileLen(fsourcename)
+                If (fileLength > intMaxLength) Then
                     ShowMsgEIN("该文件过大，只能显示部分文本。")
                 End If
                 fileNum = FreeFile()
                 FileOpen(fileNum, fsourcename, OpenMode.Input)
-                Do Until EOF(fileNum) Or Len(destName) >= intMaxLenght
-                    str1 = LineInput(fileNum)
-                    destName = destName & str1 & Chr(13) & Chr(10)
+                Do Until EOF(fileNum) Or Len(strText) >= intMaxLength
+                    strLine = LineInput(fileNum)
+                    strText = strText & strLine & vbCrLf
                 Loop
                 FileClose(fileNum)
-                T1.Text = destName
-                destName = ""
-                str1 = ""
+                T1.Text = strText
+                strText = ""
+                strLine = ""
             End If
         End If
         DLG.Dispose()
@@ -407,30 +407,30 @@ Partial Module mGen
 
     Public Sub gINtext1(ByVal T1 As System.Windows.Forms.RichTextBox)
         On Error Resume Next
-        Dim fsourcename, str1, destName As String
-        Dim fileNum, fileLenght As Integer
-        Dim intMaxLenght As Integer
-        intMaxLenght = T1.MaxLength
+        Dim fsourcename, strLine, strText As String
+        Dim fileNum, fileLength As Integer
+        Dim intMaxLength As Integer
+        intMaxLength = T1.MaxLength
         Dim DLG As New System.Windows.Forms.OpenFileDialog
         DLG.Filter = "Text Files (*.txt)|*.txt"
         If DLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Len(DLG.FileName) > 0 Then
                 Dim Oldcul As String
                 fsourcename = DLG.FileName
-                fileLenght = FileLen(fsourcename)
-                If (fileLenght > intMaxLenght) Then
+                fileLength = FileLen(fsourcename)
+                If (fileLength > intMaxLength) Then
                     ShowMsgEIN("该文件过大，只能显示部分文本。")
                 End If
                 fileNum = FreeFile()
                 FileOpen(fileNum, fsourcename, OpenMode.Input)
-                Do Until EOF(fileNum) Or Len(destName) >= intMaxLenght
-                    str1 = LineInput(fileNum)
-                    destName = destName & str1 & Chr(13) & Chr(10)
+                Do Until EOF(fileNum) Or Len(strText) >= intMaxLength
+                    strLine = LineInput(fileNum)
+                    strText = strText & strLine & vbCrLf
                 Loop
                 FileClose(fileNum)
-                T1.Text = destName
-                destName = ""
-                str1 = ""
+                T1.Text = strText
+                strText = ""
+                strLine = ""
             End If
         End If
         DLG.Dispose()
