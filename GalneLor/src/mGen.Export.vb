@@ -16,8 +16,7 @@ Partial Module mGen
         Dim FieldName As String
         Dim SqlText As String
         Dim SaveFilex As SaveFileDialog
-        Dim ppp As DataSet
-        Dim iRow As Integer
+        Dim dsData As DataSet
         Dim tRow As DataRow
         Try
             i = FreeFile()
@@ -30,20 +29,19 @@ Partial Module mGen
                     FileOpen(i, SaveFilex.FileName, OpenMode.Output)
 
                     'Array for multicolumn lenght
-                    ppp = New System.Data.DataSet
-                    ppp.Clear()
-                    ppp = GetDataFromDB(gstrConnSQL, mstrSQL)
-                    iRow = ppp.Tables(0).Columns.Count
-                    intCols = iRow
+                    dsData = New System.Data.DataSet
+                    dsData.Clear()
+                    dsData = GetDataFromDB(gstrConnSQL, mstrSQL)
+                    intCols = dsData.Tables(0).Columns.Count
                     ReDim myCount(intCols - 1)
 
                     For j = 0 To intCols - 1
-                        FieldName = ppp.Tables(0).Columns.Item(j).Caption
+                        FieldName = dsData.Tables(0).Columns.Item(j).Caption
                         ' A caption for this column is looked up by table name (F01) and field
                         ' name (F02), with quotes doubled. When no row is found, the column's own
                         ' caption is used instead.
                         SqlText = "SELECT F11,F05 FROM tzMtablej WHERE F01='" & Replace(TName, "'", "''") & "' AND F02='" & Replace(FieldName, "'", "''") & "'"
-                        myCount(j) = ppp.Tables(0).Columns.Item(j).MaxLength
+                        myCount(j) = dsData.Tables(0).Columns.Item(j).MaxLength
 
                         If GetDataFromDB(gstrConnSQL, SqlText).Tables(0).Rows.Count > 0 Then
                             tRow = GetDataFromDB(gstrConnSQL, SqlText).Tables(0).Rows(0)
@@ -60,11 +58,11 @@ Partial Module mGen
                                 Print(i, tRow("F11") & "")
                             End If
                         Else
-                            If myCount(j) < Len(ppp.Tables(0).Columns.Item(j).Caption & "") Then
-                                myCount(j) = Len(ppp.Tables(0).Columns.Item(j).Caption & "")
+                            If myCount(j) < Len(dsData.Tables(0).Columns.Item(j).Caption & "") Then
+                                myCount(j) = Len(dsData.Tables(0).Columns.Item(j).Caption & "")
                             End If
                             myCount(j) = myCount(j) + 1
-                            If myCount(j) - Len(Trim(ppp.Tables(0).Columns.Item(j).Caption & "")) > 0 Then
+                            If myCount(j) - Len(Trim(dsData.Tables(0).Columns.Item(j).Caption & "")) > 0 Then
                                 Print(i, FieldName & Space(myCount(j) - Len(Trim(FieldName))))
                             Else
                                 Print(i, FieldName)
@@ -74,9 +72,9 @@ Partial Module mGen
                     ' Widths pad only this header line. Data rows below are pipe-delimited and
                     ' unpadded.
                     PrintLine(i, "")
-                    If ppp.Tables(0).Rows.Count > 0 Then
+                    If dsData.Tables(0).Rows.Count > 0 Then
 
-                        For Each tRow In ppp.Tables(0).Rows
+                        For Each tRow In dsData.Tables(0).Rows
                             lngCount = lngCount + 1
                             For j = 0 To intCols - 1
                                 ' A null still writes the "|" so fields stay in position. Every
@@ -274,8 +272,8 @@ SaveErr:
         ' The Jet Excel 8.0 provider reads .xls files and by default treats the sheet's first row
         ' as column names, so that row is not imported.
         Dim strExce As String = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & strEfile & "; Extended Properties=Excel 8.0;"
-        Dim ccon As New DataSet
-        ccon = GetDataFromDB(strExce, "select * from [Sheet1$]")
+        Dim dsExcel As New DataSet
+        dsExcel = GetDataFromDB(strExce, "select * from [Sheet1$]")
 
         Dim j As Integer
         Dim aData, CData, DD As Object
@@ -289,7 +287,7 @@ SaveErr:
         intCols1 = UpdateDataTable.Columns.Count
         iRow = 1
 
-        For Each tRow In ccon.Tables(0).Rows
+        For Each tRow In dsExcel.Tables(0).Rows
             ' Sheet rows whose first cell is empty or null are skipped.
             If Len(tRow(0) & "") > 0 Then
                 SqlField = "" : SqlValue = ""
