@@ -124,15 +124,15 @@ Partial Module mGen
                     ' The extension check is case-sensitive under the default binary comparison,
                     ' so "A.FLX" becomes "A.FLX.flx".
                     If Right(strFname, 4) <> ".flx" Then strFname = strFname & ".flx"
-                    Fgrid.SaveFile((strFname))
+                    Fgrid.SaveFile(strFname)
                 ElseIf SaveXLSFile.FilterIndex = 2 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".xls" Then strFname = strFname & ".xls"
-                    If Not Fgrid.ExportToExcel((strFname), True, False) Then GoTo SaveErr
+                    If Not Fgrid.ExportToExcel(strFname, True, False) Then GoTo SaveErr
                 ElseIf SaveXLSFile.FilterIndex = 3 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".xml" Then strFname = strFname & ".xml"
-                    Fgrid.ExportToXML((strFname))
+                    Fgrid.ExportToXML(strFname)
                 ElseIf SaveXLSFile.FilterIndex = 4 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".htm" Then strFname = strFname & ".htm"
@@ -169,7 +169,7 @@ SaveErr:
                 If Len(strOutFile) > 0 Then
                     Cursor.Current = Cursors.WaitCursor
 
-                    If (Fgrid.ExportToHTML((strOutFile))) Then
+                    If (Fgrid.ExportToHTML(strOutFile)) Then
                         ' The export is moved aside so a new file can be written under the name
                         ' the user chose. The .tmp copy is deleted once it has been copied.
                         Rename(strOutFile, strOutFile & ".tmp")
