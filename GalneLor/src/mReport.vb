@@ -59,13 +59,13 @@ Module mReport
 
     End Sub
 
-    Public Function gCreSQLFromSting(ByVal strWhere As String) As String
+    Public Function gCreSQLFromString(ByVal strWhere As String) As String
         '生成SQL执行语句
         On Error Resume Next
 
         ' An empty condition returns an empty string, and no placeholders are replaced.
         If Len(strWhere) = 0 Then
-            gCreSQLFromSting = ""
+            gCreSQLFromString = ""
 
             Exit Function
         End If
@@ -99,7 +99,7 @@ Module mReport
             strWhere = Replace(strWhere, "$MONTH", "'" & CStr(Today.Month) & "'")
         End If
 
-        gCreSQLFromSting = strWhere
+        gCreSQLFromString = strWhere
     End Function
 
 End Module
