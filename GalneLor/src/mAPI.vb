@@ -24,9 +24,6 @@ Module mAPI
 	Public Const EM_CANUNDO As Short = &HC6S
 	Public Const EM_UNDO As Short = &HC7S
 	Public Const EM_LINEFROMCHAR = &HC9
-	''' <summary>
-	''' WM_USER + 50 is &amp;H400 + &amp;H32 = &amp;H432.
-	''' </summary>
 	Public Const EM_CANPASTE = (WM_USER + 50)
 	Public Const EM_HIDESELECTION = (WM_USER + 63)
 	Public Const EM_REQUESTRESIZE = (WM_USER + 65)
@@ -113,9 +110,7 @@ Module mAPI
             ' LngStart starts at 0, so the first step counts at once.
             If LngStart + MS_DELAY <= GetTickCount() Then
                 LngStart = GetTickCount()
-                ' This 0.05 must stay equal to MS_DELAY / 1000, or the seconds counted drift from
-                ' real time.
-                dcurrtime = dcurrtime + 0.05
+                dcurrtime = dcurrtime + MS_DELAY / 1000
             End If
 
             ' Lets the form handle its messages between checks, so the screen stays responsive
