@@ -60,9 +60,6 @@ Module mMSG
     Public MSG49 As String
     Public MSG50 As String
     Public MSG51 As String
-    ''' <summary>
-    ''' The numbering jumps from MSG51 to MSG74, so no MSG52 to MSG73 field exists to reference.
-    ''' </summary>
     Public MSG74 As String
     Public MSG75 As String
     Public MSG76 As String
