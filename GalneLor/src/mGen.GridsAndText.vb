@@ -31,7 +31,7 @@ Partial Module mGen
                             For j = 2 To .Cols - 1
                                 strColTag = .Cell(0, j).Tag
                                 strField = strField & strColTag & ","
-                                If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                                If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                     If .Cell(i, j).Text = "" Then
                                         .Cell(i, j).Text = 0
                                     End If
@@ -70,7 +70,7 @@ Partial Module mGen
                         lngID = .Cell(i, 1).Text
                         For j = 2 To .Cols - 1
                             strColTag = .Cell(0, j).Tag
-                            If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                            If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = 0
                                 End If
@@ -149,12 +149,12 @@ Partial Module mGen
                             strValue = strValue & "@" & strColTag & ","
 
 
-                            If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                            If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = 0
                                 End If
                                 strType = "num"
-                            ElseIf .Column(j).CellType = 3 Then
+                            ElseIf .Column(j).CellType = FlexCell.Grid.CellTypeEnum.Calendar Then
                                 If .Cell(i, j).Text = "" Then
                                     .Cell(i, j).Text = Today.Date
                                 End If
@@ -212,12 +212,12 @@ Partial Module mGen
                     For j = 2 To .Cols - 1
                         strColTag = .Cell(0, j).Tag
                         strSQL = strSQL & strColTag & "=@" & strColTag & ","
-                        If .Column(j).Mask = 6 Or .Column(j).CellType = 2 Then
+                        If .Column(j).Mask = FlexCell.Grid.MaskEnum.GeneralNumber Or .Column(j).CellType = FlexCell.Grid.CellTypeEnum.CheckBox Then
                             If .Cell(i, j).Text = "" Then
                                 .Cell(i, j).Text = 0
                             End If
                             strType = "num"
-                        ElseIf .Column(j).CellType = 3 Then
+                        ElseIf .Column(j).CellType = FlexCell.Grid.CellTypeEnum.Calendar Then
                             If .Cell(i, j).Text = "" Then
                                 .Cell(i, j).Text = Today.Date
                             End If
@@ -360,29 +360,29 @@ Partial Module mGen
 
     Public Sub gINtext(ByVal T1 As System.Windows.Forms.TextBox)
         On Error Resume Next
-        Dim fsourcename, str1, destName As String
-        Dim fileNum, fileLenght As Integer
-        Dim intMaxLenght As Integer
-        intMaxLenght = T1.MaxLength
+        Dim fsourcename, strLine, strText As String
+        Dim fileNum, fileLength As Integer
+        Dim intMaxLength As Integer
+        intMaxLength = T1.MaxLength
         Dim DLG As New System.Windows.Forms.OpenFileDialog
         DLG.Filter = "Text Files (*.txt)|*.txt"
         If DLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Len(DLG.FileName) > 0 Then
                 fsourcename = DLG.FileName
-                fileLenght = FileLen(fsourcename)
-                If (fileLenght > intMaxLenght) Then
+                fileLength = FileLen(fsourcename)
+                If (fileLength > intMaxLength) Then
                     ShowMsgEIN("该文件过大，只能显示部分文本。")
                 End If
                 fileNum = FreeFile()
                 FileOpen(fileNum, fsourcename, OpenMode.Input)
-                Do Until EOF(fileNum) Or Len(destName) >= intMaxLenght
-                    str1 = LineInput(fileNum)
-                    destName = destName & str1 & Chr(13) & Chr(10)
+                Do Until EOF(fileNum) Or Len(strText) >= intMaxLength
+                    strLine = LineInput(fileNum)
+                    strText = strText & strLine & vbCrLf
                 Loop
                 FileClose(fileNum)
-                T1.Text = destName
-                destName = ""
-                str1 = ""
+                T1.Text = strText
+                strText = ""
+                strLine = ""
             End If
         End If
         DLG.Dispose()
@@ -407,30 +407,30 @@ Partial Module mGen
 
     Public Sub gINtext1(ByVal T1 As System.Windows.Forms.RichTextBox)
         On Error Resume Next
-        Dim fsourcename, str1, destName As String
-        Dim fileNum, fileLenght As Integer
-        Dim intMaxLenght As Integer
-        intMaxLenght = T1.MaxLength
+        Dim fsourcename, strLine, strText As String
+        Dim fileNum, fileLength As Integer
+        Dim intMaxLength As Integer
+        intMaxLength = T1.MaxLength
         Dim DLG As New System.Windows.Forms.OpenFileDialog
         DLG.Filter = "Text Files (*.txt)|*.txt"
         If DLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Len(DLG.FileName) > 0 Then
                 Dim Oldcul As String
                 fsourcename = DLG.FileName
-                fileLenght = FileLen(fsourcename)
-                If (fileLenght > intMaxLenght) Then
+                fileLength = FileLen(fsourcename)
+                If (fileLength > intMaxLength) Then
                     ShowMsgEIN("该文件过大，只能显示部分文本。")
                 End If
                 fileNum = FreeFile()
                 FileOpen(fileNum, fsourcename, OpenMode.Input)
-                Do Until EOF(fileNum) Or Len(destName) >= intMaxLenght
-                    str1 = LineInput(fileNum)
-                    destName = destName & str1 & Chr(13) & Chr(10)
+                Do Until EOF(fileNum) Or Len(strText) >= intMaxLength
+                    strLine = LineInput(fileNum)
+                    strText = strText & strLine & vbCrLf
                 Loop
                 FileClose(fileNum)
-                T1.Text = destName
-                destName = ""
-                str1 = ""
+                T1.Text = strText
+                strText = ""
+                strLine = ""
             End If
         End If
         DLG.Dispose()

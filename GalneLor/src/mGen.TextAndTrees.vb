@@ -31,9 +31,9 @@ Partial Module mGen
         Dim j As Integer
         For k = 0 To conMnu.MenuItems.Count - 1
             conMnu.MenuItems.Item(k).Text = GetLanguage(conMnu.MenuItems.Item(k).Text)
-            If DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Count > 0 Then
-                For j = 0 To DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Count - 1
-                    DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Item(j).Text = GetLanguage(DirectCast(conMnu.MenuItems.Item(k), MenuItem).MenuItems.Item(j).Text)
+            If conMnu.MenuItems.Item(k).MenuItems.Count > 0 Then
+                For j = 0 To conMnu.MenuItems.Item(k).MenuItems.Count - 1
+                    conMnu.MenuItems.Item(k).MenuItems.Item(j).Text = GetLanguage(conMnu.MenuItems.Item(k).MenuItems.Item(j).Text)
                 Next j
             End If
         Next
@@ -235,18 +235,15 @@ outmyproc: '
     End Function
     '小时数
     Public Function Timeh(ByVal T1 As String, ByVal T2 As String) As Single
-        Dim YR As Single = DateDiff(DateInterval.Hour, CDate(T1), CDate(T2))
-        Timeh = YR
+        Timeh = DateDiff(DateInterval.Hour, CDate(T1), CDate(T2))
     End Function
     '分钟数
     Public Function Times(ByVal T1 As String, ByVal T2 As String) As Long
-        Dim YR As Long = DateDiff(DateInterval.Minute, CDate(T1), CDate(T2))
-        Times = YR
+        Times = DateDiff(DateInterval.Minute, CDate(T1), CDate(T2))
     End Function
     '秒数
     Public Function Timess(ByVal T1 As String, ByVal T2 As String) As Long
-        Dim YR As Long = DateDiff(DateInterval.Second, CDate(T1), CDate(T2))
-        Timess = YR
+        Timess = DateDiff(DateInterval.Second, CDate(T1), CDate(T2))
     End Function
     '通过TREEVIEW：遍历子节点
     Public Sub gClearTreeNodes(ByRef Nds As TreeNodeCollection)
@@ -327,12 +324,12 @@ outmyproc: '
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
         Do While (myDR.Read())
             nod = New TreeNode(myDR.Item(0))
@@ -340,7 +337,7 @@ outmyproc: '
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 2
         Loop
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
@@ -364,14 +361,14 @@ ErrTree:
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
-        Dim myDR1 As DataRow
+        Dim myRow As DataRow
         Dim dsdtl As New DataSet
         Dim nodfl As TreeNode
         Dim Sqlstr1 As String
@@ -385,10 +382,10 @@ ErrTree:
             dsdtl.Clear()
             dsdtl = GetDataFromDB(gstrConnSQL, Sqlstr1)
             If dsdtl.Tables(0).Rows.Count > 0 Then
-                For Each myDR1 In dsdtl.Tables(0).Rows
-                    nodfl = New TreeNode(myDR1.Item(1))
+                For Each myRow In dsdtl.Tables(0).Rows
+                    nodfl = New TreeNode(myRow.Item(1))
                     nodfl.ImageIndex = 2
-                    nodfl.Tag = CStr(myDR1.Item(0))
+                    nodfl.Tag = CStr(myRow.Item(0))
                     nod.Nodes.Add(nodfl)
                 Next
             End If
@@ -396,7 +393,7 @@ ErrTree:
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 0
         End While
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
@@ -420,14 +417,14 @@ ErrTree:
         Else
             Sqlstr = "select Distinct " & FL & " from " & tName & " WHERE " & strWhere
         End If
-        Dim OleDbConnection1 As New OleDb.OleDbConnection()
+        Dim myConn As New OleDb.OleDbConnection()
         Dim myDR As OleDb.OleDbDataReader
         Dim nod As TreeNode
-        OleDbConnection1.ConnectionString = gstrConnSQL
-        myCmd = New OleDb.OleDbCommand(Sqlstr, OleDbConnection1)
-        OleDbConnection1.Open()
+        myConn.ConnectionString = gstrConnSQL
+        myCmd = New OleDb.OleDbCommand(Sqlstr, myConn)
+        myConn.Open()
         myDR = myCmd.ExecuteReader()
-        Dim myDR1 As DataRow
+        Dim myRow As DataRow
         Dim dsdtl As New DataSet
         Dim nodfl As TreeNode
         Dim Sqlstr1 As String
@@ -441,8 +438,8 @@ ErrTree:
             dsdtl.Clear()
             dsdtl = GetDataFromDB(gstrConnSQL, Sqlstr1)
             If dsdtl.Tables(0).Rows.Count > 0 Then
-                For Each myDR1 In dsdtl.Tables(0).Rows
-                    nodfl = New TreeNode(myDR1.Item(0))
+                For Each myRow In dsdtl.Tables(0).Rows
+                    nodfl = New TreeNode(myRow.Item(0))
                     nodfl.ImageIndex = 2
                     nodfl.Tag = "record"
                     nod.Nodes.Add(nodfl)
@@ -452,7 +449,7 @@ ErrTree:
             tvwroot.Nodes.Add(nod)
             nod.ImageIndex = 0
         End While
-        OleDbConnection1.Close()
+        myConn.Close()
         tvwDept.ExpandAll()
         MsgBar(Nothing, False)
         Exit Sub
