@@ -1,5 +1,5 @@
 
-' The databases (issue 3): the login of frmMFirst on the shipped databases, the Jet SQL the code sends, and the
+' The databases: the login of frmMFirst on the shipped databases, the Jet SQL the code sends, and the
 ' Excel import of frmMindata, all through the Jet stand-in.
 Public Class DatabaseTests
 

@@ -1,5 +1,5 @@
 
-' Issue 4, on the sample activity: 基础设置's SMS test (btTestSMS) through frmMsetup's own handler and the SMS
+' The devices, on the sample activity: 基础设置's SMS test (btTestSMS) through frmMsetup's own handler and the SMS
 ' modem behind AxVelviVia.AxObrezoSMSControl; a wireless keypad's vote through AxJalveVio.AxTallaRia into
 ' frmFpwpfk's KeyVote handler. The base station accepts no licence key and sends nothing itself, so the vote is
 ' the test's own call on the sink the wrapper advised, behind that check.

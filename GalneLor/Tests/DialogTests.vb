@@ -1,4 +1,4 @@
-' The dialogs of issue 9, each through its own buttons on the sample activity: 选手/评委设置 (frmMuser),
+' The dialogs, each through its own buttons on the sample activity: 选手/评委设置 (frmMuser),
 ' 活动项目 (frmMproject), 界面属性 (frmFormset) and 创建选题板界面 (frmFormcreate).
 Public Class DialogTests
 

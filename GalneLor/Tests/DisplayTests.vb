@@ -1,5 +1,5 @@
 
-' Display screens (issue 7): a generic screen (frmFgen) plays the music its tzForm row names, F06 the file and F07 the
+' Display screens: a generic screen (frmFgen) plays the music its tzForm row names, F06 the file and F07 the
 ' play count, in the media player; F14 says whether it starts at once.
 Public Class DisplayTests
 

@@ -1,4 +1,4 @@
-' Issue 6, on the sample activity: 基础设置 (frmMsetup)'s base-score editor T41, whose Plus/Minus buttons go through
+' The editors, on the sample activity: 基础设置 (frmMsetup)'s base-score editor T41, whose Plus/Minus buttons go through
 ' the form's own EditorButtonClick handler, saved by 确定 into tzMsysSetup.D01; 界面设计 (frmFormdev)'s side bar,
 ' whose item goes through SBar_ItemClick to FormCreat, and its save into tzFormz1; the designer's settings, copy,
 ' paste, delete and close; its 复制 (frmMdatacopy), which copies a screen's design rows.

@@ -1,5 +1,5 @@
 
-' Opening the display screens (issue 8): OpenForm and its family in mGen.OpenForm.vb, reached from frmMain's menus and
+' Opening the display screens: OpenForm and its family in mGen.OpenForm.vb, reached from frmMain's menus and
 ' keys and from the page keys of the display forms, on the shipped sample activity.
 Public Class OpenFormTests
 

@@ -1,5 +1,5 @@
 
-' Issue 10, on the sample activity: 分数处理 (gSumResultData with and without the D07 formula, a bad formula,
+' Scores, on the sample activity: 分数处理 (gSumResultData with and without the D07 formula, a bad formula,
 ' the ranking shown by 分数查询), 分数修改 (frmMeditfen), the card-mode 提交分数 and 指定选手 of frmFpwpfk with its 选手得分
 ' box (frmGBMsgBox), the individual award text of 颁奖典礼 (GetAwardTextPn), and the help (gOpenHelp).
 Public Class ScoreTests
