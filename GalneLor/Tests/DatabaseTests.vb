@@ -14,7 +14,7 @@ Public Class DatabaseTests
         Return obj.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj, Nothing)
     End Function
 
-    Private Shared Function OpenForm(ByVal typeName As String) As Form
+    Private Shared Function OpenedForm(ByVal typeName As String) As Form
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = typeName)
     End Function
 
@@ -80,19 +80,19 @@ Public Class DatabaseTests
         Assert.Equal("1", gFenInType)
         Assert.Equal("0", gUserID)
         AssertCounters(21)
-        Dim main As Form = OpenForm("frmMain")
+        Dim main As Form = OpenedForm("frmMain")
         Assert.NotNull(main)
         Dim items = CType(Member(main, "mnuRun1"), MenuItem).MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)
         Assert.Equal({"活动规则", "排号抽签"}, items.ToArray())
         main.Dispose()
 
         Assert.StartsWith("试用次数超过了20次", Login(""))
-        Assert.Null(OpenForm("frmMain"))
+        Assert.Null(OpenedForm("frmMain"))
         AssertCounters(21)
 
         UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=0")
         Assert.StartsWith("试用次数超过了20次", Login(""))
-        Assert.Null(OpenForm("frmMain"))
+        Assert.Null(OpenedForm("frmMain"))
         Assert.Equal(0, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
     End Sub
 
@@ -112,7 +112,7 @@ Public Class DatabaseTests
     Public Sub WrongPasswordIsRefused()
         UseFreshData()
         Assert.Equal("密码输入错误。", Login("x"))
-        Assert.Null(OpenForm("frmMain"))
+        Assert.Null(OpenedForm("frmMain"))
         AssertCounters(0)
     End Sub
 
