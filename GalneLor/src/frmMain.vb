@@ -59,16 +59,12 @@ Public Class frmMain
 
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         On Error Resume Next
-        Dim ans1
         ' The default button is No, so pressing Enter cancels the exit.
-        ans1 = MsgBox("真的要退出星海活动管理系统吗？", (vbYesNo + vbDefaultButton2 + vbQuestion), "请回答")
-        If ans1 = vbYes Then
-            ' gDelFile runs only when the user confirms, before the application shuts down.
+        If MsgBox("真的要退出星海活动管理系统吗？", (vbYesNo + vbDefaultButton2 + vbQuestion), "请回答") = vbYes Then
             Call gDelFile()
             End
             e.Cancel = False
         Else
-            ' Cancelling keeps the main window open.
             e.Cancel = True
         End If
     End Sub
@@ -105,8 +101,7 @@ Public Class frmMain
     End Sub
 
     Private Sub OpenFormClick(ByVal sender As Object, ByVal e As EventArgs)
-        ' The menu text is the form key, so renaming an item changes what it opens. The late-bound
-        ' .text call needs Option Strict Off.
+        ' The menu text is the form key, so renaming an item changes what it opens.
         OpenForm(sender.text)
     End Sub
 
