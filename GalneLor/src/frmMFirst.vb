@@ -98,20 +98,20 @@ Partial Public Class frmMFirst
 
 
         '-----列出所有数据库
-        Dim Filesdbfs As String
-        Dim Filedbfs() As String
-        Dim FLDB As String
-        Dim FileDBF As String
+        Dim strDataPath As String
+        Dim strFiles() As String
+        Dim strFile As String
+        Dim strName As String
 
-        Filesdbfs = gstrAppPath & "\data"
+        strDataPath = gstrAppPath & "\data"
 
-        Filedbfs = Directory.GetFiles(Filesdbfs, "*.mdb")
-        For Each FLDB In Filedbfs
-            FileDBF = Path.GetFileName(FLDB)
-            If FileDBF <> "DBBasic.mdb" Then
+        strFiles = Directory.GetFiles(strDataPath, "*.mdb")
+        For Each strFile In strFiles
+            strName = Path.GetFileName(strFile)
+            If strName <> "DBBasic.mdb" Then
                 '--获取不带后缀的文件名称
-                FileDBF = Microsoft.VisualBasic.Left(FileDBF, InStrRev(FileDBF, ".") - 1)
-                txtUser.Items.Add(FileDBF)
+                strName = Microsoft.VisualBasic.Left(strName, InStrRev(strName, ".") - 1)
+                txtUser.Items.Add(strName)
             End If
         Next
 
