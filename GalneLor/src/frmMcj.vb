@@ -11,7 +11,7 @@ Public Class frmMcj
 
     Public Shared mTableName As String
     Private mstrType As String
-    Private mAxcellID As Short
+    Private mActiveRow As Short
     Private mstrSQL As String
 
     Private Sub frmMcj_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -139,7 +139,7 @@ Public Class frmMcj
     End Sub
 
     Private Sub Grid1_EnterRow(ByVal Sender As Object, ByVal e As FlexCell.Grid.EnterRowEventArgs) Handles Grid1.EnterRow
-        mAxcellID = CShort(e.Row)
+        mActiveRow = e.Row
     End Sub
 
     Private Sub btINdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btINdata.Click

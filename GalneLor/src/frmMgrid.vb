@@ -17,7 +17,7 @@ Public Class frmMgrid
     Public Shared mTableName As String
 
     Dim mstrType As String
-    Dim mAxcellID As Short
+    Dim mActiveRow As Short
     Private Sub frmMgrid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         cmdAdd.Text = MSG23
@@ -335,6 +335,6 @@ Public Class frmMgrid
         End Select
     End Sub
     Private Sub Grid1_EnterRow(ByVal Sender As Object, ByVal e As FlexCell.Grid.EnterRowEventArgs) Handles Grid1.EnterRow
-        mAxcellID = e.Row
+        mActiveRow = e.Row
     End Sub
 End Class
