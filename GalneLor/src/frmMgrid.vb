@@ -246,11 +246,9 @@ Public Class frmMgrid
         If mTableName = "tzMsort" Then
             Select Case e.Col
                 Case 6
-                    Dim tstrFileName As String
                     Dim cd As New OpenFileDialog
                     If cd.ShowDialog() = DialogResult.OK Then
-                        tstrFileName = cd.FileName
-                        Grid1.ActiveCell.Text = tstrFileName
+                        Grid1.ActiveCell.Text = cd.FileName
                         Grid1.Cell(e.Row, 0).Tag = "E"
                     End If
                     cd.Dispose()
@@ -282,9 +280,7 @@ Public Class frmMgrid
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
-        Dim mblnOk As Boolean
-        mblnOk = gSaveEditGrid(Grid1, mTableName, False, False)
-        If mblnOk Then
+        If gSaveEditGrid(Grid1, mTableName, False, False) Then
             Call ShowMsgIN(MSG21)
         Else
             Call ShowMsgEIN(MSG8)
@@ -297,17 +293,16 @@ Public Class frmMgrid
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         On Error Resume Next
-        ' Is is a keyword, so [iS] needs brackets. All three variables are Long.
-        Dim i, [iS], iE As Long
+        Dim i, iFirst, iLast As Long
         If Grid1.Rows = 0 Then Exit Sub
-        [iS] = Grid1.Selection.FirstRow
-        iE = Grid1.Selection.LastRow
+        iFirst = Grid1.Selection.FirstRow
+        iLast = Grid1.Selection.LastRow
         ' A LastRow of 0 means only the header is selected, so there is nothing to delete.
-        If iE = 0 Then Call ShowMsgEIN(MSG16) : Exit Sub
+        If iLast = 0 Then Call ShowMsgEIN(MSG16) : Exit Sub
         If Not ShowMsgQ(MSG15) Then
             Exit Sub
         End If
-        For i = [iS] To iE
+        For i = iFirst To iLast
             ' The ID comes from hidden column 1. Val and CLng turn blank or non-numeric text into
             ' a number, so a row that was never saved gives ID=0.
             Call UpdateData(gstrConnSQL, "DELETE FROM " & mTableName & " WHERE ID=" & CLng(Val(Grid1.Cell(i, 1).Text)))
@@ -319,8 +314,7 @@ Public Class frmMgrid
     Private Sub RightGClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOut1.Click, mnuOut2.Click, mnuP1.Click, mnuP2.Click, mnuP3.Click
         On Error Resume Next
         ' Each menu item's MergeOrder picks the action, from 0 (mnuOut1, left at its default) to
-        ' 4. Changing a MergeOrder in the designer changes what that item does. The late-bound
-        ' sender.mergeorder call relies on Option Strict Off.
+        ' 4. Changing a MergeOrder in the designer changes what that item does.
         Select Case sender.mergeorder
             Case 0
                 Call gOutGridToExcel(Grid1)
