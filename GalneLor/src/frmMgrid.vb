@@ -169,60 +169,60 @@ Public Class frmMgrid
             .Column(16).CellType = CellTypeEnum.Button
             .Column(17).CellType = CellTypeEnum.Button
             Call ReadDataFromDBF(gstrConnSQL, "SELECT A02 FROM tzProject", Grid1, 5, "", "")
-            Dim list As ListBox.ObjectCollection
-            Dim list2 As ListBox.ObjectCollection
-            Dim list3 As ListBox.ObjectCollection
-            list = .ComboBox(6).Items
+            Dim listTypes As ListBox.ObjectCollection
+            Dim listStyles As ListBox.ObjectCollection
+            Dim listFormats As ListBox.ObjectCollection
+            listTypes = .ComboBox(6).Items
             ' Question types depend on gSystemVer. Versions 0 and 1 list types 0 to 4, version 2
             ' lists all eight, and versions 3 and 4 list only types 5 and 7.
             If gSystemVer = 1 Or gSystemVer = 2 Or gSystemVer = 0 Then
-                list.Add("0-单选题")
-                list.Add("1-多选题")
-                list.Add("2-判断题")
-                list.Add("3-填空题")
-                list.Add("4-问答题")
+                listTypes.Add("0-单选题")
+                listTypes.Add("1-多选题")
+                listTypes.Add("2-判断题")
+                listTypes.Add("3-填空题")
+                listTypes.Add("4-问答题")
             End If
             If gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list.Add("5-表演题")
+                listTypes.Add("5-表演题")
             End If
             If gSystemVer = 2 Then
-                list.Add("6-连线题")
+                listTypes.Add("6-连线题")
             End If
             If gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list.Add("7-猜猜看题")
+                listTypes.Add("7-猜猜看题")
             End If
-            list = Nothing
-            list2 = .ComboBox(7).Items
-            list2.Add("显题板一")
-            list2.Add("显题板二")
-            list2.Add("显题板三")
-            list2.Add("显题板四")
-            list2.Add("显题板五")
-            list2.Add("显题板六")
-            list2.Add("显题板七")
-            list2.Add("显题板八")
-            list2.Add("显题板九")
-            list2.Add("显题板十")
-            list2.Add("显题板十一")
-            list2.Add("显题板十二")
-            list2.Add("显题板十三")
-            list2.Add("显题板十四")
-            list2.Add("显题板十五")
-            list2.Add("显题板十六")
-            list2 = Nothing
-            list3 = .ComboBox(8).Items
-            list3.Add("0-文本")
-            list3.Add("1-图片")
+            listTypes = Nothing
+            listStyles = .ComboBox(7).Items
+            listStyles.Add("显题板一")
+            listStyles.Add("显题板二")
+            listStyles.Add("显题板三")
+            listStyles.Add("显题板四")
+            listStyles.Add("显题板五")
+            listStyles.Add("显题板六")
+            listStyles.Add("显题板七")
+            listStyles.Add("显题板八")
+            listStyles.Add("显题板九")
+            listStyles.Add("显题板十")
+            listStyles.Add("显题板十一")
+            listStyles.Add("显题板十二")
+            listStyles.Add("显题板十三")
+            listStyles.Add("显题板十四")
+            listStyles.Add("显题板十五")
+            listStyles.Add("显题板十六")
+            listStyles = Nothing
+            listFormats = .ComboBox(8).Items
+            listFormats.Add("0-文本")
+            listFormats.Add("1-图片")
             ' Versions 1 to 4 add the media formats; version 0 offers only text and image.
             If gSystemVer = 1 Or gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list3.Add("2-Office")
-                list3.Add("3-Flash")
-                list3.Add("4-网页")
-                list3.Add("5-音频")
-                list3.Add("6-视频")
-                list3.Add("9-其他")
+                listFormats.Add("2-Office")
+                listFormats.Add("3-Flash")
+                listFormats.Add("4-网页")
+                listFormats.Add("5-音频")
+                listFormats.Add("6-视频")
+                listFormats.Add("9-其他")
             End If
-            list3 = Nothing
+            listFormats = Nothing
             .AutoRedraw = True
             .Refresh()
 
