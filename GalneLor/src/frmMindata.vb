@@ -60,12 +60,12 @@ Public Class frmMindata
 
     Private Sub TF1_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles TF1.EditorButtonClick
         Dim OpnDlg As New OpenFileDialog
-        Dim strFF As String
+        Dim strFile As String
         If OpnDlg.ShowDialog() = DialogResult.OK Then
-            strFF = OpnDlg.FileName
-            If Len(strFF) > 0 Then
-                TF1.Text = strFF
-                Dim strConn As String = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & strFF & "; Extended Properties=Excel 8.0;"
+            strFile = OpnDlg.FileName
+            If Len(strFile) > 0 Then
+                TF1.Text = strFile
+                Dim strConn As String = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & strFile & "; Extended Properties=Excel 8.0;"
                 Dim dsA As New DataSet
                 ' Only the sheet named Sheet1 is read, and the list shows its column captions.
                 dsA = GetDataFromDB(strConn, "select * from [Sheet1$]")
@@ -151,13 +151,13 @@ Public Class frmMindata
         Dim strSQL As String
         Dim intC As Integer
         Dim drA As DataRow
-        Dim strSC As String
+        Dim strField As String
         Dim objV As Object
         Dim intI As Integer
         Dim intK As Integer
         Dim strC As String = ""
         Dim strV As String = ""
-        Dim strF As String
+        Dim strCaption As String
         ' intK starts at 1, so intK - 1 is the number of inserts that succeeded; 10 rows with 3
         ' blank first cells report 7.
         intK = 1
@@ -172,14 +172,14 @@ Public Class frmMindata
                 strC = ""
                 strV = ""
                 For intI = 0 To lstSelect.Items.Count - 1
-                    strF = lstSelect.Items(intI)
+                    strCaption = lstSelect.Items(intI)
                     ' The mapping is chosen by the shared mTableName, while the INSERT below
                     ' targets the TableName argument; both come from the same combo box.
-                    strSC = GetField(mTableName, strF)
+                    strField = GetField(mTableName, strCaption)
                     ' Column captions double as column names here, so each list entry must match a
                     ' sheet header exactly; appending "" turns DBNull cells into empty strings.
-                    objV = drA(strF) & ""
-                    strC = strC & strSC & ","
+                    objV = drA(strCaption) & ""
+                    strC = strC & strField & ","
                     ' Every value goes in as a quoted text literal, with single quotes doubled so
                     ' a value like O'Neil stays one literal.
                     strV = strV & "'" & Replace(objV, "'", "''") & "',"
