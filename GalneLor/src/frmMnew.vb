@@ -4,8 +4,8 @@ Public Class frmMnew
         ReadToCheckBox(gstrConnSQL, "SELECT A02 FROM tzProject", CXM)
         If CXM.Items.Count > 0 Then
             ' Every item starts checked, so OK resets all items unless the user unchecks some.
-            For Li As Integer = 0 To CXM.Items.Count - 1
-                CXM.SetItemChecked(Li, True)
+            For i As Integer = 0 To CXM.Items.Count - 1
+                CXM.SetItemChecked(i, True)
             Next
         End If
         cmdOK.Text = MSG28
@@ -25,7 +25,7 @@ Public Class frmMnew
         ' sets blnErr, and the final message then reports the failure.
         On Error Resume Next
         If Not ShowMsgQ("初始化活动过程将会清空活动过程中产生的重要数据，不可恢复。继续吗？") Then Exit Sub
-        Dim Li As Integer = 9
+        Dim intMax As Integer = 9
         Dim strSQL As String
         Dim strTemp As String = "'"
         Dim i As Integer
@@ -46,7 +46,7 @@ Public Class frmMnew
             strSQL = "delete from tzRdetailz1z1 where F01 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "评委评分表初始化完成.")
 
             '初始化成绩明细表
@@ -54,7 +54,7 @@ Public Class frmMnew
             strSQL = "delete from tzRdetail where F01 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "成绩明细表初始化完成.")
 
             '初始化个人表
@@ -65,7 +65,7 @@ Public Class frmMnew
             strSQL = "delete from tzRtotal_P where F02 IN ('基础分','总成绩')"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "个人成绩汇总表初始化完成.")
 
             '初始化团体表
@@ -76,7 +76,7 @@ Public Class frmMnew
             strSQL = "delete from tzRtotal_O where F02 IN ('基础分','总成绩')"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "团体成绩汇总表初始化完成.")
 
             '更新tzSubject表
@@ -87,13 +87,13 @@ Public Class frmMnew
             ' Rows under this item are reset together with the chosen items.
             strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02='撞大运'"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "题库题目选中状态初始化完成.")
         Else
-            Li = 4
+            intMax = 4
         End If
         ' The maximum is set only after the item steps have run.
-        PB.Maximum = Li
+        PB.Maximum = intMax
         ' The prize-draw, draw-order and system resets run even when no item is checked.
         If C2.Checked Then
             '初始化抽奖名单
@@ -101,7 +101,7 @@ Public Class frmMnew
             strSQL = "UPDATE tzMaward SET F05='',F06='',F07=''"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "抽奖名单初始化完成.")
         End If
         If C1.Checked Then
@@ -112,7 +112,7 @@ Public Class frmMnew
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             strSQL = "UPDATE tzMuser SET F08='0'"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
-            If PB.Value < Li + 1 Then PB.Value += 1
+            If PB.Value < intMax + 1 Then PB.Value += 1
             GetStauByList(lstStau, "排号抽签数据初始化完成.")
         End If
 
@@ -120,7 +120,7 @@ Public Class frmMnew
         GetStauByList(lstStau, "正在初始化系统参数...")
         strSQL = "UPDATE tzMsystem SET SelUser='',SelTi='',SelProject='',Start='0',DTiType='',JFType='',SSGB='0'"
         If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
-        If PB.Value < Li + 1 Then PB.Value += 1
+        If PB.Value < intMax + 1 Then PB.Value += 1
         GetStauByList(lstStau, "系统参数初始化完成.")
 
 
