@@ -1,5 +1,5 @@
 Public Class frmMdataclear
-    Private Sub frmMdatasel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMdataclear_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
 
         cmdOK.Text = mMSG.MSG28

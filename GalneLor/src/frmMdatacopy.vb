@@ -1,7 +1,7 @@
 Public Class frmMdatacopy
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmMdatasel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMdatacopy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
 
         ReadDataFromDBC(gstrConnSQL, "SELECT F01,F02 FROM tzForm ORDER BY F02", CB1)
