@@ -24,36 +24,36 @@ Public Class frmMdatacopy
     Private Sub tvwMnu_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwMnu.AfterSelect
         On Error Resume Next
 
-        Dim rsTmp As String = tvwMnu.SelectedNode.Text
-        CB1.SelectedItem = rsTmp
+        Dim strScreen As String = tvwMnu.SelectedNode.Text
+        CB1.SelectedItem = strScreen
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim Sa, Sb As String
-        Dim Ia As Integer
+        Dim strSource, strTarget As String
+        Dim intCount As Integer
         On Error Resume Next
 
-        Sa = CB1.Text
-        Sb = CB2.Text
-        If Len(Sa) = 0 Or Len(Sb) = 0 Then
+        strSource = CB1.Text
+        strTarget = CB2.Text
+        If Len(strSource) = 0 Or Len(strTarget) = 0 Then
             ShowMsgEIN("复制源界面或目标界面均不可为空。")
             Return
         End If
         ' Copying a screen onto itself would delete its design before copying it.
-        If Sa = Sb Then
+        If strSource = strTarget Then
             ShowMsgEIN("复制源界面与目标界面不可相同。")
             Return
         End If
 
         ' Quotes are doubled so a name containing an apostrophe stays one string literal.
-        Ia = ReadDataCount(gstrConnSQL, "select ID from tzForm where F01='" & Replace(Sb, "'", "''") & "'")
+        intCount = ReadDataCount(gstrConnSQL, "select ID from tzForm where F01='" & Replace(strTarget, "'", "''") & "'")
         ' Zero rows means the target screen is not defined yet, so it is created first and its
         ' design rows copied only if that succeeds.
-        If Ia = 0 Then
-            If gCopyTable("tzForm", "F01", Sa, Sb) Then
-                Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
+        If intCount = 0 Then
+            If gCopyTable("tzForm", "F01", strSource, strTarget) Then
+                Call gCopyTableZ("tzFormz1", "AID", strSource, strTarget)
                 ' gCopyTableZ reports nothing, so the target's design rows are counted against the source's.
-                If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sa, "'", "''") & "'") Then
+                If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(strTarget, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(strSource, "'", "''") & "'") Then
                     ShowMsgIN("界面复制成功，请从界面属性窗口打开修改其顺序号。")
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Else
@@ -68,11 +68,11 @@ Public Class frmMdatacopy
 
         ' Existing design rows of the target are deleted only after the user confirms. Declining
         ' returns before anything is copied.
-        Ia = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'")
-        If Ia > 0 Then
+        intCount = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(strTarget, "'", "''") & "'")
+        If intCount > 0 Then
             If ShowMsgQ("要复制界面已设计，复制过程会删除原设计，继续吗？") Then
                 ' A failed delete stops here, so the copy is not added to the old design.
-                If Not UpdateData(gstrConnSQL, "delete from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") Then
+                If Not UpdateData(gstrConnSQL, "delete from tzFormz1 where AID='" & Replace(strTarget, "'", "''") & "'") Then
                     ShowMsgEIN("界面复制失败。")
                     Return
                 End If
@@ -81,9 +81,9 @@ Public Class frmMdatacopy
             End If
         End If
         ' This path does not set DialogResult, so the dialog stays open after copying.
-        Call gCopyTableZ("tzFormz1", "AID", Sa, Sb)
+        Call gCopyTableZ("tzFormz1", "AID", strSource, strTarget)
         ' The target has no design rows before the copy, so all were copied when the counts agree.
-        If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sb, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(Sa, "'", "''") & "'") Then
+        If ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(strTarget, "'", "''") & "'") = ReadDataCount(gstrConnSQL, "select ID from tzFormz1 where AID='" & Replace(strSource, "'", "''") & "'") Then
             ShowMsgIN("界面复制成功。")
         Else
             ShowMsgEIN("界面复制失败。")
