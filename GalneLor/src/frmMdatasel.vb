@@ -42,12 +42,8 @@ Public Class frmMdatasel
 
 
     Private Sub lstSel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstSel.Click
-        Dim sn As Short
-
-        sn = CShort(lstSel.SelectedItems.Count)
-
         ' No selection leaves the value unchanged; only the first selected item counts.
-        If sn > 0 Then
+        If lstSel.SelectedItems.Count > 0 Then
             gFindSQL = lstSel.SelectedItems.Item(0).Text
         End If
 
