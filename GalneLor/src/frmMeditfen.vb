@@ -25,8 +25,8 @@ Public Class frmMeditfen
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         On Error Resume Next
-        Dim sSqlN As String
-        Dim iNum As Single
+        Dim strSQL As String
+        Dim sngFen As Single
 
         ' Both lists are DropDownList, so empty text means nothing was picked.
         If (Len(C11.Text) = 0 Or Len(C12.Text) = 0) Then
@@ -46,12 +46,12 @@ Public Class frmMeditfen
         End If
 
 
-        iNum = CSng(N11.Text)
+        sngFen = CSng(N11.Text)
         ' Quotes in the contestant, project and user text are doubled so they stay inside the SQL
         ' string literals.
-        sSqlN = "insert into tzRdetail (FID,F01,F04,F05,LEuser,LEtime) values ('" & Replace(C12.Text, "'", "''") & "','" & Replace(C11.Text, "'", "''") & "','3-额外加分'," & iNum & ",'" & Replace(gJoinName, "'", "''") & "','" & Now() & "')"
+        strSQL = "insert into tzRdetail (FID,F01,F04,F05,LEuser,LEtime) values ('" & Replace(C12.Text, "'", "''") & "','" & Replace(C11.Text, "'", "''") & "','3-额外加分'," & sngFen & ",'" & Replace(gJoinName, "'", "''") & "','" & Now() & "')"
 
-        If UpdateData(gstrConnSQL, sSqlN) Then
+        If UpdateData(gstrConnSQL, strSQL) Then
             ' Totals are recalculated only when gisSumByAddfen is nonzero; otherwise the row is
             ' stored without refreshing totals.
             If gisSumByAddfen <> 0 Then
