@@ -17,7 +17,7 @@ Public Class frmMgrid
     Public Shared mTableName As String
 
     Dim mstrType As String
-    Dim mAxcellID As Short
+    Dim mActiveRow As Short
     Private Sub frmMgrid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         cmdAdd.Text = MSG23
@@ -169,60 +169,60 @@ Public Class frmMgrid
             .Column(16).CellType = CellTypeEnum.Button
             .Column(17).CellType = CellTypeEnum.Button
             Call ReadDataFromDBF(gstrConnSQL, "SELECT A02 FROM tzProject", Grid1, 5, "", "")
-            Dim list As ListBox.ObjectCollection
-            Dim list2 As ListBox.ObjectCollection
-            Dim list3 As ListBox.ObjectCollection
-            list = .ComboBox(6).Items
+            Dim listTypes As ListBox.ObjectCollection
+            Dim listStyles As ListBox.ObjectCollection
+            Dim listFormats As ListBox.ObjectCollection
+            listTypes = .ComboBox(6).Items
             ' Question types depend on gSystemVer. Versions 0 and 1 list types 0 to 4, version 2
             ' lists all eight, and versions 3 and 4 list only types 5 and 7.
             If gSystemVer = 1 Or gSystemVer = 2 Or gSystemVer = 0 Then
-                list.Add("0-单选题")
-                list.Add("1-多选题")
-                list.Add("2-判断题")
-                list.Add("3-填空题")
-                list.Add("4-问答题")
+                listTypes.Add("0-单选题")
+                listTypes.Add("1-多选题")
+                listTypes.Add("2-判断题")
+                listTypes.Add("3-填空题")
+                listTypes.Add("4-问答题")
             End If
             If gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list.Add("5-表演题")
+                listTypes.Add("5-表演题")
             End If
             If gSystemVer = 2 Then
-                list.Add("6-连线题")
+                listTypes.Add("6-连线题")
             End If
             If gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list.Add("7-猜猜看题")
+                listTypes.Add("7-猜猜看题")
             End If
-            list = Nothing
-            list2 = .ComboBox(7).Items
-            list2.Add("显题板一")
-            list2.Add("显题板二")
-            list2.Add("显题板三")
-            list2.Add("显题板四")
-            list2.Add("显题板五")
-            list2.Add("显题板六")
-            list2.Add("显题板七")
-            list2.Add("显题板八")
-            list2.Add("显题板九")
-            list2.Add("显题板十")
-            list2.Add("显题板十一")
-            list2.Add("显题板十二")
-            list2.Add("显题板十三")
-            list2.Add("显题板十四")
-            list2.Add("显题板十五")
-            list2.Add("显题板十六")
-            list2 = Nothing
-            list3 = .ComboBox(8).Items
-            list3.Add("0-文本")
-            list3.Add("1-图片")
+            listTypes = Nothing
+            listStyles = .ComboBox(7).Items
+            listStyles.Add("显题板一")
+            listStyles.Add("显题板二")
+            listStyles.Add("显题板三")
+            listStyles.Add("显题板四")
+            listStyles.Add("显题板五")
+            listStyles.Add("显题板六")
+            listStyles.Add("显题板七")
+            listStyles.Add("显题板八")
+            listStyles.Add("显题板九")
+            listStyles.Add("显题板十")
+            listStyles.Add("显题板十一")
+            listStyles.Add("显题板十二")
+            listStyles.Add("显题板十三")
+            listStyles.Add("显题板十四")
+            listStyles.Add("显题板十五")
+            listStyles.Add("显题板十六")
+            listStyles = Nothing
+            listFormats = .ComboBox(8).Items
+            listFormats.Add("0-文本")
+            listFormats.Add("1-图片")
             ' Versions 1 to 4 add the media formats; version 0 offers only text and image.
             If gSystemVer = 1 Or gSystemVer = 2 Or gSystemVer = 3 Or gSystemVer = 4 Then
-                list3.Add("2-Office")
-                list3.Add("3-Flash")
-                list3.Add("4-网页")
-                list3.Add("5-音频")
-                list3.Add("6-视频")
-                list3.Add("9-其他")
+                listFormats.Add("2-Office")
+                listFormats.Add("3-Flash")
+                listFormats.Add("4-网页")
+                listFormats.Add("5-音频")
+                listFormats.Add("6-视频")
+                listFormats.Add("9-其他")
             End If
-            list3 = Nothing
+            listFormats = Nothing
             .AutoRedraw = True
             .Refresh()
 
@@ -246,11 +246,9 @@ Public Class frmMgrid
         If mTableName = "tzMsort" Then
             Select Case e.Col
                 Case 6
-                    Dim tstrFileName As String
                     Dim cd As New OpenFileDialog
                     If cd.ShowDialog() = DialogResult.OK Then
-                        tstrFileName = cd.FileName
-                        Grid1.ActiveCell.Text = tstrFileName
+                        Grid1.ActiveCell.Text = cd.FileName
                         Grid1.Cell(e.Row, 0).Tag = "E"
                     End If
                     cd.Dispose()
@@ -282,9 +280,7 @@ Public Class frmMgrid
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
-        Dim mblnOk As Boolean
-        mblnOk = gSaveEditGrid(Grid1, mTableName, False, False)
-        If mblnOk Then
+        If gSaveEditGrid(Grid1, mTableName, False, False) Then
             Call ShowMsgIN(MSG21)
         Else
             Call ShowMsgEIN(MSG8)
@@ -297,17 +293,16 @@ Public Class frmMgrid
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         On Error Resume Next
-        ' Is is a keyword, so [iS] needs brackets. All three variables are Long.
-        Dim i, [iS], iE As Long
+        Dim i, iFirst, iLast As Long
         If Grid1.Rows = 0 Then Exit Sub
-        [iS] = Grid1.Selection.FirstRow
-        iE = Grid1.Selection.LastRow
+        iFirst = Grid1.Selection.FirstRow
+        iLast = Grid1.Selection.LastRow
         ' A LastRow of 0 means only the header is selected, so there is nothing to delete.
-        If iE = 0 Then Call ShowMsgEIN(MSG16) : Exit Sub
+        If iLast = 0 Then Call ShowMsgEIN(MSG16) : Exit Sub
         If Not ShowMsgQ(MSG15) Then
             Exit Sub
         End If
-        For i = [iS] To iE
+        For i = iFirst To iLast
             ' The ID comes from hidden column 1. Val and CLng turn blank or non-numeric text into
             ' a number, so a row that was never saved gives ID=0.
             Call UpdateData(gstrConnSQL, "DELETE FROM " & mTableName & " WHERE ID=" & CLng(Val(Grid1.Cell(i, 1).Text)))
@@ -319,8 +314,7 @@ Public Class frmMgrid
     Private Sub RightGClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOut1.Click, mnuOut2.Click, mnuP1.Click, mnuP2.Click, mnuP3.Click
         On Error Resume Next
         ' Each menu item's MergeOrder picks the action, from 0 (mnuOut1, left at its default) to
-        ' 4. Changing a MergeOrder in the designer changes what that item does. The late-bound
-        ' sender.mergeorder call relies on Option Strict Off.
+        ' 4. Changing a MergeOrder in the designer changes what that item does.
         Select Case sender.mergeorder
             Case 0
                 Call gOutGridToExcel(Grid1)
@@ -335,6 +329,6 @@ Public Class frmMgrid
         End Select
     End Sub
     Private Sub Grid1_EnterRow(ByVal Sender As Object, ByVal e As FlexCell.Grid.EnterRowEventArgs) Handles Grid1.EnterRow
-        mAxcellID = e.Row
+        mActiveRow = e.Row
     End Sub
 End Class
