@@ -58,7 +58,6 @@ SendFailed:
     End Sub
 
     Private Sub btTestSUN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTestSUN.Click
-        ' The bare file name is looked up from the current directory or the search path.
         Process.Start("TallaRia.exe")
     End Sub
 

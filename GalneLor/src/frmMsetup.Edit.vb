@@ -240,7 +240,6 @@ Partial Public Class frmMsetup
       On Error Resume Next
       Dim vNewValue As Decimal
       Dim lAddValue As Integer
-      Dim d As Object
 
       ' Only the Minus and Plus buttons step the value, by 1. Any other button does nothing.
       If e.Button.Key = "Minus" Then
@@ -251,7 +250,6 @@ Partial Public Class frmMsetup
          Exit Sub
       End If
       vNewValue = 0
-      d = e.Button.Editor.Value
       ' If the value cannot be converted, the error is skipped and vNewValue stays 0, so the
       ' editor becomes 1 or -1.
       vNewValue = Convert.ToDecimal(e.Button.Editor.Value)

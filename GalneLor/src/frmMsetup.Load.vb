@@ -282,14 +282,11 @@ Partial Public Class frmMsetup
                     T13.Font = mFD.Font
                     T13.Text = mFD.Font.Name
                 End If
-                ' A form shown with ShowDialog is not disposed on close, so it is disposed here on
-                ' both the OK and cancel paths.
                 mFD.Dispose()
             Case Else
                 Dim mFD As New OpenFileDialog
                 If mFD.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    Dim mFn As String = mFD.FileName
-                    sender.Text = mFn
+                    sender.Text = mFD.FileName
                 End If
                 mFD.Dispose()
         End Select
@@ -297,7 +294,6 @@ Partial Public Class frmMsetup
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-        ' Setting DialogResult on a modal form closes it.
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
