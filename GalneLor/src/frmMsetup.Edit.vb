@@ -163,13 +163,13 @@ Partial Public Class frmMsetup
 
    Private Sub btDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDel.Click
       On Error Resume Next
-      Dim I, lStarRow, lEndRow As Long
+      Dim I, lStartRow, lEndRow As Long
       Dim SQL As String
 
       ' Nothing is done on an empty grid.
       If Grid1.Rows = 0 Then Exit Sub
 
-      lStarRow = Grid1.Selection.FirstRow
+      lStartRow = Grid1.Selection.FirstRow
       lEndRow = Grid1.Selection.LastRow
       ' A selection ending at row 0 is refused.
       If lEndRow = 0 Then
@@ -179,7 +179,7 @@ Partial Public Class frmMsetup
       If ShowMsgQ(MSG15) Then
          ' Column 1 holds the row ID. Database rows are deleted first, then the grid rows are
          ' removed.
-         For I = lStarRow To lEndRow
+         For I = lStartRow To lEndRow
             SQL = "DELETE FROM tzMawardsetup WHERE ID=" & CInt(Grid1.Cell(I, 1).Text)
             UpdateData(gstrConnSQL, SQL)
          Next
@@ -198,19 +198,19 @@ Partial Public Class frmMsetup
 
    Private Sub btDel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDel1.Click
       On Error Resume Next
-      Dim I, lStarRow, lEndRow As Long
+      Dim I, lStartRow, lEndRow As Long
       Dim SQL As String
 
       If Grid2.Rows = 0 Then Exit Sub
 
-      lStarRow = Grid2.Selection.FirstRow
+      lStartRow = Grid2.Selection.FirstRow
       lEndRow = Grid2.Selection.LastRow
       If lEndRow = 0 Then
          ShowMsgEIN(MSG16)
          Exit Sub
       End If
       If ShowMsgQ(MSG15) Then
-         For I = lStarRow To lEndRow
+         For I = lStartRow To lEndRow
             SQL = "DELETE FROM tzMinpage WHERE ID=" & CInt(Grid2.Cell(I, 1).Text)
             UpdateData(gstrConnSQL, SQL)
          Next
