@@ -11,7 +11,7 @@ Partial Public Class frmMsetup
         ' sending ends at SendFailed.
         On Error Resume Next
 
-        Dim str As String
+        Dim strPhone As String
         ObrezoSMSControl1.CommPort = Trim(T03.Text)
         ObrezoSMSControl1.CenterNo = Trim(T05.Text)
         ObrezoSMSControl1.Settings = Trim(T04.Text)
@@ -22,13 +22,13 @@ Partial Public Class frmMsetup
         ' An open port is reused; otherwise OpenCom is tried. Both OpenCom and SendMsg return 0 on
         ' success.
         If (ObrezoSMSControl1.IsOpen = True) Then
-            str = InputBox("清输入测试手机号:", "输入")
+            strPhone = InputBox("清输入测试手机号:", "输入")
             ' InputBox also returns an empty string on Cancel, so cancelling sends nothing.
-            If Len(str) = 0 Then
+            If Len(strPhone) = 0 Then
                 MsgBox("未输入测试手机号！")
                 Exit Sub
             End If
-            If (ObrezoSMSControl1.SendMsg(str, "这是一条测试短信") = 0) Then
+            If (ObrezoSMSControl1.SendMsg(strPhone, "这是一条测试短信") = 0) Then
                 MsgBox("发送成功")
             Else
                 MsgBox("发送失败")
@@ -36,12 +36,12 @@ Partial Public Class frmMsetup
         Else
 
             If ObrezoSMSControl1.OpenCom() = 0 Then
-                str = InputBox("清输入测试手机号:", "输入")
-                If Len(str) = 0 Then
+                strPhone = InputBox("清输入测试手机号:", "输入")
+                If Len(strPhone) = 0 Then
                     MsgBox("未输入测试手机号！")
                     Exit Sub
                 End If
-                If (ObrezoSMSControl1.SendMsg(str, "这是一条测试短信") = 0) Then
+                If (ObrezoSMSControl1.SendMsg(strPhone, "这是一条测试短信") = 0) Then
                     MsgBox("发送成功")
                 Else
                     MsgBox("发送失败")
