@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports Microsoft.VisualBasic
 Imports FlexCell

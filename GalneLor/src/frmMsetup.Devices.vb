@@ -1,7 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports OleDb
-Imports System.IO.Ports
 
 Partial Public Class frmMsetup
     Inherits System.Windows.Forms.Form

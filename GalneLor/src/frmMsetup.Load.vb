@@ -1,5 +1,3 @@
-Imports adodb
-Imports Microsoft.Win32
 Imports cFlex = FlexCell.Grid
 Partial Public Class frmMsetup
     Inherits System.Windows.Forms.Form
