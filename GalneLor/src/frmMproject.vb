@@ -141,11 +141,11 @@ Partial Public Class frmMproject
 
             .Cell(0, 3).Text = "名次"
             .Cell(0, 4).Text = "额外加分"
-            .Column(4).Mask = 6
-            .Column(4).Alignment = 14
+            .Column(4).Mask = FlexCell.Grid.MaskEnum.GeneralNumber
+            .Column(4).Alignment = FlexCell.Grid.AlignmentEnum.RightCenter
 
-            .Column(3).Mask = 6
-            .Column(4).Alignment = 14
+            .Column(3).Mask = FlexCell.Grid.MaskEnum.GeneralNumber
+            .Column(4).Alignment = FlexCell.Grid.AlignmentEnum.RightCenter
             .AutoRedraw = True
 
             .Refresh()
@@ -170,8 +170,8 @@ Partial Public Class frmMproject
 
             .Cell(0, 3).Text = "选手"
             .Cell(0, 4).Text = "题目标签"
-            .Column(3).CellType = 1
-            .Column(4).CellType = 4
+            .Column(3).CellType = FlexCell.Grid.CellTypeEnum.ComboBox
+            .Column(4).CellType = FlexCell.Grid.CellTypeEnum.Button
 
             ' The player column lists only users whose F03 starts with 1.
             ReadDataFromDBF(gstrConnSQL, "select FID from tzMuser where LEFT(F03,1)='1'", Grid2, 3, "", "")
