@@ -26,7 +26,7 @@ Partial Public Class frmMproject
     Friend WithEvents T15 As System.Windows.Forms.TextBox
 
     Private Sub frmMproject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim rData As DataRow, strP As String, i As Integer
+        Dim rData As DataRow, i As Integer
 
         mMsg(0) = "活动项目设置"
         mMsg(1) = "新活动项目"
@@ -186,8 +186,7 @@ Partial Public Class frmMproject
             ' to edit.
             If dsData.Tables(0).Rows.Count > 0 Then
                 For Each rData In dsData.Tables(0).Rows
-                    strP = rData.Item("A02") & ""
-                    lstProject.Items.Add(strP)
+                    lstProject.Items.Add(rData.Item("A02") & "")
                 Next
 
             Else
@@ -272,7 +271,7 @@ Partial Public Class frmMproject
     Private Sub T2_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs)
         On Error Resume Next
 
-        Dim mFontDlg As System.Windows.Forms.FontDialog, fileDlg As System.Windows.Forms.OpenFileDialog, mFilename As String
+        Dim mFontDlg As System.Windows.Forms.FontDialog, fileDlg As System.Windows.Forms.OpenFileDialog
         Select Case sender.tag
             Case "13"
                 mFontDlg = New FontDialog()
@@ -284,8 +283,7 @@ Partial Public Class frmMproject
             Case Else
                 fileDlg = New OpenFileDialog()
                 If fileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    mFilename = fileDlg.FileName
-                    sender.Text = mFilename
+                    sender.Text = fileDlg.FileName
                 End If
                 fileDlg.Dispose()
 
@@ -372,10 +370,9 @@ Partial Public Class frmMproject
             dsData = GetDataFromDB(gstrConnSQL, GalneLor.mMSG.SQL2)
             lstProject.Items.Clear()
             If dsData.Tables(0).Rows.Count > 0 Then
-                Dim rData As DataRow, strP As String
+                Dim rData As DataRow
                 For Each rData In dsData.Tables(0).Rows
-                    strP = rData.Item("A02") & ""
-                    lstProject.Items.Add(strP)
+                    lstProject.Items.Add(rData.Item("A02") & "")
                 Next
             End If
             If lstProject.Items.Count > 0 Then lstProject.SelectedIndex = 0
