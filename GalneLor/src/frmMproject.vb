@@ -345,24 +345,24 @@ Partial Public Class frmMproject
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         On Error Resume Next
         If ShowMsgQ(GalneLor.mMSG.MSG15) = False Then Exit Sub
-        Dim strSQL As String, s As String
-        s = Replace(T12.Text, "'", "''")
-        strSQL = "delete from tzProject where A02='" & s & "'"
+        Dim strSQL As String, strProject As String
+        strProject = Replace(T12.Text, "'", "''")
+        strSQL = "delete from tzProject where A02='" & strProject & "'"
         If UpdateData(gstrConnSQL, strSQL) = True Then
-            strSQL = "delete from tzProjectz1 where F01='" & s & "'"
+            strSQL = "delete from tzProjectz1 where F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzProjectz2 where F01='" & s & "'"
+            strSQL = "delete from tzProjectz2 where F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzForm WHERE F01='" & s & "'"
+            strSQL = "delete from tzForm WHERE F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzFormz1 WHERE AID='" & s & "'"
+            strSQL = "delete from tzFormz1 WHERE AID='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
 
             ' Panel entries for the stage are matched by the fixed AID value together with the
             ' stage name in A03.
-            strSQL = "delete from tzFormz1 WHERE AID='项目面板' AND A03='" & s & "'"
+            strSQL = "delete from tzFormz1 WHERE AID='项目面板' AND A03='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzSubject WHERE F02='" & s & "'"
+            strSQL = "delete from tzSubject WHERE F02='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
 
 
