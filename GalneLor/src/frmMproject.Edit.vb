@@ -116,11 +116,8 @@ Partial Public Class frmMproject
 
         '判断是否已有界面,没有则创建环节
         Dim m_Form As frmFormcreate  '界面对象
-        Dim aresult As String
-        Dim ib As Integer
-        Dim is1 As Integer
-        Dim ia As Integer
-        Dim ie As Integer
+        Dim strChoice As String
+        Dim intOrder As Integer
         Dim strGroup As String
 
         strSQL = "select ID from tzForm where F01='" & SqlText(strProject) & "'"
@@ -128,10 +125,10 @@ Partial Public Class frmMproject
         ' found under the new one.
         If ReadDataCount(gstrConnSQL, strSQL) = 0 Then
             '创建环节 
-            aresult = C31.Text
-            If Len(aresult) > 0 Then
+            strChoice = C31.Text
+            If Len(strChoice) > 0 Then
                 ' A C31 code starting with 9 always makes an entrance card, whatever A04 says.
-                If Strings.Left(aresult, 1) <> "9" Then
+                If Strings.Left(strChoice, 1) <> "9" Then
                     strGroup = Strings.Left(strA04, 1)
                     Select Case strGroup
                         ' When A04 starts with 3 to 6 (and C31 does not start with 9), only a
@@ -140,9 +137,9 @@ Partial Public Class frmMproject
                         Case "3", "4", "5", "6"
                             '创建投票环节
                             mProject = T12.Text
-                            ib = CInt(N11.Value)
+                            intOrder = CInt(N11.Value)
                             ' F02 takes the round order N11, the same value saved to A03.
-                            strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','19-投票板'," & ib & ",'1-图片','&App&\images\back\" & gBackCss & "\back2.gif','',3,'" & gJoinName & "','" & Now() & "')"
+                            strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','19-投票板'," & intOrder & ",'1-图片','&App&\images\back\" & gBackCss & "\back2.gif','',3,'" & gJoinName & "','" & Now() & "')"
                             If UpdateData(gstrConnSQL, strSQL) Then
                                 CreateGB2()
                                 ShowMsgIN("成功创建-" & T12.Text & "投票界面。")
@@ -152,26 +149,26 @@ Partial Public Class frmMproject
                     End Select
                 End If
 
-                Select Case Strings.Left(aresult, 1)
+                Select Case Strings.Left(strChoice, 1)
                     Case "1"
-                        is1 = CInt(N11.Value)
+                        intOrder = CInt(N11.Value)
                         '创建一个轮次的滚动选题环节
-                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','06-滚动选题'," & is1 & ",'1-图片','&App&\images\back\" & gBackCss & "\back2.gif','',3,'" & gJoinName & "','" & Now() & "')"
+                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','06-滚动选题'," & intOrder & ",'1-图片','&App&\images\back\" & gBackCss & "\back2.gif','',3,'" & gJoinName & "','" & Now() & "')"
                         If UpdateData(gstrConnSQL, strSQL) Then
                             CreateTQ(T12.Text)
                             ShowMsgIN("成功创建-" & T12.Text & "滚动选题界面。")
                         End If
                     Case "2"
-                        ia = CInt(N11.Value)
+                        intOrder = CInt(N11.Value)
                         '创建支持多题的随机抽题
-                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','05-随机抽题'," & ia & ",'1-图片','&App&\images\back\" & gBackCss & "\back11.gif','&App&\sound\back\sb06.mp3',3,'" & gJoinName & "','" & Now() & "')"
+                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,F06,F07,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','05-随机抽题'," & intOrder & ",'1-图片','&App&\images\back\" & gBackCss & "\back11.gif','&App&\sound\back\sb06.mp3',3,'" & gJoinName & "','" & Now() & "')"
                         If UpdateData(gstrConnSQL, strSQL) Then
                             CreateTQ(T12.Text)
                             ShowMsgIN("成功创建-" & T12.Text & "随机抽题板界面。")
                         End If
                     Case "9"
-                        ie = CInt(N11.Value)
-                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','18-出场牌'," & ie & ",'1-图片','&App&\images\back\back5.gif','" & gJoinName & "','" & Now() & "')"
+                        intOrder = CInt(N11.Value)
+                        strSQL = "INSERT INTO tzForm (F01,FUP,FTY,F02,F03,F05,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','活动项目','18-出场牌'," & intOrder & ",'1-图片','&App&\images\back\back5.gif','" & gJoinName & "','" & Now() & "')"
                         If UpdateData(gstrConnSQL, strSQL) Then
                             '增加对象 jpg  
                             strSQL = "INSERT INTO tzFormz1 (AID,A01,A02,F01,F02,F03,F04,F05,F08,F09,P06,W01,W02,W03,W04,LEuser,LEtime) VALUES ('" & SqlText(strProject) & "','xpic','01-标签','Tahoma',28,'255,255,255,255',1,1,'0-左','1-中','0,23,56,78',123,62,386,464,'" & gJoinName & "','" & Now() & "')"
@@ -219,18 +216,18 @@ Partial Public Class frmMproject
 
     '切换对象 主窗体目录树改变
     Private Sub C31_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles C31.SelectedIndexChanged
-        Dim aresult As String
-        aresult = C31.Text
-        If Len(aresult) > 0 Then
+        Dim strChoice As String
+        strChoice = C31.Text
+        If Len(strChoice) > 0 Then
             ' A code starting with 1 (scrolling picker) disables btCreate. Any other non-empty
             ' code enables it.
-            If Strings.Left(aresult, 1) = "1" Then
+            If Strings.Left(strChoice, 1) = "1" Then
                 btCreate.Enabled = False
             Else
                 btCreate.Enabled = True
             End If
         End If
-        Tip.SetToolTip(C31, aresult)
+        Tip.SetToolTip(C31, strChoice)
     End Sub
 
     Private Sub cmdHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHelp.Click
@@ -401,36 +398,36 @@ Partial Public Class frmMproject
         On Error Resume Next
         ' 第四列点击选择题目
         Dim mType As String
-        Dim istr As Integer
-        Dim s As frmMdatasel
+        Dim intPos As Integer
+        Dim dlgSel As frmMdatasel
         Dim strSQL As String
-        Dim aresult As String
+        Dim strChoice As String
         If e.Col = 4 Then
-            aresult = C31.Text
-            istr = InStr(aresult, "(")
-            If istr > 0 Then
+            strChoice = C31.Text
+            intPos = InStr(strChoice, "(")
+            If intPos > 0 Then
                 ' The type is the one character after the first "(" in C31. For "x(0)" it is "0".
                 ' Without "(" no picker opens.
-                mType = Mid(aresult, istr + 1, 1)
-                s = New frmMdatasel
+                mType = Mid(strChoice, intPos + 1, 1)
+                dlgSel = New frmMdatasel
                 '0 按照题目登录时的题组序号抽取题目
                 If mType = "0" Then
-                    With s
+                    With dlgSel
                         strSQL = "select F03,FID,F01,F04,F05,F07 from tzSubject WHERE F02='" & SqlText(T12.Text) & "' ORDER BY FID"
                         gLoadLvSelData(.lstSel, strSQL, False, "题目标签", "题号", "主题", "题型", "界面样式", "内容格式")
                     End With
                 Else
-                    With s
+                    With dlgSel
                         strSQL = "select F00,F03,F01,F04,F05,F07 from tzSubject WHERE F02='" & SqlText(T12.Text) & "' ORDER BY FID"
                         gLoadLvSelData(.lstSel, strSQL, False, "题组号", "题目标签", "主题", "题型", "界面样式", "内容格式")
                     End With
                 End If
-                s.ShowDialog()
+                dlgSel.ShowDialog()
                 ' An empty gFindSQL means nothing was chosen, and the cell keeps its value.
                 If Len(gFindSQL) > 0 Then
                     Grid2.ActiveCell.Text = gFindSQL
                 End If
-                s.Dispose()
+                dlgSel.Dispose()
             End If
         End If
 
