@@ -279,7 +279,7 @@ Public Class frmCreateJS
         If Me.Grid1.Rows = 0 Then
             Exit Sub
         End If
-        Dim StrF As String
+        Dim strSQL As String
         Dim FRowCur, LRowCur, i As Long
         FRowCur = Me.Grid1.Selection.FirstRow
         LRowCur = Me.Grid1.Selection.LastRow
@@ -292,8 +292,8 @@ Public Class frmCreateJS
             For i = FRowCur To LRowCur
                 ' Column 1 holds the tzMuser ID, and each selected row is deleted from the
                 ' database before being removed from the grid.
-                StrF = "DELETE FROM tzMuser WHERE ID=" & CInt(Me.Grid1.Cell(i, 1).Text)
-                mGen.UpdateData(mGen.gstrConnSQL, StrF)
+                strSQL = "DELETE FROM tzMuser WHERE ID=" & CInt(Me.Grid1.Cell(i, 1).Text)
+                mGen.UpdateData(mGen.gstrConnSQL, strSQL)
             Next i
             Me.Grid1.Selection.DeleteByRow()
         End If
