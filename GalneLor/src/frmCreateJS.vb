@@ -189,7 +189,6 @@ Public Class frmCreateJS
 
         Call mGen.gSumResultData()      '生成成绩信息
 
-        ' Setting DialogResult closes the form when it was opened with ShowDialog.
         Me.DialogResult = DialogResult.OK
     End Sub
 
@@ -218,7 +217,6 @@ Public Class frmCreateJS
             mGen.UpdateData(mGen.gstrConnSQL, strSQL)
             strSQL = "delete from tzForm where FUP='活动项目' AND F01<>'项目面板'"
             mGen.UpdateData(mGen.gstrConnSQL, strSQL)
-            ' Keeps Value within the bar's range so the assignment cannot exceed Maximum.
             If Me.PB.Value < intMax + 1 Then Me.PB.Value = Me.PB.Value + 1
         End If
         If C2.Checked Then
