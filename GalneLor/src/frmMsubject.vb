@@ -1,11 +1,11 @@
 Public Class frmMsubject
 
+    Private mDataCount As Long
+    Private mDataIndex As Integer
     ''' <summary>
     ''' mDataID = 0 means the form holds a new, unsaved question; any other value is the ID of the
     ''' row being edited.
     ''' </summary>
-    Private mDataCount As Long
-    Private mDataIndex As Integer
     Private mDataID As Long
     Private mTableName As String
     Private mstrSQL As String
