@@ -471,18 +471,18 @@ Public Class frmMsubject
     End Sub
 
     Private Sub btINdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btINdata.Click
-        Dim mffldy As New frmMindata
+        Dim dialog As New frmMindata
         ' The table name is set through the type name before the dialog opens.
         frmMindata.mTableName = "tzSubject"
-        mffldy.ShowDialog()
-        mffldy.Dispose()
+        dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub btGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGrid.Click
-        Dim frmLogin1 As New frmMgrid
+        Dim dialog As New frmMgrid
         frmMgrid.mTableName = "tzSubject"
-        frmLogin1.ShowDialog()
-        frmLogin1.Dispose()
+        dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub T32_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles T32.Leave
@@ -514,14 +514,14 @@ Public Class frmMsubject
     End Sub
 
     Private Sub btSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelect.Click
-        Dim mffldy As New frmFormCss
+        Dim dialog As New frmFormCss
         frmFormCss.mFormCss = Me.C61.Text
-        mffldy.ShowDialog()
-        If mffldy.DialogResult = Windows.Forms.DialogResult.OK Then
+        dialog.ShowDialog()
+        If dialog.DialogResult = Windows.Forms.DialogResult.OK Then
             ' The chosen style name comes back in lblNote.Tag.
-            Me.C61.Text = mffldy.lblNote.Tag
+            Me.C61.Text = dialog.lblNote.Tag
         End If
-        mffldy.Dispose()
+        dialog.Dispose()
     End Sub
 
 End Class
