@@ -335,7 +335,7 @@ Public Class frmMsubject
     ''' </summary>
     Private Sub T14_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T14.EditorButtonClick
         On Error Resume Next
-        Dim intvalue As Decimal
+        Dim decValue As Decimal
         With e
             Dim varOffset As Integer
 
@@ -348,12 +348,11 @@ Public Class frmMsubject
                 Case Else
                     Exit Sub
             End Select
-            intvalue = 0
-            Dim objValue As Object = e.Button.Editor.Value
-            intvalue = Convert.ToDecimal(e.Button.Editor.Value)
-            intvalue += varOffset
+            decValue = 0
+            decValue = Convert.ToDecimal(e.Button.Editor.Value)
+            decValue += varOffset
 
-            e.Button.Editor.Value = intvalue
+            e.Button.Editor.Value = decValue
 
         End With
 
@@ -459,13 +458,11 @@ Public Class frmMsubject
 
     Private Sub T612_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T61.EditorButtonClick, T62.EditorButtonClick
         On Error Resume Next
-        Dim fileName As String
         Dim dlg As New OpenFileDialog()
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            fileName = dlg.FileName
             ' sender is T61 or T62, so the chosen path goes into whichever box's button was
             ' clicked.
-            sender.Text = fileName
+            sender.Text = dlg.FileName
         End If
         dlg.Dispose()
     End Sub
