@@ -261,9 +261,9 @@ Partial Public Class frmMsetup
       On Error Resume Next
       Dim FullName As String
 
-      Dim DD As New OpenFileDialog
-      If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-         FullName = DD.FileName
+      Dim dlg As New OpenFileDialog
+      If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+         FullName = dlg.FileName
          If Len(FullName) > 0 Then
             Dim lLen As Long
 
@@ -285,16 +285,16 @@ Partial Public Class frmMsetup
             fs.Close()
          End If
       End If
-      DD.Dispose()
+      dlg.Dispose()
    End Sub
 
     Private Sub T44_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T44.EditorButtonClick
         On Error Resume Next
         Dim FullName As String
 
-        Dim DD As New OpenFileDialog
-        If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            FullName = DD.FileName
+        Dim dlg As New OpenFileDialog
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            FullName = dlg.FileName
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
@@ -315,16 +315,16 @@ Partial Public Class frmMsetup
                 fs.Close()
             End If
         End If
-        DD.Dispose()
+        dlg.Dispose()
     End Sub
 
     Private Sub T45_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T45.EditorButtonClick
         On Error Resume Next
         Dim FullName As String
 
-        Dim DD As New OpenFileDialog
-        If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            FullName = DD.FileName
+        Dim dlg As New OpenFileDialog
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            FullName = dlg.FileName
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
@@ -345,7 +345,7 @@ Partial Public Class frmMsetup
                 fs.Close()
             End If
         End If
-        DD.Dispose()
+        dlg.Dispose()
     End Sub
 
    Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
