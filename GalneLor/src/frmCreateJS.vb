@@ -189,7 +189,6 @@ Public Class frmCreateJS
 
         Call mGen.gSumResultData()      '生成成绩信息
 
-        ' Setting DialogResult closes the form when it was opened with ShowDialog.
         Me.DialogResult = DialogResult.OK
     End Sub
 
@@ -218,7 +217,6 @@ Public Class frmCreateJS
             mGen.UpdateData(mGen.gstrConnSQL, strSQL)
             strSQL = "delete from tzForm where FUP='活动项目' AND F01<>'项目面板'"
             mGen.UpdateData(mGen.gstrConnSQL, strSQL)
-            ' Keeps Value within the bar's range so the assignment cannot exceed Maximum.
             If Me.PB.Value < intMax + 1 Then Me.PB.Value = Me.PB.Value + 1
         End If
         If C2.Checked Then
@@ -279,7 +277,7 @@ Public Class frmCreateJS
         If Me.Grid1.Rows = 0 Then
             Exit Sub
         End If
-        Dim StrF As String
+        Dim strSQL As String
         Dim FRowCur, LRowCur, i As Long
         FRowCur = Me.Grid1.Selection.FirstRow
         LRowCur = Me.Grid1.Selection.LastRow
@@ -292,8 +290,8 @@ Public Class frmCreateJS
             For i = FRowCur To LRowCur
                 ' Column 1 holds the tzMuser ID, and each selected row is deleted from the
                 ' database before being removed from the grid.
-                StrF = "DELETE FROM tzMuser WHERE ID=" & CInt(Me.Grid1.Cell(i, 1).Text)
-                mGen.UpdateData(mGen.gstrConnSQL, StrF)
+                strSQL = "DELETE FROM tzMuser WHERE ID=" & CInt(Me.Grid1.Cell(i, 1).Text)
+                mGen.UpdateData(mGen.gstrConnSQL, strSQL)
             Next i
             Me.Grid1.Selection.DeleteByRow()
         End If

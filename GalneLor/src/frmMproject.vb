@@ -26,7 +26,7 @@ Partial Public Class frmMproject
     Friend WithEvents T15 As System.Windows.Forms.TextBox
 
     Private Sub frmMproject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim rData As DataRow, strP As String, i As Integer
+        Dim rData As DataRow, i As Integer
 
         mMsg(0) = "活动项目设置"
         mMsg(1) = "新活动项目"
@@ -141,11 +141,11 @@ Partial Public Class frmMproject
 
             .Cell(0, 3).Text = "名次"
             .Cell(0, 4).Text = "额外加分"
-            .Column(4).Mask = 6
-            .Column(4).Alignment = 14
+            .Column(4).Mask = FlexCell.Grid.MaskEnum.GeneralNumber
+            .Column(4).Alignment = FlexCell.Grid.AlignmentEnum.RightCenter
 
-            .Column(3).Mask = 6
-            .Column(4).Alignment = 14
+            .Column(3).Mask = FlexCell.Grid.MaskEnum.GeneralNumber
+            .Column(4).Alignment = FlexCell.Grid.AlignmentEnum.RightCenter
             .AutoRedraw = True
 
             .Refresh()
@@ -170,8 +170,8 @@ Partial Public Class frmMproject
 
             .Cell(0, 3).Text = "选手"
             .Cell(0, 4).Text = "题目标签"
-            .Column(3).CellType = 1
-            .Column(4).CellType = 4
+            .Column(3).CellType = FlexCell.Grid.CellTypeEnum.ComboBox
+            .Column(4).CellType = FlexCell.Grid.CellTypeEnum.Button
 
             ' The player column lists only users whose F03 starts with 1.
             ReadDataFromDBF(gstrConnSQL, "select FID from tzMuser where LEFT(F03,1)='1'", Grid2, 3, "", "")
@@ -186,8 +186,7 @@ Partial Public Class frmMproject
             ' to edit.
             If dsData.Tables(0).Rows.Count > 0 Then
                 For Each rData In dsData.Tables(0).Rows
-                    strP = rData.Item("A02") & ""
-                    lstProject.Items.Add(strP)
+                    lstProject.Items.Add(rData.Item("A02") & "")
                 Next
 
             Else
@@ -272,7 +271,7 @@ Partial Public Class frmMproject
     Private Sub T2_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs)
         On Error Resume Next
 
-        Dim mFontDlg As System.Windows.Forms.FontDialog, fileDlg As System.Windows.Forms.OpenFileDialog, mFilename As String
+        Dim mFontDlg As System.Windows.Forms.FontDialog, fileDlg As System.Windows.Forms.OpenFileDialog
         Select Case sender.tag
             Case "13"
                 mFontDlg = New FontDialog()
@@ -284,8 +283,7 @@ Partial Public Class frmMproject
             Case Else
                 fileDlg = New OpenFileDialog()
                 If fileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    mFilename = fileDlg.FileName
-                    sender.Text = mFilename
+                    sender.Text = fileDlg.FileName
                 End If
                 fileDlg.Dispose()
 
@@ -347,24 +345,24 @@ Partial Public Class frmMproject
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         On Error Resume Next
         If ShowMsgQ(GalneLor.mMSG.MSG15) = False Then Exit Sub
-        Dim strSQL As String, s As String
-        s = Replace(T12.Text, "'", "''")
-        strSQL = "delete from tzProject where A02='" & s & "'"
+        Dim strSQL As String, strProject As String
+        strProject = Replace(T12.Text, "'", "''")
+        strSQL = "delete from tzProject where A02='" & strProject & "'"
         If UpdateData(gstrConnSQL, strSQL) = True Then
-            strSQL = "delete from tzProjectz1 where F01='" & s & "'"
+            strSQL = "delete from tzProjectz1 where F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzProjectz2 where F01='" & s & "'"
+            strSQL = "delete from tzProjectz2 where F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzForm WHERE F01='" & s & "'"
+            strSQL = "delete from tzForm WHERE F01='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzFormz1 WHERE AID='" & s & "'"
+            strSQL = "delete from tzFormz1 WHERE AID='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
 
             ' Panel entries for the stage are matched by the fixed AID value together with the
             ' stage name in A03.
-            strSQL = "delete from tzFormz1 WHERE AID='项目面板' AND A03='" & s & "'"
+            strSQL = "delete from tzFormz1 WHERE AID='项目面板' AND A03='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
-            strSQL = "delete from tzSubject WHERE F02='" & s & "'"
+            strSQL = "delete from tzSubject WHERE F02='" & strProject & "'"
             UpdateData(gstrConnSQL, strSQL)
 
 
@@ -372,10 +370,9 @@ Partial Public Class frmMproject
             dsData = GetDataFromDB(gstrConnSQL, GalneLor.mMSG.SQL2)
             lstProject.Items.Clear()
             If dsData.Tables(0).Rows.Count > 0 Then
-                Dim rData As DataRow, strP As String
+                Dim rData As DataRow
                 For Each rData In dsData.Tables(0).Rows
-                    strP = rData.Item("A02") & ""
-                    lstProject.Items.Add(strP)
+                    lstProject.Items.Add(rData.Item("A02") & "")
                 Next
             End If
             If lstProject.Items.Count > 0 Then lstProject.SelectedIndex = 0

@@ -163,13 +163,13 @@ Partial Public Class frmMsetup
 
    Private Sub btDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDel.Click
       On Error Resume Next
-      Dim I, lStarRow, lEndRow As Long
+      Dim I, lStartRow, lEndRow As Long
       Dim SQL As String
 
       ' Nothing is done on an empty grid.
       If Grid1.Rows = 0 Then Exit Sub
 
-      lStarRow = Grid1.Selection.FirstRow
+      lStartRow = Grid1.Selection.FirstRow
       lEndRow = Grid1.Selection.LastRow
       ' A selection ending at row 0 is refused.
       If lEndRow = 0 Then
@@ -179,7 +179,7 @@ Partial Public Class frmMsetup
       If ShowMsgQ(MSG15) Then
          ' Column 1 holds the row ID. Database rows are deleted first, then the grid rows are
          ' removed.
-         For I = lStarRow To lEndRow
+         For I = lStartRow To lEndRow
             SQL = "DELETE FROM tzMawardsetup WHERE ID=" & CInt(Grid1.Cell(I, 1).Text)
             UpdateData(gstrConnSQL, SQL)
          Next
@@ -198,19 +198,19 @@ Partial Public Class frmMsetup
 
    Private Sub btDel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDel1.Click
       On Error Resume Next
-      Dim I, lStarRow, lEndRow As Long
+      Dim I, lStartRow, lEndRow As Long
       Dim SQL As String
 
       If Grid2.Rows = 0 Then Exit Sub
 
-      lStarRow = Grid2.Selection.FirstRow
+      lStartRow = Grid2.Selection.FirstRow
       lEndRow = Grid2.Selection.LastRow
       If lEndRow = 0 Then
          ShowMsgEIN(MSG16)
          Exit Sub
       End If
       If ShowMsgQ(MSG15) Then
-         For I = lStarRow To lEndRow
+         For I = lStartRow To lEndRow
             SQL = "DELETE FROM tzMinpage WHERE ID=" & CInt(Grid2.Cell(I, 1).Text)
             UpdateData(gstrConnSQL, SQL)
          Next
@@ -240,7 +240,6 @@ Partial Public Class frmMsetup
       On Error Resume Next
       Dim vNewValue As Decimal
       Dim lAddValue As Integer
-      Dim d As Object
 
       ' Only the Minus and Plus buttons step the value, by 1. Any other button does nothing.
       If e.Button.Key = "Minus" Then
@@ -251,7 +250,6 @@ Partial Public Class frmMsetup
          Exit Sub
       End If
       vNewValue = 0
-      d = e.Button.Editor.Value
       ' If the value cannot be converted, the error is skipped and vNewValue stays 0, so the
       ' editor becomes 1 or -1.
       vNewValue = Convert.ToDecimal(e.Button.Editor.Value)
@@ -263,9 +261,9 @@ Partial Public Class frmMsetup
       On Error Resume Next
       Dim FullName As String
 
-      Dim DD As New OpenFileDialog
-      If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-         FullName = DD.FileName
+      Dim dlg As New OpenFileDialog
+      If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+         FullName = dlg.FileName
          If Len(FullName) > 0 Then
             Dim lLen As Long
 
@@ -287,16 +285,16 @@ Partial Public Class frmMsetup
             fs.Close()
          End If
       End If
-      DD.Dispose()
+      dlg.Dispose()
    End Sub
 
     Private Sub T44_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T44.EditorButtonClick
         On Error Resume Next
         Dim FullName As String
 
-        Dim DD As New OpenFileDialog
-        If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            FullName = DD.FileName
+        Dim dlg As New OpenFileDialog
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            FullName = dlg.FileName
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
@@ -317,16 +315,16 @@ Partial Public Class frmMsetup
                 fs.Close()
             End If
         End If
-        DD.Dispose()
+        dlg.Dispose()
     End Sub
 
     Private Sub T45_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T45.EditorButtonClick
         On Error Resume Next
         Dim FullName As String
 
-        Dim DD As New OpenFileDialog
-        If DD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            FullName = DD.FileName
+        Dim dlg As New OpenFileDialog
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            FullName = dlg.FileName
             If Len(FullName) > 0 Then
                 Dim lLen As Long
 
@@ -347,7 +345,7 @@ Partial Public Class frmMsetup
                 fs.Close()
             End If
         End If
-        DD.Dispose()
+        dlg.Dispose()
     End Sub
 
    Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click

@@ -1,11 +1,11 @@
 Public Class frmMsubject
 
+    Private mDataCount As Long
+    Private mDataIndex As Integer
     ''' <summary>
     ''' mDataID = 0 means the form holds a new, unsaved question; any other value is the ID of the
     ''' row being edited.
     ''' </summary>
-    Private mDataCount As Long
-    Private mDataIndex As Integer
     Private mDataID As Long
     Private mTableName As String
     Private mstrSQL As String
@@ -335,7 +335,7 @@ Public Class frmMsubject
     ''' </summary>
     Private Sub T14_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T14.EditorButtonClick
         On Error Resume Next
-        Dim intvalue As Decimal
+        Dim decValue As Decimal
         With e
             Dim varOffset As Integer
 
@@ -348,12 +348,11 @@ Public Class frmMsubject
                 Case Else
                     Exit Sub
             End Select
-            intvalue = 0
-            Dim objValue As Object = e.Button.Editor.Value
-            intvalue = Convert.ToDecimal(e.Button.Editor.Value)
-            intvalue += varOffset
+            decValue = 0
+            decValue = Convert.ToDecimal(e.Button.Editor.Value)
+            decValue += varOffset
 
-            e.Button.Editor.Value = intvalue
+            e.Button.Editor.Value = decValue
 
         End With
 
@@ -459,30 +458,28 @@ Public Class frmMsubject
 
     Private Sub T612_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles T61.EditorButtonClick, T62.EditorButtonClick
         On Error Resume Next
-        Dim fileName As String
         Dim dlg As New OpenFileDialog()
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            fileName = dlg.FileName
             ' sender is T61 or T62, so the chosen path goes into whichever box's button was
             ' clicked.
-            sender.Text = fileName
+            sender.Text = dlg.FileName
         End If
         dlg.Dispose()
     End Sub
 
     Private Sub btINdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btINdata.Click
-        Dim mffldy As New frmMindata
+        Dim dialog As New frmMindata
         ' The table name is set through the type name before the dialog opens.
         frmMindata.mTableName = "tzSubject"
-        mffldy.ShowDialog()
-        mffldy.Dispose()
+        dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub btGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGrid.Click
-        Dim frmLogin1 As New frmMgrid
+        Dim dialog As New frmMgrid
         frmMgrid.mTableName = "tzSubject"
-        frmLogin1.ShowDialog()
-        frmLogin1.Dispose()
+        dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub T32_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles T32.Leave
@@ -514,14 +511,14 @@ Public Class frmMsubject
     End Sub
 
     Private Sub btSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelect.Click
-        Dim mffldy As New frmFormCss
+        Dim dialog As New frmFormCss
         frmFormCss.mFormCss = Me.C61.Text
-        mffldy.ShowDialog()
-        If mffldy.DialogResult = Windows.Forms.DialogResult.OK Then
+        dialog.ShowDialog()
+        If dialog.DialogResult = Windows.Forms.DialogResult.OK Then
             ' The chosen style name comes back in lblNote.Tag.
-            Me.C61.Text = mffldy.lblNote.Tag
+            Me.C61.Text = dialog.lblNote.Tag
         End If
-        mffldy.Dispose()
+        dialog.Dispose()
     End Sub
 
 End Class
