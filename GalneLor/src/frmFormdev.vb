@@ -51,38 +51,37 @@ Public Class frmFormdev
     End Sub
     Public Sub CreateSBar(ByVal sBar1 As DevComponents.DotNetBar.SideBar)
         sBar1.Panels.Clear()
-        Dim item2 As New DevComponents.DotNetBar.SideBarPanelItem("R01")
-        item2.Text = "基本对象"
-        sBar1.Panels.Add(item2)
+        Dim objPanel As New DevComponents.DotNetBar.SideBarPanelItem("R01")
+        objPanel.Text = "基本对象"
+        sBar1.Panels.Add(objPanel)
         ' The item name given here becomes the key FormCreat switches on. Its first two characters
         ' must be a type code FormCreat knows.
-        CreateSBarItem(item2, "01-标签", "标签", 3)
-        CreateSBarItem(item2, "02-文本框", "文本框", 4)
-        CreateSBarItem(item2, "03-按钮", "按钮", 5)
-        CreateSBarItem(item2, "04-线条", "线条", 6)
-        CreateSBarItem(item2, "05-图片", "图片", 7)
+        CreateSBarItem(objPanel, "01-标签", "标签", 3)
+        CreateSBarItem(objPanel, "02-文本框", "文本框", 4)
+        CreateSBarItem(objPanel, "03-按钮", "按钮", 5)
+        CreateSBarItem(objPanel, "04-线条", "线条", 6)
+        CreateSBarItem(objPanel, "05-图片", "图片", 7)
 
-        item2 = New DevComponents.DotNetBar.SideBarPanelItem("R02")
-        item2.Text = "文件对象"
-        sBar1.Panels.Add(item2)
-        CreateSBarItem(item2, "07-网页文件", "网页文件", 9)
-        CreateSBarItem(item2, "10-FLASH文件", "FLASH文件", 12)
-        CreateSBarItem(item2, "11-其他类型文件", "其他类型文件", 13)
+        objPanel = New DevComponents.DotNetBar.SideBarPanelItem("R02")
+        objPanel.Text = "文件对象"
+        sBar1.Panels.Add(objPanel)
+        CreateSBarItem(objPanel, "07-网页文件", "网页文件", 9)
+        CreateSBarItem(objPanel, "10-FLASH文件", "FLASH文件", 12)
+        CreateSBarItem(objPanel, "11-其他类型文件", "其他类型文件", 13)
     End Sub
     Public Sub CreateSBarItem(ByVal bar As DevComponents.DotNetBar.SideBarPanelItem, ByVal strPtag As String, ByVal strPtext As String, ByVal inPic As Integer)
         ' strPtag becomes the item Name that SBar_ItemClick hands to FormCreat.
-        Dim buttonitem2 As New DevComponents.DotNetBar.ButtonItem(strPtag)
-        buttonitem2.ImageIndex = inPic
-        buttonitem2.ImagePosition = DevComponents.DotNetBar.eImagePosition.Left
-        buttonitem2.Text = strPtext
-        buttonitem2.ButtonStyle = CType(2, DevComponents.DotNetBar.eButtonStyle)
-        bar.SubItems.Add(buttonitem2)
+        Dim objButton As New DevComponents.DotNetBar.ButtonItem(strPtag)
+        objButton.ImageIndex = inPic
+        objButton.ImagePosition = DevComponents.DotNetBar.eImagePosition.Left
+        objButton.Text = strPtext
+        objButton.ButtonStyle = CType(2, DevComponents.DotNetBar.eButtonStyle)
+        bar.SubItems.Add(objButton)
     End Sub
     Private Sub SBar_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SBar.ItemClick
         Dim myItem As DevComponents.DotNetBar.BaseItem = sender
         If myItem Is Nothing Then Exit Sub
-        Dim strKey As String = myItem.Name
-        FormCreat(strKey)
+        FormCreat(myItem.Name)
     End Sub
     Private Sub MyMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' Both anchors start at the press point; MyMouseMove keeps p fixed and moves p1. A press
