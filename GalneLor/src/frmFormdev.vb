@@ -380,12 +380,7 @@ Public Class frmFormdev
         tb3.Enabled = True
     End Sub
     Private Sub RefreshTree()
-        Dim tvw As TreeNodeCollection = tvwMnu.Nodes
-        Dim PID As String = "F01"
-        Dim CID As String = "F01"
-        Dim ORDF As String = "FUP"
-        Dim TAB As String = "tzForm"
-        GetAllTree(tvw, PID, CID, ORDF, TAB, "NONE", "ORDER BY F02")
+        GetAllTree(tvwMnu.Nodes, "F01", "F01", "FUP", "tzForm", "NONE", "ORDER BY F02")
     End Sub
     ''' <summary>
     ''' createForm clears and refills PForm, which fires ControlRemoved and ControlAdded and sets
@@ -399,11 +394,9 @@ Public Class frmFormdev
         tb3.Enabled = False
     End Sub
     Private Function GetPFID() As String
-        Dim FID As String
         ' Names are the time to the second as 14 digits, so two elements created within the same
         ' second get the same name.
-        FID = Now.ToString("yyyyMMddHHmmss")
-        Return FID
+        Return Now.ToString("yyyyMMddHHmmss")
     End Function
     Private Function SqlStr(ByVal strValue As String) As String
         ' Single quotes are doubled so the value fits inside a quoted SQL literal: a'b becomes
@@ -437,9 +430,9 @@ Public Class frmFormdev
                     Case 3
                         .Cell(j, i).Text = RAID
                     Case 25
-                        .Cell(j, i).Text = CStr(10)
+                        .Cell(j, i).Text = "10"
                     Case 26
-                        .Cell(j, i).Text = CStr(10)
+                        .Cell(j, i).Text = "10"
                     Case Else
                         .Cell(j, i).Text = .Cell(mAcRowCopy, i).Text
                 End Select
@@ -772,14 +765,14 @@ Public Class frmFormdev
             ' These defaults must match how createForm reads them. "255, 0, 0, 0" is opaque black
             ' text, the style flags are 0, alignment "1-中" is centred, and background "0, 23, 56,
             ' 78" has alpha 0 and is read as transparent; a line keeps its opaque black instead.
-            .Cell(intRow, 11).Text = "255, 0, 0, 0" : .Cell(intRow, 12).Text = CInt(0)
-            .Cell(intRow, 13).Text = CInt(0) : .Cell(intRow, 14).Text = CInt(0) : .Cell(intRow, 15).Text = CInt(0)
+            .Cell(intRow, 11).Text = "255, 0, 0, 0" : .Cell(intRow, 12).Text = "0"
+            .Cell(intRow, 13).Text = "0" : .Cell(intRow, 14).Text = "0" : .Cell(intRow, 15).Text = "0"
             .Cell(intRow, 16).Text = "1-中" : .Cell(intRow, 17).Text = "1-中"
-            .Cell(intRow, 22).Text = CInt(0) : .Cell(intRow, 23).Text = IIf(Microsoft.VisualBasic.Left(strKey, 2) = "04", "255, 0, 0, 0", "0, 23, 56, 78")
+            .Cell(intRow, 22).Text = "0" : .Cell(intRow, 23).Text = IIf(Microsoft.VisualBasic.Left(strKey, 2) = "04", "255, 0, 0, 0", "0, 23, 56, 78")
             .Cell(intRow, 24).Text = "0-不滚动"
             ' Columns 25–28 follow W01–W04: top, left, width, height.
-            .Cell(intRow, 25).Text = CInt(mAcObj.Top) : .Cell(intRow, 26).Text = CInt(mAcObj.Left)
-            .Cell(intRow, 27).Text = CInt(mAcObj.Width) : .Cell(intRow, 28).Text = CInt(mAcObj.Height)
+            .Cell(intRow, 25).Text = mAcObj.Top : .Cell(intRow, 26).Text = mAcObj.Left
+            .Cell(intRow, 27).Text = mAcObj.Width : .Cell(intRow, 28).Text = mAcObj.Height
         End With
         ' The new element becomes the selection, so delete and the property grid act on it at
         ' once.
@@ -1015,7 +1008,6 @@ Public Class frmFormdev
     End Sub
     Private Sub LoadGridByGrid(ByVal strPName As String)    '载入元素
         On Error Resume Next
-        Dim dt As New DataSet
         Dim intRow, InRow As Int16
         Dim strA01 As String
         If Len(strPName) = 0 Then Exit Sub
