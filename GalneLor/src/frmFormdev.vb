@@ -448,7 +448,7 @@ Public Class frmFormdev
         On Error Resume Next
         Dim dt As New DataSet
         Dim dr As DataRow
-        Dim sTempCtI As String
+        Dim strType As String
         Dim picData As String   '指向数据库
         Dim InStrtmps As String
         Dim cmdSQL As String
@@ -485,12 +485,12 @@ Public Class frmFormdev
         dt = GetDataFromDB(gstrConnSQL, cmdSQL)
         If dt.Tables(0).Rows.Count > 0 Then
             For Each dr In dt.Tables(0).Rows
-                sTempCtI = dr("A02") & ""
+                strType = dr("A02") & ""
                 ' If A02 is shorter than two characters there is no type code, so the row gets no
                 ' control, though it stays in Grid2.
-                If Len(sTempCtI) >= 2 Then
+                If Len(strType) >= 2 Then
                     Dim objData As Control = New Control()
-                    Select Case Microsoft.VisualBasic.Left(sTempCtI, 2)
+                    Select Case Microsoft.VisualBasic.Left(strType, 2)
                         ' All of these types are drawn as a Label in the designer; "02" becomes a
                         ' TextBox and "05" an UltraPictureBox. Any other code keeps the bare
                         ' Control created above.
@@ -502,17 +502,17 @@ Public Class frmFormdev
                                 If Len(InStrtmps) > 0 Then
                                     .Image = System.Drawing.Image.FromFile(gFilePath(InStrtmps))
                                 End If
-                                Dim A08 As String = dr("F08") & ""
-                                Dim A09 As String = dr("F09") & ""
+                                Dim F08 As String = dr("F08") & ""
+                                Dim F09 As String = dr("F09") & ""
                                 ' Alignment values are "digit-label" strings such as "1-中". Only
                                 ' the first character counts, and a bare one-character value is
                                 ' ignored. F08 picks the column (0 left, 1 centre, 2 right) and
                                 ' F09 the row (0 top, 1 middle, 2 bottom), so "2-右" with "0-上"
                                 ' gives TopRight.
-                                If Len(A08) > 1 And Len(A09) > 1 Then
-                                    Select Case Microsoft.VisualBasic.Left(A08, 1)
+                                If Len(F08) > 1 And Len(F09) > 1 Then
+                                    Select Case Microsoft.VisualBasic.Left(F08, 1)
                                         Case "0"
-                                            Select Case Microsoft.VisualBasic.Left(A09, 1)
+                                            Select Case Microsoft.VisualBasic.Left(F09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.TopLeft
                                                 Case "1"
@@ -521,7 +521,7 @@ Public Class frmFormdev
                                                     .TextAlign = ContentAlignment.BottomLeft
                                             End Select
                                         Case "1"
-                                            Select Case Microsoft.VisualBasic.Left(A09, 1)
+                                            Select Case Microsoft.VisualBasic.Left(F09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.TopCenter
                                                 Case "1"
@@ -530,7 +530,7 @@ Public Class frmFormdev
                                                     .TextAlign = ContentAlignment.BottomCenter
                                             End Select
                                         Case "2"
-                                            Select Case Microsoft.VisualBasic.Left(A09, 1)
+                                            Select Case Microsoft.VisualBasic.Left(F09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.TopRight
                                                 Case "1"
@@ -546,10 +546,10 @@ Public Class frmFormdev
                             objData = objData1
                             With objData1
                                 .Multiline = True
-                                Dim A08 As String = dr("F08") & ""
+                                Dim F08 As String = dr("F08") & ""
                                 ' A TextBox aligns horizontally only, so F09 is not read.
-                                If Len(A08) > 1 Then
-                                    Select Case Microsoft.VisualBasic.Left(A08, 1)
+                                If Len(F08) > 1 Then
+                                    Select Case Microsoft.VisualBasic.Left(F08, 1)
                                         Case "0"
                                             .TextAlign = HorizontalAlignment.Left
                                         Case "1"
@@ -587,7 +587,7 @@ Public Class frmFormdev
                     ' type string so later code can branch on its first two characters.
                     PForm.Controls.Add(objData)
                     With objData
-                        .Tag = sTempCtI : .Name = dr("A01") : .Text = dr("A03") & ""
+                        .Tag = strType : .Name = dr("A01") : .Text = dr("A03") & ""
                         Dim Fn As String
                         Dim Fs, F4, F5, F6, F7 As Integer
                         ' F02 is the size, and F04–F07 are the bold, italic, underline and
@@ -625,7 +625,7 @@ Public Class frmFormdev
                         End If
                         '背景色
                         '09/12/02文本框及按钮不赋值
-                        Select Case Microsoft.VisualBasic.Left(sTempCtI, 2)
+                        Select Case Microsoft.VisualBasic.Left(strType, 2)
                             ' File placeholders always get the grey control colour, the same one
                             ' FormCreat gives them.
                             Case "06", "07", "08", "09", "10"
@@ -637,7 +637,7 @@ Public Class frmFormdev
                                     ' a Windows Forms TextBox does not accept Color.Transparent as
                                     ' BackColor and throws.
                                     If gColorA(InStrtmps) = 0 Then
-                                        If Microsoft.VisualBasic.Left(sTempCtI, 2) <> "02" Then
+                                        If Microsoft.VisualBasic.Left(strType, 2) <> "02" Then
                                             .BackColor = Color.Transparent
                                         End If
                                     Else
@@ -943,17 +943,17 @@ Public Class frmFormdev
             Case 3  '树节点编辑
                 cmdEdit_Click()
             Case 4  '树重命名
-                Dim temp1, temp2 As String
-                temp1 = InputBox("请输入新的界面名称：", "提示", "", -1, -1)
-                If Len(temp1) > 0 Then
+                Dim strName, strSQL As String
+                strName = InputBox("请输入新的界面名称：", "提示", "", -1, -1)
+                If Len(strName) > 0 Then
                     ' The screen key lives in two tables, tzForm.F01 and tzFormz1.AID, so both are
                     ' renamed. tzFormz1 is updated only after the tzForm update succeeded.
-                    temp2 = "UPDATE " & mTableName & " SET F01='" & SqlStr(temp1) & "' WHERE F01='" & SqlStr(tNode.Text) & "'"
+                    strSQL = "UPDATE " & mTableName & " SET F01='" & SqlStr(strName) & "' WHERE F01='" & SqlStr(tNode.Text) & "'"
                     '变化树文件
-                    If UpdateData(gstrConnSQL, temp2) = True Then
+                    If UpdateData(gstrConnSQL, strSQL) = True Then
                         '更新界面方案
-                        temp2 = "UPDATE tzFormz1 SET AID='" & SqlStr(temp1) & "' WHERE AID='" & SqlStr(tNode.Text) & "'"
-                        UpdateData(gstrConnSQL, temp2)
+                        strSQL = "UPDATE tzFormz1 SET AID='" & SqlStr(strName) & "' WHERE AID='" & SqlStr(tNode.Text) & "'"
+                        UpdateData(gstrConnSQL, strSQL)
                         GetAllTree(tvwMnu.Nodes, "F01", "F01", "FUP", "tzForm", "NONE", "")
                     End If
                 End If
@@ -1008,35 +1008,35 @@ Public Class frmFormdev
     End Sub
     Private Sub LoadGridByGrid(ByVal strPName As String)    '载入元素
         On Error Resume Next
-        Dim intRow, InRow As Int16
-        Dim strA01 As String
+        Dim intRow, intGrid2Row As Int16
+        Dim strTag As String
         If Len(strPName) = 0 Then Exit Sub
-        For InRow = 1 To Grid2.Rows - 1
+        For intGrid2Row = 1 To Grid2.Rows - 1
             ' This matches on mSelPicID, which every caller sets to strPName first. The loop does
             ' not stop at a match, so if two rows share a name the last one wins.
-            If Grid2.Cell(InRow, 3).Text = mSelPicID Then
+            If Grid2.Cell(intGrid2Row, 3).Text = mSelPicID Then
                 ' mAcRow and mAcObj now point to the same element. Delete, copy and the property
                 ' handlers rely on that pairing.
-                mAcRow = InRow
+                mAcRow = intGrid2Row
                 With Grid1
                     ' Redraw is off while up to 26 cells change, then the grid is refreshed once.
                     .AutoRedraw = False
                     For intRow = 0 To .Rows - 1
-                        strA01 = "" & .Cell(intRow, 2).Tag & ""
-                        If strA01.Length > 0 Then
-                            Select Case strA01
+                        strTag = "" & .Cell(intRow, 2).Tag & ""
+                        If strTag.Length > 0 Then
+                            Select Case strTag
                                 Case "A01"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 3).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 3).Text
                                 Case "A02"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 4).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 4).Text
                                 Case "A03"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 5).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 5).Text
                                 Case "A04"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 6).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 6).Text
                                 Case "A05"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 7).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 7).Text
                                 Case "A06"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 8).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 8).Text
 
 
                                 Case "F01"
@@ -1044,39 +1044,39 @@ Public Class frmFormdev
                                     ' example, Tahoma at size 8, bold only, gives
                                     ' "Tahoma,8,1,0,0,0". F02 and F04–F07 have no Grid1 row of
                                     ' their own.
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 9).Text & "," & Grid2.Cell(InRow, 10).Text & "," & Grid2.Cell(InRow, 12).Text & "," & Grid2.Cell(InRow, 13).Text & "," & Grid2.Cell(InRow, 14).Text & "," & Grid2.Cell(InRow, 15).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 9).Text & "," & Grid2.Cell(intGrid2Row, 10).Text & "," & Grid2.Cell(intGrid2Row, 12).Text & "," & Grid2.Cell(intGrid2Row, 13).Text & "," & Grid2.Cell(intGrid2Row, 14).Text & "," & Grid2.Cell(intGrid2Row, 15).Text
                                 Case "F03"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 11).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 11).Text
                                 Case "F08"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 16).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 16).Text
                                 Case "F09"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 17).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 17).Text
 
 
                                 Case "P01"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 18).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 18).Text
                                 Case "P02"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 19).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 19).Text
                                 Case "P03"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 20).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 20).Text
                                 Case "P04"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 21).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 21).Text
                                 Case "P05"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 22).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 22).Text
                                 Case "P06"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 23).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 23).Text
                                 Case "P07"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 24).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 24).Text
 
 
                                 Case "W01"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 25).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 25).Text
                                 Case "W02"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 26).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 26).Text
                                 Case "W03"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 27).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 27).Text
                                 Case "W04"
-                                    .Cell(intRow, 3).Text = Grid2.Cell(InRow, 28).Text
+                                    .Cell(intRow, 3).Text = Grid2.Cell(intGrid2Row, 28).Text
 
                             End Select
                         Else
@@ -1503,29 +1503,26 @@ Public Class frmFormdev
     Private Sub Grid1_CellChanging(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangingEventArgs) Handles Grid1.CellChanging
         On Error Resume Next
         Dim strTmp As String
-        Dim chCol As Integer
         Dim intRow, i As Integer
-        Dim I01 As String
+        Dim strField As String
         Select Case e.Col
             Case 3
-                intRow = e.Row : I01 = Grid1.Cell(intRow, 2).Tag
-                If Len(I01) = 0 Then Exit Sub
+                intRow = e.Row : strField = Grid1.Cell(intRow, 2).Tag
+                If Len(strField) = 0 Then Exit Sub
                 ' Row 0 of Grid2 is the header, so mAcRow = 0 means no element is selected.
                 If mAcRow = 0 Then Exit Sub
-                ' Despite its name, chCol holds a Grid2 row index.
-                chCol = mAcRow
                 ' "E" in column 0's tag marks the row as changed; Grid2_EditRow and CopyObject set
                 ' the same marker.
-                Grid2.Cell(chCol, 0).Tag = "E" : mbEditFlag = True
+                Grid2.Cell(mAcRow, 0).Tag = "E" : mbEditFlag = True
 
                 ' In Grid1, F01 holds a composite "name,size,bold,italic,underline,strikeout"
                 ' string that has no single Grid2 column. Fonts reach Grid2 only through the font
                 ' dialog in Grid1_ButtonClick.
-                If I01 <> "F01" Then
+                If strField <> "F01" Then
                     ' Grid1's column-2 tags must match the field tags in Grid2's header row. A tag
                     ' with no match updates nothing.
                     For i = 1 To Grid2.Cols - 1
-                        If Grid2.Cell(0, i).Tag = I01 Then Grid2.Cell(chCol, i).Text = Grid1.Cell(intRow, 3).Text : Exit For
+                        If Grid2.Cell(0, i).Tag = strField Then Grid2.Cell(mAcRow, i).Text = Grid1.Cell(intRow, 3).Text : Exit For
                     Next
                 End If
                 ' Row numbers follow LoadGrid: 2 name, 4 content, 10 font colour, 14 background
