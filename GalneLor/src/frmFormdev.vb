@@ -93,8 +93,6 @@ Public Class frmFormdev
     End Sub
     Private Sub MyMouseUp(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim mTop, mLeft, mWidth, mHeight As Integer
-        ' Sender is Object, so Top, Left, Width and Height are resolved at run time. This class
-        ' relies on late binding throughout, which needs Option Strict Off.
         mTop = CInt(Sender.Top) : mLeft = CInt(Sender.Left)
         mWidth = CInt(Sender.Width) : mHeight = CInt(Sender.Height)
         ' Grid1 rows 22–25 are the W01–W04 rows built by LoadGrid (top, left, width, height).
@@ -1093,7 +1091,6 @@ Public Class frmFormdev
     Private Sub SetRowVisible(ByVal Row1 As Integer, ByVal Row2 As Integer, ByVal Value As Boolean)
         Dim intCnt As Integer
         Grid1.AutoRedraw = False
-        ' Row1 and Row2 are both included.
         For intCnt = Row1 To Row2 : Grid1.Row(intCnt).Visible = Value : Next
         Grid1.AutoRedraw = True : Grid1.Refresh()
     End Sub
