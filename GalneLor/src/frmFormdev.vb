@@ -219,8 +219,7 @@ Public Class frmFormdev
         ' UltraPictureBox has its own border enum, so it is set directly. Other element types take
         ' the Windows Forms BorderStyle through late binding.
         If mAcObj.GetType().Name = "UltraPictureBox" Then
-            Dim uP As New Infragistics.Win.UltraWinEditors.UltraPictureBox
-            uP = mAcObj
+            Dim uP As Infragistics.Win.UltraWinEditors.UltraPictureBox = mAcObj
             uP.BorderStyle = CType(4, Infragistics.Win.UIElementBorderStyle)
         Else
             sender.BorderStyle = BorderStyle.FixedSingle
@@ -1348,8 +1347,7 @@ Public Class frmFormdev
                         Select Case e.Row
                             Case 14
                                 If mAcObj.GetType().Name = "UltraPictureBox" Then
-                                    Dim uP As New Infragistics.Win.UltraWinEditors.UltraPictureBox
-                                    uP = mAcObj
+                                    Dim uP As Infragistics.Win.UltraWinEditors.UltraPictureBox = mAcObj
                                     uP.Image = System.Drawing.Image.FromFile(strTemp)
                                 ElseIf mAcObj.GetType().Name = "Label" Then
                                     mAcObj.BackgroundImage = System.Drawing.Image.FromFile(strTemp)
@@ -1445,8 +1443,7 @@ Public Class frmFormdev
                         Select Case e.Row
                             Case 18
                                 If mAcObj.GetType().Name = "UltraPictureBox" Then
-                                    Dim uP As New Infragistics.Win.UltraWinEditors.UltraPictureBox
-                                    uP = mAcObj
+                                    Dim uP As Infragistics.Win.UltraWinEditors.UltraPictureBox = mAcObj
                                     uP.Image = System.Drawing.Image.FromFile(strTemp)
                                 ElseIf mAcObj.GetType().Name = "Label" Then
                                     mAcObj.BackgroundImage = System.Drawing.Image.FromFile(strTemp)
@@ -1537,8 +1534,7 @@ Public Class frmFormdev
                     Case 14    '背景图片
                         strTmp = Grid1.Cell(intRow, 3).Text
                         If mAcObj.GetType().Name = "UltraPictureBox" Then
-                            Dim uP As New Infragistics.Win.UltraWinEditors.UltraPictureBox
-                            uP = mAcObj
+                            Dim uP As Infragistics.Win.UltraWinEditors.UltraPictureBox = mAcObj
                             ' An empty path clears the image instead of loading a file.
                             If Len(strTmp) = 0 Then
                                 uP.Image = Nothing
@@ -1559,8 +1555,7 @@ Public Class frmFormdev
                         End If
                     Case 18
                         If mAcObj.GetType().Name = "UltraPictureBox" Then
-                            Dim uP As New Infragistics.Win.UltraWinEditors.UltraPictureBox
-                            uP = mAcObj
+                            Dim uP As Infragistics.Win.UltraWinEditors.UltraPictureBox = mAcObj
                             uP.DrawBorderShadow = CInt(Grid1.Cell(intRow, 3).Text)
 
 
