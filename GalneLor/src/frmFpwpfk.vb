@@ -438,34 +438,33 @@ Public Class frmFpwpfk
                     strFonttype = dr("F01") & ""
                     intSize = Val(dr("F02") & "")
                     intBold = Val(dr("F04") & "")
-                    intUnder = Val(dr("F05") & "")
-                    intItalic = Val(dr("F06") & "")
+                    intItalic = Val(dr("F05") & "")
+                    intUnder = Val(dr("F06") & "")
                     intDelete = Val(dr("F07") & "")
-                    ' F05 (intUnder) is the italic flag and F06 (intItalic) the underline flag.
-                    If intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
+                    If intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
                         cc.Font = New Font(strFonttype, intSize)
-                    ElseIf intBold = 1 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
+                    ElseIf intBold = 1 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Bold)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 0 And intDelete = 0 Then
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Italic)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 1 And intDelete = 0 Then
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 1 And intDelete = 1 Then
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 1 Then
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 0 And intDelete = 0 Then '-001
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then '-001
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Italic)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 1 And intDelete = 0 Then '-011
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then '-011
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 0 And intDelete = 1 Then '-101
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 1 Then '-101
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 0 Then '-010
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 0 Then '-010
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 1 Then '-110
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 1 Then '-110
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 1 Then '-100
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 1 Then '-100
                         cc.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
                     Else
-                        cc.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intUnder = 1, FontStyle.Italic, 0) Or IIf(intItalic = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
+                        cc.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intItalic = 1, FontStyle.Italic, 0) Or IIf(intUnder = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
                     '文字颜色
                     Dim strColor1 As String
