@@ -224,7 +224,7 @@ Public Class frmFpwpfk
     Private Sub LoadForm()
         On Error Resume Next
 
-        Dim intJGR, intJGC As Integer
+        Dim intTop, intLeft As Integer
         Dim intWidth As Integer '宽度
         Dim intHeight As Integer '高度
 
@@ -294,22 +294,22 @@ Public Class frmFpwpfk
                 strCTRLTYPE = dr("A02") & ""
                 mValue = dr("A03") & ""
                 '位置设置
-                intJGR = dr("W01")
-                intJGC = dr("W02")
+                intTop = dr("W01")
+                intLeft = dr("W02")
                 intWidth = dr("W03")
                 intHeight = dr("W04")
                 If Len(strCTRLTYPE) >= 2 Then
                     Dim ctl As New Control
                     Select Case Strings.Left(strCTRLTYPE, 2)
                         Case "01", "03", "04" '标签,"03"=心跳时间教师授课过程对应的"下课"--标志  '"04"=111设置动态显示值
-                            Dim Label1 As New Label
-                            ctl = Label1
-                            With Label1
+                            Dim lbl As New Label
+                            ctl = lbl
+                            With lbl
                                 .Name = strCTRLID
                                 If Strings.Left(strCTRLTYPE, 2) = "11" Then
-                                    Label1.Cursor = Cursors.Hand
-                                    Label1.Tag = dr("A04") & ""
-                                    AddHandler Label1.Click, AddressOf mGen.OpenClick
+                                    lbl.Cursor = Cursors.Hand
+                                    lbl.Tag = dr("A04") & ""
+                                    AddHandler lbl.Click, AddressOf mGen.OpenClick
                                 Else
                                     .Tag = strCTRLTYPE
                                 End If
@@ -338,38 +338,38 @@ Public Class frmFpwpfk
                                 End If
 
                                 '标签：字体，颜色，背景色，是否浮动提示
-                                Dim tText1 As String
-                                Dim tText2 As String
-                                tText1 = dr("F08") & ""
-                                tText2 = dr("F09") & ""
-                                If Len(tText1) > 1 And Len(tText2) > 1 Then
-                                    Select Case Strings.Left(tText1, 1)
+                                Dim strF08 As String
+                                Dim strF09 As String
+                                strF08 = dr("F08") & ""
+                                strF09 = dr("F09") & ""
+                                If Len(strF08) > 1 And Len(strF09) > 1 Then
+                                    Select Case Strings.Left(strF08, 1)
                                         Case "0"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopLeft
+                                                    lbl.TextAlign = ContentAlignment.TopLeft
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleLeft
+                                                    lbl.TextAlign = ContentAlignment.MiddleLeft
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomLeft
+                                                    lbl.TextAlign = ContentAlignment.BottomLeft
                                             End Select
                                         Case "1"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopCenter
+                                                    lbl.TextAlign = ContentAlignment.TopCenter
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleCenter
+                                                    lbl.TextAlign = ContentAlignment.MiddleCenter
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomCenter
+                                                    lbl.TextAlign = ContentAlignment.BottomCenter
                                             End Select
                                         Case "2"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopRight
+                                                    lbl.TextAlign = ContentAlignment.TopRight
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleRight
+                                                    lbl.TextAlign = ContentAlignment.MiddleRight
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomRight
+                                                    lbl.TextAlign = ContentAlignment.BottomRight
                                             End Select
                                     End Select
                                 End If
@@ -426,8 +426,6 @@ Public Class frmFpwpfk
 20:
                     Me.Controls.Add(ctl)
 
-                    Dim cc As Control
-                    cc = ctl
                     '字体
                     Dim strFonttype As String
                     Dim intSize As Integer '字号
@@ -442,35 +440,35 @@ Public Class frmFpwpfk
                     intUnder = Val(dr("F06") & "")
                     intDelete = Val(dr("F07") & "")
                     If intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize)
+                        ctl.Font = New Font(strFonttype, intSize)
                     ElseIf intBold = 1 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold)
                     ElseIf intBold = 1 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Italic)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Italic)
                     ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
                     ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 1 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
                     ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then '-001
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Italic)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Italic)
                     ElseIf intBold = 0 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then '-011
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
                     ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 1 Then '-101
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
                     ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 0 Then '-010
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline)
                     ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 1 Then '-110
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
                     ElseIf intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 1 Then '-100
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
                     Else
-                        cc.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intItalic = 1, FontStyle.Italic, 0) Or IIf(intUnder = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
+                        ctl.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intItalic = 1, FontStyle.Italic, 0) Or IIf(intUnder = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
                     '文字颜色
                     Dim strColor1 As String
                     strColor1 = dr("F03") & ""
                     If Len(strColor1) > 0 Then
-                        cc.ForeColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
+                        ctl.ForeColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
                     End If
                     '初始化
                     '背景色类型="0"代表透明；"1"=代表不透明
@@ -479,44 +477,44 @@ Public Class frmFpwpfk
                     If Len(strColor1) > 0 Then
                         If mGen.gColorA(strColor1) = 0 Then
                             If Strings.Left(strCTRLTYPE, 2) <> "02" Then
-                                cc.BackColor = Color.Transparent
+                                ctl.BackColor = Color.Transparent
                             End If
                         Else
-                            cc.BackColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
+                            ctl.BackColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
                         End If
                     End If
                     '显示方式
                     Select Case Strings.Left(strCTRLTYPE, 2)
                         Case "07" '网页
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile As String
                             strFile = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile) > 0 Then
                                 With mWeb
                                     .Visible = True
                                     .Navigate(strFile)
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case "09" '播放器
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile1 As String
                             strFile1 = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile1) > 0 Then
                                 With mPlayer
                                     .Visible = True
                                     .FileName = strFile1
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case "10" 'FLASH
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile2 As String
                             strFile2 = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile2) > 0 Then
@@ -524,15 +522,15 @@ Public Class frmFpwpfk
                                     .Visible = True
                                     .Movie = strFile2
                                     .Playing = True
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case Else
-                            ctl.Top = intJGR
-                            ctl.Left = intJGC
+                            ctl.Top = intTop
+                            ctl.Left = intLeft
                             ctl.Width = intWidth
                             ctl.Height = intHeight
                     End Select
