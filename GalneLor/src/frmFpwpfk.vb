@@ -84,8 +84,8 @@ Public Class frmFpwpfk
         Dim ds As New DataSet
         Dim dr As DataRow
         Dim strFID As String '评委编号
-        Dim lngID2 As Long
-        Dim lngID1 As Long
+        Dim lngMaxID As Long
+        Dim lngMinID As Long
         Dim lngCount1 As Long
         '==============================================
         '加载已经打过的分数
@@ -98,15 +98,15 @@ Public Class frmFpwpfk
                 ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
                 lngCount1 = ds.Tables(0).Rows.Count
                 If lngCount1 > 2 Then
-                    lngID1 = ds.Tables(0).Rows(0).Item("ID")
-                    lngID2 = ds.Tables(0).Rows(lngCount1 - 1).Item("ID")
+                    lngMinID = ds.Tables(0).Rows(0).Item("ID")
+                    lngMaxID = ds.Tables(0).Rows(lngCount1 - 1).Item("ID")
                     If mPdelMax = 1 Then
                         '更新成最高分
-                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngID2)
+                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngMaxID)
                     End If
                     If mPdelMin = 1 Then
                         '更新成最低分
-                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngID1)
+                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngMinID)
                     End If
                 End If
             End If
@@ -145,10 +145,10 @@ Public Class frmFpwpfk
         Dim strTag As String
         Dim ds As New DataSet
         Dim dr As DataRow
-        Dim mID As String
-        Dim strABC As String
+        Dim strFID As String
+        Dim strF07 As String
 
-        Dim intFen As Single
+        Dim sngFen As Single
         Dim strSQL As String
         Dim msg As String
 
@@ -160,21 +160,21 @@ Public Class frmFpwpfk
                 If Strings.Left(strTag, 3) = "eva" Then
                     '查看时才加载
                     If mViewType = 1 Then
-                        mID = ctl.Tag '唯一编号
+                        strFID = ctl.Tag '唯一编号
                         ctl.Text = 0
                         ctl.BackColor = Color.Yellow
                         ctl.ForeColor = Color.Red
-                        strSQL = "select F04,F07 from tzRdetailz1 where FID='" & mID & "' AND F01='" & mProject & "' AND F02='" & mTiLabel & "' AND F03='" & strXS & "'"
+                        strSQL = "select F04,F07 from tzRdetailz1 where FID='" & strFID & "' AND F01='" & mProject & "' AND F02='" & mTiLabel & "' AND F03='" & strXS & "'"
                         ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
                         If ds.Tables(0).Rows.Count > 0 Then
                             '多条处理
                             dr = ds.Tables(0).Rows(0)
                             ctl.Text = dr.Item("F04")
                             ctl.Refresh()
-                            strABC = dr.Item("F07") & ""
+                            strF07 = dr.Item("F07") & ""
                             If mPdelMax = 1 Then
-                                If Len(strABC) > 0 Then
-                                    If Strings.Left(strABC, 1) = "0" Then
+                                If Len(strF07) > 0 Then
+                                    If Strings.Left(strF07, 1) = "0" Then
                                         '最高分显示
                                         ctl.BackColor = Color.Red
                                         ctl.ForeColor = Color.Yellow
@@ -185,8 +185,8 @@ Public Class frmFpwpfk
                             End If
                             '处理最低分
                             If mPdelMin = 1 Then
-                                If Len(strABC) > 0 Then
-                                    If Strings.Left(strABC, 1) = "1" Then
+                                If Len(strF07) > 0 Then
+                                    If Strings.Left(strF07, 1) = "1" Then
                                         '最低分显示
                                         ctl.BackColor = Color.Blue
                                         ctl.ForeColor = Color.Yellow
@@ -212,8 +212,8 @@ Public Class frmFpwpfk
         '先处理最后分数tzRdetail.F05('增加对人数平均处理)
         If mViewType = 1 Then
             strSQL = "select F08 from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
-            intFen = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-            msg = msg & "最后得分是:" & CStr(intFen)
+            sngFen = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+            msg = msg & "最后得分是:" & CStr(sngFen)
 
             '显示汇总分
             lblFen.Visible = True
@@ -578,11 +578,11 @@ Public Class frmFpwpfk
         End If
     End Sub
     Public Function getpinwei(ByVal strPWGD As String) As String
-        Dim mintV As Integer
+        Dim intPos As Integer
         '"如果有"-"符号则使用”-“符号
-        mintV = InStr(strPWGD, "-")
+        intPos = InStr(strPWGD, "-")
         If InStr(strPWGD, "-") > 0 Then
-            strPWGD = Strings.Left(strPWGD, mintV - 1)
+            strPWGD = Strings.Left(strPWGD, intPos - 1)
         End If
         Return strPWGD
     End Function
@@ -611,7 +611,7 @@ Public Class frmFpwpfk
         Dim strSQL As String
         Dim ds As New DataSet
         Dim dr As DataRow
-        Dim oldID, newID As Long
+        Dim lngMinID, lngMaxID As Long
         Dim nums As Integer
         Dim tFen As Single
         Cursor.Current = Cursors.WaitCursor
@@ -647,15 +647,15 @@ Public Class frmFpwpfk
             ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
             nums = ds.Tables(0).Rows.Count
             If nums > 2 Then
-                oldID = ds.Tables(0).Rows(0).Item("ID")
-                newID = ds.Tables(0).Rows(nums - 1).Item("ID")
+                lngMinID = ds.Tables(0).Rows(0).Item("ID")
+                lngMaxID = ds.Tables(0).Rows(nums - 1).Item("ID")
                 If mPdelMax = 1 Then
                     '更新成最高分
-                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & CStr(newID))
+                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngMaxID)
                 End If
                 If mPdelMin = 1 Then
                     '更新成最低分
-                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & CStr(oldID))
+                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngMinID)
                 End If
             End If
         End If
@@ -694,8 +694,8 @@ Public Class frmFpwpfk
     End Sub
     Private Sub ShowFen(ByVal strXS As String)
         Dim strSQL As String
-        Dim mFen1 As Single '总分
-        Dim mFen2 As Single '每个人的分数
+        Dim sngTotal As Single '总分
+        Dim sngDropped As Single '每个人的分数
         Dim ds As New DataSet
         Dim msg As String
         strSQL = "select ID from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
@@ -704,23 +704,23 @@ Public Class frmFpwpfk
             strSQL = "select ID from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "'"
             If mGen.ReadDataCount(mGen.gstrConnSQL, strSQL) > 0 Then
                 strSQL = "select F04 from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "' AND LEFT(F07,1)='0'"
-                mFen2 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-                If mFen2 > 0 Then
-                    msg = msg & vbCrLf & "去掉最高分:" & CStr(mFen2)
+                sngDropped = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+                If sngDropped > 0 Then
+                    msg = msg & vbCrLf & "去掉最高分:" & CStr(sngDropped)
                 End If
                 strSQL = "select F04 from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "' AND LEFT(F07,1)='1'"
-                mFen2 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-                If mFen2 > 0 Then
-                    msg = msg & vbCrLf & "去掉最低分:" & CStr(mFen2)
+                sngDropped = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+                If sngDropped > 0 Then
+                    msg = msg & vbCrLf & "去掉最低分:" & CStr(sngDropped)
                 End If
             End If
             strSQL = "select F08 from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
-            mFen1 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-            msg = msg & vbCrLf & "最后得分是:" & CStr(mFen1)
+            sngTotal = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+            msg = msg & vbCrLf & "最后得分是:" & CStr(sngTotal)
             Dim oDlg As New frmGBMsgBox
             frmGBMsgBox.mstrXS = strXS
             frmGBMsgBox.mstrRAll = msg '各项的得分
-            frmGBMsgBox.mstrRLast = CStr(mFen1) '最后需要显示的数值（注意：无论用什么方式计算的分数，最后都需要转存到这个字段中）
+            frmGBMsgBox.mstrRLast = CStr(sngTotal) '最后需要显示的数值（注意：无论用什么方式计算的分数，最后都需要转存到这个字段中）
             oDlg.ShowDialog()
             oDlg.Dispose()
         End If
@@ -764,7 +764,7 @@ Public Class frmFpwpfk
         Dim ctl As Control '控制对象
         Dim strTag As String
         For Each ctl In Me.Controls
-            strTag = ctl.Tag()
+            strTag = ctl.Tag
             If Len(strTag) > 0 Then
                 strTag = Strings.Right(strTag, 1)
                 If strTag = mVGD Then
