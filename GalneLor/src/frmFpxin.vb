@@ -216,35 +216,33 @@ Public Class frmFpxin
                     With C
                         mABC = (r1("F01") & "")
                         mFORM_Size = Val(r1("F02") & "")
-                        mFORM_Bold = Val(r1("F04") & "") : mFORM_Underline = Val(r1("F05") & "")
-                        mFORM_Italic = Val(r1("F06") & "") : mFORM_Strikeout = Val(r1("F07") & "")
-                        ' F05 (mFORM_Underline) is the italic flag and F06 (mFORM_Italic) the
-                        ' underline flag. The mixes not listed below get their font from the final
-                        ' Else.
-                        If mFORM_Bold = 0 And mFORM_Underline = 0 And mFORM_Italic = 0 And mFORM_Strikeout = 0 Then
+                        mFORM_Bold = Val(r1("F04") & "") : mFORM_Italic = Val(r1("F05") & "")
+                        mFORM_Underline = Val(r1("F06") & "") : mFORM_Strikeout = Val(r1("F07") & "")
+                        ' The mixes not listed below get their font from the final Else.
+                        If mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size)
-                        ElseIf mFORM_Bold = 1 And mFORM_Underline = 0 And mFORM_Italic = 0 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 1 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold)
-                        ElseIf mFORM_Bold = 1 And mFORM_Underline = 1 And mFORM_Italic = 0 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Italic)
-                        ElseIf mFORM_Bold = 1 And mFORM_Underline = 1 And mFORM_Italic = 1 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
-                        ElseIf mFORM_Bold = 1 And mFORM_Underline = 1 And mFORM_Italic = 1 And mFORM_Strikeout = 1 Then
+                        ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 1 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 1 And mFORM_Italic = 0 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 1 And mFORM_Italic = 1 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic Or FontStyle.Underline)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 1 And mFORM_Italic = 0 And mFORM_Strikeout = 1 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 1 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic Or FontStyle.Strikeout)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 0 And mFORM_Italic = 1 And mFORM_Strikeout = 0 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Underline)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 0 And mFORM_Italic = 1 And mFORM_Strikeout = 1 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 1 And mFORM_Strikeout = 1 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Underline Or FontStyle.Strikeout)
-                        ElseIf mFORM_Bold = 0 And mFORM_Underline = 0 And mFORM_Italic = 0 And mFORM_Strikeout = 1 Then
+                        ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 1 Then
                             .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Strikeout)
                         Else
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, CType(IIf(mFORM_Bold = 1, FontStyle.Bold, 0) Or IIf(mFORM_Underline = 1, FontStyle.Italic, 0) Or IIf(mFORM_Italic = 1, FontStyle.Underline, 0) Or IIf(mFORM_Strikeout = 1, FontStyle.Strikeout, 0), FontStyle))
+                            .Font = New System.Drawing.Font(mABC, mFORM_Size, CType(IIf(mFORM_Bold = 1, FontStyle.Bold, 0) Or IIf(mFORM_Italic = 1, FontStyle.Italic, 0) Or IIf(mFORM_Underline = 1, FontStyle.Underline, 0) Or IIf(mFORM_Strikeout = 1, FontStyle.Strikeout, 0), FontStyle))
                         End If
                         mFORM_ForeColor = (r1("F03") & "")
                         If Len(mFORM_ForeColor) > 0 Then .ForeColor = Color.FromArgb(gColorA(mFORM_ForeColor), gColorR(mFORM_ForeColor), gColorG(mFORM_ForeColor), gColorB(mFORM_ForeColor))
