@@ -63,7 +63,7 @@ Public Class frmFpxin
         ' The effect flags are reset on each load so a stale value cannot keep a timer running.
         misStart = 0
         misEnd = 0
-        Dim I As Integer, L As Integer, J As Integer, K As Integer
+        Dim mHeight As Integer, mWidth As Integer, mLeft As Integer, mTop As Integer
         Dim mFileFm As String, mFileVd As String, mFilePt As String
         Dim mSQL As String
         Dim mPlayCount As Integer
@@ -71,7 +71,7 @@ Public Class frmFpxin
         Dim ds As DataSet = New DataSet
 
         Dim mFN, mClass As String
-        Dim LT, mTV, mABC, mNameZ As String
+        Dim mFilePic, mTV, mFontName, mNameZ As String
         Dim C As Control
         Dim mFORM_Size As Integer
         Dim mFORM_Bold, mFORM_Underline, mFORM_Strikeout, mFORM_Italic As Integer
@@ -128,9 +128,7 @@ Public Class frmFpxin
                 mNameZ = (r1("A01") & "")
                 mClass = (r1("A02") & "")
                 mTV = (r1("A03") & "")
-                ' The four W columns map as W01 to top, W02 to left, W03 to width and W04 to
-                ' height, so the letters do not follow the property order.
-                K = r1("W01") : J = r1("W02") : L = r1("W03") : I = r1("W04")
+                mTop = r1("W01") : mLeft = r1("W02") : mWidth = r1("W03") : mHeight = r1("W04")
 
                 If Len(mClass) >= 2 Then
                     ' C starts as a plain Control, so class codes 07, 09, 10 and any unlisted code
@@ -204,45 +202,45 @@ Public Class frmFpxin
                             C = pic
                             With pic
                                 .Name = mNameZ : .Text = mTV : .Tag = mClass
-                                LT = (r1("P01") & "")
+                                mFilePic = (r1("P01") & "")
                                 ' A missing image raises an error, and On Error Resume Next goes
                                 ' on with the next statement.
-                                If Len(LT) > 0 Then .Image = Image.FromFile(gFilePath(LT))
+                                If Len(mFilePic) > 0 Then .Image = Image.FromFile(gFilePath(mFilePic))
                                 AddHandler .Disposed, Sub(s, ev) If Not s.Image Is Nothing Then s.Image.Dispose()
                                 .DrawBorderShadow = (r1("P05"))
                             End With
                     End Select
                     Me.Controls.Add(C)
                     With C
-                        mABC = (r1("F01") & "")
+                        mFontName = (r1("F01") & "")
                         mFORM_Size = Val(r1("F02") & "")
                         mFORM_Bold = Val(r1("F04") & "") : mFORM_Italic = Val(r1("F05") & "")
                         mFORM_Underline = Val(r1("F06") & "") : mFORM_Strikeout = Val(r1("F07") & "")
                         ' The mixes not listed below get their font from the final Else.
                         If mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size)
                         ElseIf mFORM_Bold = 1 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Bold)
                         ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Italic)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Bold Or FontStyle.Italic)
                         ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
                         ElseIf mFORM_Bold = 1 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 1 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Italic)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic Or FontStyle.Underline)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Italic Or FontStyle.Underline)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 1 And mFORM_Underline = 0 And mFORM_Strikeout = 1 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Italic Or FontStyle.Strikeout)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Italic Or FontStyle.Strikeout)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 1 And mFORM_Strikeout = 0 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Underline)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Underline)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 1 And mFORM_Strikeout = 1 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Underline Or FontStyle.Strikeout)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Underline Or FontStyle.Strikeout)
                         ElseIf mFORM_Bold = 0 And mFORM_Italic = 0 And mFORM_Underline = 0 And mFORM_Strikeout = 1 Then
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, FontStyle.Strikeout)
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, FontStyle.Strikeout)
                         Else
-                            .Font = New System.Drawing.Font(mABC, mFORM_Size, CType(IIf(mFORM_Bold = 1, FontStyle.Bold, 0) Or IIf(mFORM_Italic = 1, FontStyle.Italic, 0) Or IIf(mFORM_Underline = 1, FontStyle.Underline, 0) Or IIf(mFORM_Strikeout = 1, FontStyle.Strikeout, 0), FontStyle))
+                            .Font = New System.Drawing.Font(mFontName, mFORM_Size, CType(IIf(mFORM_Bold = 1, FontStyle.Bold, 0) Or IIf(mFORM_Italic = 1, FontStyle.Italic, 0) Or IIf(mFORM_Underline = 1, FontStyle.Underline, 0) Or IIf(mFORM_Strikeout = 1, FontStyle.Strikeout, 0), FontStyle))
                         End If
                         mFORM_ForeColor = (r1("F03") & "")
                         If Len(mFORM_ForeColor) > 0 Then .ForeColor = Color.FromArgb(gColorA(mFORM_ForeColor), gColorR(mFORM_ForeColor), gColorG(mFORM_ForeColor), gColorB(mFORM_ForeColor))
@@ -268,7 +266,7 @@ Public Class frmFpxin
                                     With mWeb
                                         .Visible = True
                                         .Navigate(mFN)
-                                        .Top = K : .Left = J : .Width = L : .Height = I
+                                        .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                                     End With
                                 End If
                             Case "09"
@@ -278,7 +276,7 @@ Public Class frmFpxin
                                     With mPlayer
                                         .Visible = True
                                         .FileName = mFN
-                                        .Top = K : .Left = J : .Width = L : .Height = I
+                                        .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                                     End With
                                 End If
                             Case "10"
@@ -289,11 +287,11 @@ Public Class frmFpxin
                                         .Visible = True
                                         .Movie = mFN
                                         .Playing = True
-                                        .Top = K : .Left = J : .Width = L : .Height = I
+                                        .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                                     End With
                                 End If
                             Case Else
-                                .Top = K : .Left = J : .Width = L : .Height = I
+                                .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                         End Select
                         ' A ppic or xpic row is never shown. Its rectangle places the designer
                         ' picture box, and its name picks the gallery group through misxs.
@@ -305,12 +303,12 @@ Public Class frmFpxin
                             End If
                             .Visible = False
                             With pic
-                                .Top = K : .Left = J : .Width = L : .Height = I
+                                .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                             End With
                         ElseIf mNameZ = "pin" Or mNameZ = "xin" Then
                             .Visible = False
                             With lblin
-                                .Top = K : .Left = J : .Width = L : .Height = I
+                                .Top = mTop : .Left = mLeft : .Width = mWidth : .Height = mHeight
                                 .Font = C.Font : .ForeColor = C.ForeColor : .BackColor = C.BackColor
                                 .TextAlign = System.Drawing.ContentAlignment.MiddleLeft
 
