@@ -320,7 +320,7 @@ Public Class frmFpxin
         End If
 
         '-----Load  Personal----07/15/2009----
-        Dim mPPT1 As Object, mVV2 As Object
+        Dim mPhoto As Object
 
         ' Gallery rows give F05 as the photo path, F06 as the caption and F11 as the file opened
         ' on a click. A hand cursor marks that the photo can be clicked.
@@ -333,8 +333,8 @@ Public Class frmFpxin
             ' Down goes straight to a neighbouring page.
             If mintPers > 0 Then
                 r1 = ds.Tables(0).Rows(0)
-                mPPT1 = gFilePath(r1("F05") & "")
-                If System.IO.File.Exists(mPPT1) Then Me.pic.Image = Image.FromFile(mPPT1)
+                mPhoto = gFilePath(r1("F05") & "")
+                If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                 Me.lblin.Text = (r1("F06") & "")
                 mstrTV = (r1("F11") & "")
                 If Len(mstrTV) = 0 Then
@@ -350,8 +350,8 @@ Public Class frmFpxin
             mindexPer = 0
             If mintPers > 0 Then
                 r1 = ds.Tables(0).Rows(0)
-                mVV2 = gFilePath(r1("F05") & "")
-                If System.IO.File.Exists(mVV2) Then Me.pic.Image = Image.FromFile(mVV2)
+                mPhoto = gFilePath(r1("F05") & "")
+                If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                 Me.lblin.Text = (r1("F06") & "")
                 mstrTV = (r1("F11") & "")
                 If Len(mstrTV) = 0 Then
@@ -426,7 +426,7 @@ Public Class frmFpxin
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         On Error Resume Next
-        Dim mPPT1 As Object, mVV2 As Object
+        Dim mPhoto As Object
         Dim mSQL, mResult As String, r1 As DataRow
         Dim ds As DataSet = New DataSet
 
@@ -461,8 +461,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='2'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mPPT1 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mPPT1) Then Me.pic.Image = Image.FromFile(mPPT1)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -474,8 +474,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='1'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mVV2 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mVV2) Then Me.pic.Image = Image.FromFile(mVV2)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -501,8 +501,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='2'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mPPT1 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mPPT1) Then Me.pic.Image = Image.FromFile(mPPT1)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -514,8 +514,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='1'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mVV2 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mVV2) Then Me.pic.Image = Image.FromFile(mVV2)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -549,9 +549,8 @@ Public Class frmFpxin
         Dim mSQL As String
         Dim ds As DataSet = New DataSet
         Dim r1 As DataRow
-        Dim mPPT1 As Object, mVV2 As Object
+        Dim mPhoto As Object
 
-        ' This is a late-bound read of MenuItem.MergeOrder on sender.
         Select Case sender.mergeorder
             Case 0
                 mResult = GetFirstForm(mFormUPID, mFormIndex)
@@ -570,8 +569,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='2'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mPPT1 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mPPT1) Then Me.pic.Image = Image.FromFile(mPPT1)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -583,8 +582,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='1'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mVV2 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mVV2) Then Me.pic.Image = Image.FromFile(mVV2)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -607,8 +606,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='2'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mPPT1 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mPPT1) Then Me.pic.Image = Image.FromFile(mPPT1)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
@@ -620,8 +619,8 @@ Public Class frmFpxin
                         mSQL = "select F05,F06,F11 from tzMuser WHERE LEFT(F03,1)='1'"
                         ds = GetDataFromDB(gstrConnSQL, mSQL)
                         r1 = ds.Tables(0).Rows(mindexPer)
-                        mVV2 = gFilePath(r1("F05") & "")
-                        If System.IO.File.Exists(mVV2) Then Me.pic.Image = Image.FromFile(mVV2)
+                        mPhoto = gFilePath(r1("F05") & "")
+                        If System.IO.File.Exists(mPhoto) Then Me.pic.Image = Image.FromFile(mPhoto)
                         Me.lblin.Text = (r1("F06") & "")
                         mstrTV = (r1("F11") & "")
                         If Len(mstrTV) = 0 Then
