@@ -814,20 +814,20 @@ Public Class frmFpwpfk
         End If
         '系统表结构
         Dim strAID As String '顺序号
-        Dim strAstring As String '分数
+        Dim strFen As String '分数
         Dim ID_Value As String
         Dim strSQL As String
         '找到投票ID和按钮--平均得分
         strAID = Trim(CStr(e.iD)) '员工ID，不要使用员工的编号
-        strAstring = Trim(e.sInfo) '接受的分数
-        If Not IsNumeric(strAstring) Then Exit Sub
+        strFen = Trim(e.sInfo) '接受的分数
+        If Not IsNumeric(strFen) Then Exit Sub
 
         ID_Value = mGen.ReadDataOne(mGen.gstrConnSQL, "select FID from tzMuser where LEFT(F03,1)='2' and F09='" & strAID & "'")
         strSQL = "select ID from tzRdetailz1 where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
         If mGen.ReadDataCount(mGen.gstrConnSQL, strSQL) = 0 Then
-            strSQL = "insert into tzRdetailz1 (FID,F01,F02,F03,F04,LEuser,LEtime) values ('" & ID_Value & "','" & mProject & "','" & mTiLabel & "','" & mTiXS & "'," & strAstring & ",'" & mGen.gJoinName & "','" & Now & "')"
+            strSQL = "insert into tzRdetailz1 (FID,F01,F02,F03,F04,LEuser,LEtime) values ('" & ID_Value & "','" & mProject & "','" & mTiLabel & "','" & mTiXS & "'," & strFen & ",'" & mGen.gJoinName & "','" & Now & "')"
         Else
-            strSQL = "UPDATE tzRdetailz1 SET F04=" & strAstring & " where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
+            strSQL = "UPDATE tzRdetailz1 SET F04=" & strFen & " where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
         End If
         mGen.UpdateData(mGen.gstrConnSQL, strSQL)
     End Sub
