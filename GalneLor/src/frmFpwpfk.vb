@@ -84,8 +84,8 @@ Public Class frmFpwpfk
         Dim ds As New DataSet
         Dim dr As DataRow
         Dim strFID As String '评委编号
-        Dim lngID2 As Long
-        Dim lngID1 As Long
+        Dim lngMaxID As Long
+        Dim lngMinID As Long
         Dim lngCount1 As Long
         '==============================================
         '加载已经打过的分数
@@ -98,15 +98,15 @@ Public Class frmFpwpfk
                 ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
                 lngCount1 = ds.Tables(0).Rows.Count
                 If lngCount1 > 2 Then
-                    lngID1 = ds.Tables(0).Rows(0).Item("ID")
-                    lngID2 = ds.Tables(0).Rows(lngCount1 - 1).Item("ID")
+                    lngMinID = ds.Tables(0).Rows(0).Item("ID")
+                    lngMaxID = ds.Tables(0).Rows(lngCount1 - 1).Item("ID")
                     If mPdelMax = 1 Then
                         '更新成最高分
-                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngID2)
+                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngMaxID)
                     End If
                     If mPdelMin = 1 Then
                         '更新成最低分
-                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngID1)
+                        mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngMinID)
                     End If
                 End If
             End If
@@ -145,10 +145,10 @@ Public Class frmFpwpfk
         Dim strTag As String
         Dim ds As New DataSet
         Dim dr As DataRow
-        Dim mID As String
-        Dim strABC As String
+        Dim strFID As String
+        Dim strF07 As String
 
-        Dim intFen As Single
+        Dim sngFen As Single
         Dim strSQL As String
         Dim msg As String
 
@@ -160,21 +160,21 @@ Public Class frmFpwpfk
                 If Strings.Left(strTag, 3) = "eva" Then
                     '查看时才加载
                     If mViewType = 1 Then
-                        mID = ctl.Tag '唯一编号
+                        strFID = ctl.Tag '唯一编号
                         ctl.Text = 0
                         ctl.BackColor = Color.Yellow
                         ctl.ForeColor = Color.Red
-                        strSQL = "select F04,F07 from tzRdetailz1 where FID='" & mID & "' AND F01='" & mProject & "' AND F02='" & mTiLabel & "' AND F03='" & strXS & "'"
+                        strSQL = "select F04,F07 from tzRdetailz1 where FID='" & strFID & "' AND F01='" & mProject & "' AND F02='" & mTiLabel & "' AND F03='" & strXS & "'"
                         ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
                         If ds.Tables(0).Rows.Count > 0 Then
                             '多条处理
                             dr = ds.Tables(0).Rows(0)
                             ctl.Text = dr.Item("F04")
                             ctl.Refresh()
-                            strABC = dr.Item("F07") & ""
+                            strF07 = dr.Item("F07") & ""
                             If mPdelMax = 1 Then
-                                If Len(strABC) > 0 Then
-                                    If Strings.Left(strABC, 1) = "0" Then
+                                If Len(strF07) > 0 Then
+                                    If Strings.Left(strF07, 1) = "0" Then
                                         '最高分显示
                                         ctl.BackColor = Color.Red
                                         ctl.ForeColor = Color.Yellow
@@ -185,8 +185,8 @@ Public Class frmFpwpfk
                             End If
                             '处理最低分
                             If mPdelMin = 1 Then
-                                If Len(strABC) > 0 Then
-                                    If Strings.Left(strABC, 1) = "1" Then
+                                If Len(strF07) > 0 Then
+                                    If Strings.Left(strF07, 1) = "1" Then
                                         '最低分显示
                                         ctl.BackColor = Color.Blue
                                         ctl.ForeColor = Color.Yellow
@@ -212,8 +212,8 @@ Public Class frmFpwpfk
         '先处理最后分数tzRdetail.F05('增加对人数平均处理)
         If mViewType = 1 Then
             strSQL = "select F08 from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
-            intFen = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-            msg = msg & "最后得分是:" & CStr(intFen)
+            sngFen = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+            msg = msg & "最后得分是:" & CStr(sngFen)
 
             '显示汇总分
             lblFen.Visible = True
@@ -224,7 +224,7 @@ Public Class frmFpwpfk
     Private Sub LoadForm()
         On Error Resume Next
 
-        Dim intJGR, intJGC As Integer
+        Dim intTop, intLeft As Integer
         Dim intWidth As Integer '宽度
         Dim intHeight As Integer '高度
 
@@ -294,22 +294,22 @@ Public Class frmFpwpfk
                 strCTRLTYPE = dr("A02") & ""
                 mValue = dr("A03") & ""
                 '位置设置
-                intJGR = dr("W01")
-                intJGC = dr("W02")
+                intTop = dr("W01")
+                intLeft = dr("W02")
                 intWidth = dr("W03")
                 intHeight = dr("W04")
                 If Len(strCTRLTYPE) >= 2 Then
                     Dim ctl As New Control
                     Select Case Strings.Left(strCTRLTYPE, 2)
                         Case "01", "03", "04" '标签,"03"=心跳时间教师授课过程对应的"下课"--标志  '"04"=111设置动态显示值
-                            Dim Label1 As New Label
-                            ctl = Label1
-                            With Label1
+                            Dim lbl As New Label
+                            ctl = lbl
+                            With lbl
                                 .Name = strCTRLID
                                 If Strings.Left(strCTRLTYPE, 2) = "11" Then
-                                    Label1.Cursor = Cursors.Hand
-                                    Label1.Tag = dr("A04") & ""
-                                    AddHandler Label1.Click, AddressOf mGen.OpenClick
+                                    lbl.Cursor = Cursors.Hand
+                                    lbl.Tag = dr("A04") & ""
+                                    AddHandler lbl.Click, AddressOf mGen.OpenClick
                                 Else
                                     .Tag = strCTRLTYPE
                                 End If
@@ -338,38 +338,38 @@ Public Class frmFpwpfk
                                 End If
 
                                 '标签：字体，颜色，背景色，是否浮动提示
-                                Dim tText1 As String
-                                Dim tText2 As String
-                                tText1 = dr("F08") & ""
-                                tText2 = dr("F09") & ""
-                                If Len(tText1) > 1 And Len(tText2) > 1 Then
-                                    Select Case Strings.Left(tText1, 1)
+                                Dim strF08 As String
+                                Dim strF09 As String
+                                strF08 = dr("F08") & ""
+                                strF09 = dr("F09") & ""
+                                If Len(strF08) > 1 And Len(strF09) > 1 Then
+                                    Select Case Strings.Left(strF08, 1)
                                         Case "0"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopLeft
+                                                    lbl.TextAlign = ContentAlignment.TopLeft
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleLeft
+                                                    lbl.TextAlign = ContentAlignment.MiddleLeft
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomLeft
+                                                    lbl.TextAlign = ContentAlignment.BottomLeft
                                             End Select
                                         Case "1"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopCenter
+                                                    lbl.TextAlign = ContentAlignment.TopCenter
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleCenter
+                                                    lbl.TextAlign = ContentAlignment.MiddleCenter
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomCenter
+                                                    lbl.TextAlign = ContentAlignment.BottomCenter
                                             End Select
                                         Case "2"
-                                            Select Case Strings.Left(tText2, 1)
+                                            Select Case Strings.Left(strF09, 1)
                                                 Case "0"
-                                                    Label1.TextAlign = ContentAlignment.TopRight
+                                                    lbl.TextAlign = ContentAlignment.TopRight
                                                 Case "1"
-                                                    Label1.TextAlign = ContentAlignment.MiddleRight
+                                                    lbl.TextAlign = ContentAlignment.MiddleRight
                                                 Case "2"
-                                                    Label1.TextAlign = ContentAlignment.BottomRight
+                                                    lbl.TextAlign = ContentAlignment.BottomRight
                                             End Select
                                     End Select
                                 End If
@@ -426,8 +426,6 @@ Public Class frmFpwpfk
 20:
                     Me.Controls.Add(ctl)
 
-                    Dim cc As Control
-                    cc = ctl
                     '字体
                     Dim strFonttype As String
                     Dim intSize As Integer '字号
@@ -438,40 +436,39 @@ Public Class frmFpwpfk
                     strFonttype = dr("F01") & ""
                     intSize = Val(dr("F02") & "")
                     intBold = Val(dr("F04") & "")
-                    intUnder = Val(dr("F05") & "")
-                    intItalic = Val(dr("F06") & "")
+                    intItalic = Val(dr("F05") & "")
+                    intUnder = Val(dr("F06") & "")
                     intDelete = Val(dr("F07") & "")
-                    ' F05 (intUnder) is the italic flag and F06 (intItalic) the underline flag.
-                    If intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize)
-                    ElseIf intBold = 1 And intUnder = 0 And intItalic = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 0 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Italic)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 1 And intDelete = 0 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
-                    ElseIf intBold = 1 And intUnder = 1 And intItalic = 1 And intDelete = 1 Then
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 0 And intDelete = 0 Then '-001
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Italic)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 1 And intDelete = 0 Then '-011
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
-                    ElseIf intBold = 0 And intUnder = 1 And intItalic = 0 And intDelete = 1 Then '-101
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 0 Then '-010
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 1 And intDelete = 1 Then '-110
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
-                    ElseIf intBold = 0 And intUnder = 0 And intItalic = 0 And intDelete = 1 Then '-100
-                        cc.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
+                    If intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
+                        ctl.Font = New Font(strFonttype, intSize)
+                    ElseIf intBold = 1 And intItalic = 0 And intUnder = 0 And intDelete = 0 Then
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold)
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Italic)
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic)
+                    ElseIf intBold = 1 And intItalic = 1 And intUnder = 1 And intDelete = 1 Then
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Italic Or FontStyle.Strikeout)
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 0 Then '-001
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Italic)
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 1 And intDelete = 0 Then '-011
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Italic)
+                    ElseIf intBold = 0 And intItalic = 1 And intUnder = 0 And intDelete = 1 Then '-101
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Italic Or FontStyle.Strikeout)
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 0 Then '-010
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline)
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 1 And intDelete = 1 Then '-110
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Underline Or FontStyle.Strikeout)
+                    ElseIf intBold = 0 And intItalic = 0 And intUnder = 0 And intDelete = 1 Then '-100
+                        ctl.Font = New Font(strFonttype, intSize, FontStyle.Strikeout)
                     Else
-                        cc.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intUnder = 1, FontStyle.Italic, 0) Or IIf(intItalic = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
+                        ctl.Font = New Font(strFonttype, intSize, CType(IIf(intBold = 1, FontStyle.Bold, 0) Or IIf(intItalic = 1, FontStyle.Italic, 0) Or IIf(intUnder = 1, FontStyle.Underline, 0) Or IIf(intDelete = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
                     '文字颜色
                     Dim strColor1 As String
                     strColor1 = dr("F03") & ""
                     If Len(strColor1) > 0 Then
-                        cc.ForeColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
+                        ctl.ForeColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
                     End If
                     '初始化
                     '背景色类型="0"代表透明；"1"=代表不透明
@@ -480,44 +477,44 @@ Public Class frmFpwpfk
                     If Len(strColor1) > 0 Then
                         If mGen.gColorA(strColor1) = 0 Then
                             If Strings.Left(strCTRLTYPE, 2) <> "02" Then
-                                cc.BackColor = Color.Transparent
+                                ctl.BackColor = Color.Transparent
                             End If
                         Else
-                            cc.BackColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
+                            ctl.BackColor = Color.FromArgb(mGen.gColorA(strColor1), mGen.gColorR(strColor1), mGen.gColorG(strColor1), mGen.gColorB(strColor1))
                         End If
                     End If
                     '显示方式
                     Select Case Strings.Left(strCTRLTYPE, 2)
                         Case "07" '网页
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile As String
                             strFile = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile) > 0 Then
                                 With mWeb
                                     .Visible = True
                                     .Navigate(strFile)
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case "09" '播放器
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile1 As String
                             strFile1 = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile1) > 0 Then
                                 With mPlayer
                                     .Visible = True
                                     .FileName = strFile1
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case "10" 'FLASH
-                            cc.Visible = False
+                            ctl.Visible = False
                             Dim strFile2 As String
                             strFile2 = mGen.gFilePath(dr("A04") & "")
                             If Len(strFile2) > 0 Then
@@ -525,15 +522,15 @@ Public Class frmFpwpfk
                                     .Visible = True
                                     .Movie = strFile2
                                     .Playing = True
-                                    .Top = intJGR
-                                    .Left = intJGC
+                                    .Top = intTop
+                                    .Left = intLeft
                                     .Width = intWidth
                                     .Height = intHeight
                                 End With
                             End If
                         Case Else
-                            ctl.Top = intJGR
-                            ctl.Left = intJGC
+                            ctl.Top = intTop
+                            ctl.Left = intLeft
                             ctl.Width = intWidth
                             ctl.Height = intHeight
                     End Select
@@ -581,11 +578,11 @@ Public Class frmFpwpfk
         End If
     End Sub
     Public Function getpinwei(ByVal strPWGD As String) As String
-        Dim mintV As Integer
+        Dim intPos As Integer
         '"如果有"-"符号则使用”-“符号
-        mintV = InStr(strPWGD, "-")
+        intPos = InStr(strPWGD, "-")
         If InStr(strPWGD, "-") > 0 Then
-            strPWGD = Strings.Left(strPWGD, mintV - 1)
+            strPWGD = Strings.Left(strPWGD, intPos - 1)
         End If
         Return strPWGD
     End Function
@@ -614,7 +611,7 @@ Public Class frmFpwpfk
         Dim strSQL As String
         Dim ds As New DataSet
         Dim dr As DataRow
-        Dim oldID, newID As Long
+        Dim lngMinID, lngMaxID As Long
         Dim nums As Integer
         Dim tFen As Single
         Cursor.Current = Cursors.WaitCursor
@@ -650,15 +647,15 @@ Public Class frmFpwpfk
             ds = mGen.GetDataFromDB(mGen.gstrConnSQL, strSQL)
             nums = ds.Tables(0).Rows.Count
             If nums > 2 Then
-                oldID = ds.Tables(0).Rows(0).Item("ID")
-                newID = ds.Tables(0).Rows(nums - 1).Item("ID")
+                lngMinID = ds.Tables(0).Rows(0).Item("ID")
+                lngMaxID = ds.Tables(0).Rows(nums - 1).Item("ID")
                 If mPdelMax = 1 Then
                     '更新成最高分
-                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & CStr(newID))
+                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='0-最高分' where ID=" & lngMaxID)
                 End If
                 If mPdelMin = 1 Then
                     '更新成最低分
-                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & CStr(oldID))
+                    mGen.UpdateData(mGen.gstrConnSQL, "UPDATE tzRdetailz1 SET F07='1-最低分' where ID=" & lngMinID)
                 End If
             End If
         End If
@@ -697,8 +694,8 @@ Public Class frmFpwpfk
     End Sub
     Private Sub ShowFen(ByVal strXS As String)
         Dim strSQL As String
-        Dim mFen1 As Single '总分
-        Dim mFen2 As Single '每个人的分数
+        Dim sngTotal As Single '总分
+        Dim sngDropped As Single '每个人的分数
         Dim ds As New DataSet
         Dim msg As String
         strSQL = "select ID from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
@@ -707,23 +704,23 @@ Public Class frmFpwpfk
             strSQL = "select ID from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "'"
             If mGen.ReadDataCount(mGen.gstrConnSQL, strSQL) > 0 Then
                 strSQL = "select F04 from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "' AND LEFT(F07,1)='0'"
-                mFen2 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-                If mFen2 > 0 Then
-                    msg = msg & vbCrLf & "去掉最高分:" & CStr(mFen2)
+                sngDropped = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+                If sngDropped > 0 Then
+                    msg = msg & vbCrLf & "去掉最高分:" & CStr(sngDropped)
                 End If
                 strSQL = "select F04 from tzRdetailz1 where F01='" & mProject & "' and F02='" & mTiLabel & "'and F03='" & strXS & "' AND LEFT(F07,1)='1'"
-                mFen2 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-                If mFen2 > 0 Then
-                    msg = msg & vbCrLf & "去掉最低分:" & CStr(mFen2)
+                sngDropped = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+                If sngDropped > 0 Then
+                    msg = msg & vbCrLf & "去掉最低分:" & CStr(sngDropped)
                 End If
             End If
             strSQL = "select F08 from tzRdetail where F01='" & mProject & "' and F02='" & mTiLabel & "'and FID='" & strXS & "'"
-            mFen1 = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
-            msg = msg & vbCrLf & "最后得分是:" & CStr(mFen1)
+            sngTotal = mGen.ReadDataOne(mGen.gstrConnSQL, strSQL)
+            msg = msg & vbCrLf & "最后得分是:" & CStr(sngTotal)
             Dim oDlg As New frmGBMsgBox
             frmGBMsgBox.mstrXS = strXS
             frmGBMsgBox.mstrRAll = msg '各项的得分
-            frmGBMsgBox.mstrRLast = CStr(mFen1) '最后需要显示的数值（注意：无论用什么方式计算的分数，最后都需要转存到这个字段中）
+            frmGBMsgBox.mstrRLast = CStr(sngTotal) '最后需要显示的数值（注意：无论用什么方式计算的分数，最后都需要转存到这个字段中）
             oDlg.ShowDialog()
             oDlg.Dispose()
         End If
@@ -767,7 +764,7 @@ Public Class frmFpwpfk
         Dim ctl As Control '控制对象
         Dim strTag As String
         For Each ctl In Me.Controls
-            strTag = ctl.Tag()
+            strTag = ctl.Tag
             If Len(strTag) > 0 Then
                 strTag = Strings.Right(strTag, 1)
                 If strTag = mVGD Then
@@ -817,20 +814,20 @@ Public Class frmFpwpfk
         End If
         '系统表结构
         Dim strAID As String '顺序号
-        Dim strAstring As String '分数
+        Dim strFen As String '分数
         Dim ID_Value As String
         Dim strSQL As String
         '找到投票ID和按钮--平均得分
         strAID = Trim(CStr(e.iD)) '员工ID，不要使用员工的编号
-        strAstring = Trim(e.sInfo) '接受的分数
-        If Not IsNumeric(strAstring) Then Exit Sub
+        strFen = Trim(e.sInfo) '接受的分数
+        If Not IsNumeric(strFen) Then Exit Sub
 
         ID_Value = mGen.ReadDataOne(mGen.gstrConnSQL, "select FID from tzMuser where LEFT(F03,1)='2' and F09='" & strAID & "'")
         strSQL = "select ID from tzRdetailz1 where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
         If mGen.ReadDataCount(mGen.gstrConnSQL, strSQL) = 0 Then
-            strSQL = "insert into tzRdetailz1 (FID,F01,F02,F03,F04,LEuser,LEtime) values ('" & ID_Value & "','" & mProject & "','" & mTiLabel & "','" & mTiXS & "'," & strAstring & ",'" & mGen.gJoinName & "','" & Now & "')"
+            strSQL = "insert into tzRdetailz1 (FID,F01,F02,F03,F04,LEuser,LEtime) values ('" & ID_Value & "','" & mProject & "','" & mTiLabel & "','" & mTiXS & "'," & strFen & ",'" & mGen.gJoinName & "','" & Now & "')"
         Else
-            strSQL = "UPDATE tzRdetailz1 SET F04=" & strAstring & " where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
+            strSQL = "UPDATE tzRdetailz1 SET F04=" & strFen & " where FID='" & ID_Value & "' and F01='" & mProject & "' and F02='" & mTiLabel & "' and F03='" & mTiXS & "'"
         End If
         mGen.UpdateData(mGen.gstrConnSQL, strSQL)
     End Sub
