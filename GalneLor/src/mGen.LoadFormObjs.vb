@@ -38,11 +38,11 @@ Partial Module mGen
 			Dim txt As System.Windows.Forms.TextBox
 			Dim pic As Infragistics.Win.UltraWinEditors.UltraPictureBox
 
-			Dim strOnType, strPic, strAlign, strAlign1, strAlign2, strAlign3 As String
+			Dim strOnType, strPic, strAlign, strVAlign, strAlign2, strScrollBars As String
 			Dim iStyle1, iStyle2, iStyle3, iStyle4 As Integer
 			Dim strFontName As String
 			Dim iFontSize As Integer
-			Dim strForeColor, strBackColor, strCtrlName, strText, strTag As String
+			Dim strForeColor, strBackColor, strCtrlName, strText, strSort As String
 
 			' The style, colour and tag variables are declared outside the loop. Each row sets
 			' them again, an empty size or style flag as 0.
@@ -66,15 +66,15 @@ Partial Module mGen
 								If Left(strOnType, 2) = "03" Then .Cursor = System.Windows.Forms.Cursors.Hand
 
 								strAlign = CStr(dr.Item("F08") & "")
-								strAlign1 = CStr(dr.Item("F09") & "")
+								strVAlign = CStr(dr.Item("F09") & "")
 								' Both codes need at least two characters, and only the first is
 								' read. F08 sets horizontal alignment (0 left, 1 centre, 2 right)
 								' and F09 sets vertical (0 top, 1 middle, 2 bottom). For example,
 								' "1x" with "2x" gives BottomCenter.
-								If Len(strAlign) > 1 And Len(strAlign1) > 1 Then
+								If Len(strAlign) > 1 And Len(strVAlign) > 1 Then
 									Select Case Left(strAlign, 1)
 										Case "0"
-											Select Case Left(strAlign1, 1)
+											Select Case Left(strVAlign, 1)
 												Case "0"
 													.TextAlign = System.Drawing.ContentAlignment.TopLeft
 												Case "1"
@@ -83,7 +83,7 @@ Partial Module mGen
 													.TextAlign = System.Drawing.ContentAlignment.BottomLeft
 											End Select
 										Case "1"
-											Select Case Left(strAlign1, 1)
+											Select Case Left(strVAlign, 1)
 												Case "0"
 													.TextAlign = System.Drawing.ContentAlignment.TopCenter
 												Case "1"
@@ -92,7 +92,7 @@ Partial Module mGen
 													.TextAlign = System.Drawing.ContentAlignment.BottomCenter
 											End Select
 										Case "2"
-											Select Case Left(strAlign1, 1)
+											Select Case Left(strVAlign, 1)
 												Case "0"
 													.TextAlign = System.Drawing.ContentAlignment.TopRight
 												Case "1"
@@ -126,11 +126,11 @@ Partial Module mGen
 									End Select
 								End If
 
-								strAlign3 = CStr(dr.Item("P07") & "")
+								strScrollBars = CStr(dr.Item("P07") & "")
 								' First character 1, 2 or 3 means vertical, horizontal or both.
 								' Any other value leaves no scroll bars.
-								If Len(strAlign3) > 1 Then
-									Select Case Left(strAlign3, 1)
+								If Len(strScrollBars) > 1 Then
+									Select Case Left(strScrollBars, 1)
 										Case "1"
 											.ScrollBars = ScrollBars.Vertical
 										Case "2"
@@ -171,18 +171,18 @@ Partial Module mGen
 						If Len(strCtrlName) > 7 Then
 							Select Case Left(strCtrlName, 7)
 								Case "award-o"
-									strTag = Microsoft.VisualBasic.Right(strCtrlName, Len(strCtrlName) - 7)
-									If Not VB.IsNumeric(strTag) Then
+									strSort = Microsoft.VisualBasic.Right(strCtrlName, Len(strCtrlName) - 7)
+									If Not VB.IsNumeric(strSort) Then
 										.Text = GetAwardTextO()
 									Else
-										.Text = GetAwardTextOn(CInt(strTag))
+										.Text = GetAwardTextOn(CInt(strSort))
 									End If
 								Case "award-p"
-									strTag = Microsoft.VisualBasic.Right(strCtrlName, Len(strCtrlName) - 7)
-									If Not VB.IsNumeric(strTag) Then
+									strSort = Microsoft.VisualBasic.Right(strCtrlName, Len(strCtrlName) - 7)
+									If Not VB.IsNumeric(strSort) Then
 										.Text = GetAwardTextP()
 									Else
-										.Text = GetAwardTextPn(CInt(strTag))
+										.Text = GetAwardTextPn(CInt(strSort))
 									End If
 								Case Else
 									.Text = strText
