@@ -32,16 +32,14 @@ Partial Module mGen
         Dim F As System.Data.DataRow
         Dim TF As New System.Data.DataSet
 
-        Dim strSql, mID, mA01, mA02, mA03, mA04, mP01Name, mP07 As String
+        Dim strSql, mA01, mA02, mA03, mP01Name, mP07 As String
         Dim mF01, mF08, mF09 As String
         Dim mF02, mF04, mF05, mF06, mF07 As Integer
         Dim mWidth, mHeight, mLeft, mTop As Integer
-        Dim mP06, mP05 As String
         Dim ctlNew, mCtl As Control
         Dim ctlPictureBox As UltraPictureBox
         Dim ctlLabel As Label
         Dim ctlTextBox As TextBox
-        Dim aTG() As String
         Dim aTText As String
 
         ' Single quotes in the form ID are doubled so the ID stays inside the SQL string literal.
@@ -341,7 +339,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer, mF04, mF05 As String
+        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer
 
         ' Every call first clears all shown marks, so the lists are rebuilt from scratch each time
         ' rather than continuing from an earlier call.
@@ -389,7 +387,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer, mF04, mF05 As String
+        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer
 
         ' This mirrors GetAwardTextO for award type '2', but the names come from the FID column.
         UpdateData(gstrConnSQL, "UPDATE tzRtotal_P SET F05=0")
@@ -428,7 +426,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID, mT01, mF01, mF02, mF03, mF04, mF05, mF07 As String
+        Dim mID, mT01, mF01, mF02, mF07 As String
 
         ' Unlike the full lists, this version does not clear earlier shown marks first. It only
         ' sets marks on the rows it lists.
