@@ -40,7 +40,7 @@ Partial Module mGen
         Dim ctlPictureBox As UltraPictureBox
         Dim ctlLabel As Label
         Dim ctlTextBox As TextBox
-        Dim aTText As String
+        Dim mValue As String
 
         ' Single quotes in the form ID are doubled so the ID stays inside the SQL string literal.
         strSql = "select * from tzFormz1 WHERE AID='" & Replace(mFormID, "'", "''") & "'"
@@ -242,21 +242,21 @@ Partial Module mGen
                         mCtl.Font = New Font(mF01, mF02, CType(IIf(mF04 = 1, FontStyle.Bold, 0) Or IIf(mF05 = 1, FontStyle.Italic, 0) Or IIf(mF06 = 1, FontStyle.Underline, 0) Or IIf(mF07 = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
 
-                    aTText = Hex2(Trim(F.Item("F03") & ""))
-                    If Len(aTText) > 0 Then
-                        mCtl.ForeColor = Color.FromArgb(gColorA(aTText), gColorR(aTText), gColorG(aTText), gColorB(aTText))
+                    mValue = Hex2(Trim(F.Item("F03") & ""))
+                    If Len(mValue) > 0 Then
+                        mCtl.ForeColor = Color.FromArgb(gColorA(mValue), gColorR(mValue), gColorG(mValue), gColorB(mValue))
                     End If
 
-                    aTText = Hex2(Trim(F.Item("P06") & ""))
-                    If Len(aTText) > 0 Then
+                    mValue = Hex2(Trim(F.Item("P06") & ""))
+                    If Len(mValue) > 0 Then
                         ' Zero alpha means transparent. Text boxes ("02") are skipped because a
                         ' Windows Forms TextBox throws when given a transparent back colour.
-                        If gColorA(aTText) = 0 Then
+                        If gColorA(mValue) = 0 Then
                             If Left(mA02, 2) <> "02" Then
                                 mCtl.BackColor = Color.Transparent
                             End If
                         Else
-                            mCtl.BackColor = Color.FromArgb(gColorA(aTText), gColorR(aTText), gColorG(aTText), gColorB(aTText))
+                            mCtl.BackColor = Color.FromArgb(gColorA(mValue), gColorR(mValue), gColorG(mValue), gColorB(mValue))
                         End If
                     End If
 
@@ -266,11 +266,11 @@ Partial Module mGen
                     Select Case Left(mA02, 2)
                         Case "07" '07 html
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mWeb
                                     .Visible = True
-                                    .Navigate(aTText)
+                                    .Navigate(mValue)
                                     ' W01 to W04 are Top, Left, Width and Height, in that order,
                                     ' for every row type.
                                     .Top = F.Item("W01")
@@ -282,11 +282,11 @@ Partial Module mGen
                             End If
                         Case "09"
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mPlayer
                                     .Visible = True
-                                    .FileName = aTText
+                                    .FileName = mValue
                                     .Top = F.Item("W01")
                                     .Left = F.Item("W02")
                                     .Width = F.Item("W03")
@@ -296,11 +296,11 @@ Partial Module mGen
                             End If
                         Case "10"
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mFlash
                                     .Visible = True
-                                    .Movie = aTText
+                                    .Movie = mValue
                                     .Playing = True
                                     .Top = F.Item("W01")
                                     .Left = F.Item("W02")
