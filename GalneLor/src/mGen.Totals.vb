@@ -121,7 +121,7 @@ Partial Module mGen
         Dim sngValue As Single
         Dim sngP As Single
         Dim intIndex As Integer
-        Dim intIndex2 As Integer
+        Dim intRank As Integer
         Dim strGroup As String
         Dim strName As String
         Dim strValue As String
@@ -194,20 +194,20 @@ Partial Module mGen
                     ' For scores 90, 90, 80 this gives F04 = 1, 2, 3 and F06 = 1, 1, 2.
                     sngOld = 0
                     intIndex = 0
-                    intIndex2 = 0
+                    intRank = 0
                     ' Rows come in descending F03 order, so equal scores are adjacent and one
                     ' comparison with the previous score is enough to detect a tie.
                     For Each ARow In ADataSet.Tables(0).Rows
                         sngNew = ARow("F03")
                         If sngNew <> sngOld Or intIndex = 0 Then
                             sngOld = sngNew
-                            intIndex2 = intIndex2 + 1
+                            intRank = intRank + 1
                             intIndex = intIndex + 1
-                            strSql = "UPDATE tzRtotal_P SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                            strSql = "UPDATE tzRtotal_P SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                             UpdateData(gstrConnSQL, strSql)
                         Else
                             intIndex = intIndex + 1
-                            strSql = "UPDATE tzRtotal_P SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                            strSql = "UPDATE tzRtotal_P SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                             UpdateData(gstrConnSQL, strSql)
                         End If
                     Next
@@ -298,18 +298,18 @@ Partial Module mGen
         ADataSet = GetDataFromDB(gstrConnSQL, strSql)
         If ADataSet.Tables(0).Rows.Count > 0 Then
             intIndex = 0
-            intIndex2 = 0
+            intRank = 0
             For Each ARow In ADataSet.Tables(0).Rows
                 sngNew = ARow("F03")
                 If sngNew <> sngOld Or intIndex = 0 Then
                     sngOld = sngNew
-                    intIndex2 = intIndex2 + 1
+                    intRank = intRank + 1
                     intIndex = intIndex + 1
-                    strSql = "UPDATE tzRtotal_P SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                    strSql = "UPDATE tzRtotal_P SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                     UpdateData(gstrConnSQL, strSql)
                 Else
                     intIndex = intIndex + 1
-                    strSql = "UPDATE tzRtotal_P SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                    strSql = "UPDATE tzRtotal_P SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                     UpdateData(gstrConnSQL, strSql)
                 End If
             Next
@@ -347,18 +347,18 @@ Partial Module mGen
                 ' category to the next.
                 sngOld = 0
                 intIndex = 0
-                intIndex2 = 0
+                intRank = 0
                 For Each ARow In ADataSet.Tables(0).Rows
                     sngNew = ARow("F03")
                     If sngNew <> sngOld Or intIndex = 0 Then
                         sngOld = sngNew
-                        intIndex2 = intIndex2 + 1
+                        intRank = intRank + 1
                         intIndex = intIndex + 1
-                        strSql = "UPDATE tzRtotal_O SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                        strSql = "UPDATE tzRtotal_O SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                         UpdateData(gstrConnSQL, strSql)
                     Else
                         intIndex = intIndex + 1
-                        strSql = "UPDATE tzRtotal_O SET F04=" & CStr(intIndex) & ",F06=" & CStr(intIndex2) & " where ID=" & ARow("ID")
+                        strSql = "UPDATE tzRtotal_O SET F04=" & intIndex & ",F06=" & intRank & " where ID=" & ARow("ID")
                         UpdateData(gstrConnSQL, strSql)
                     End If
                 Next
