@@ -115,11 +115,11 @@ Partial Module mGen
         Dim ARow As DataRow
         Dim BRow As DataRow
         Dim strSql As String
-        Dim sngCount As Single
+        Dim sngTotal As Single
         Dim sngOld As Single
         Dim sngNew As Single
         Dim sngValue As Single
-        Dim sngP As Single
+        Dim sngScore As Single
         Dim intIndex As Integer
         Dim intRank As Integer
         Dim strGroup As String
@@ -229,17 +229,17 @@ Partial Module mGen
                     strSql = "select F03 from tzRtotal_P where F02<>'" & MSG78 & "' AND FID='" & EscapeSqlText(strFID) & "'"
                     ADataSet = GetDataFromDB(gstrConnSQL, strSql)
                     If ADataSet.Tables(0).Rows.Count > 0 Then
-                        sngCount = 0
+                        sngTotal = 0
                         For Each ARow In ADataSet.Tables(0).Rows
-                            sngP = ARow("F03")
-                            sngCount = sngCount + sngP
+                            sngScore = ARow("F03")
+                            sngTotal = sngTotal + sngScore
                         Next
                     End If
                     strSql = "select ID from tzRtotal_P where F02='" & MSG78 & "' AND FID='" & EscapeSqlText(strFID) & "'"
                     If ReadDataCount(gstrConnSQL, strSql) = 0 Then
-                        strSql = "insert into tzRtotal_P (FID,F01,F02,F03,LEuser,LEtime) values ('" & EscapeSqlText(strFID) & "','" & EscapeSqlText(strName) & "','" & MSG78 & "'," & sngCount & ",'" & EscapeSqlText(gJoinName) & "','" & Now & "')"
+                        strSql = "insert into tzRtotal_P (FID,F01,F02,F03,LEuser,LEtime) values ('" & EscapeSqlText(strFID) & "','" & EscapeSqlText(strName) & "','" & MSG78 & "'," & sngTotal & ",'" & EscapeSqlText(gJoinName) & "','" & Now & "')"
                     Else
-                        strSql = "UPDATE tzRtotal_P SET F03=" & sngCount & ",LEuser='" & EscapeSqlText(gJoinName) & "',LEtime='" & Now & "' where FID='" & EscapeSqlText(strFID) & "' and F02='" & MSG78 & "'"
+                        strSql = "UPDATE tzRtotal_P SET F03=" & sngTotal & ",LEuser='" & EscapeSqlText(gJoinName) & "',LEtime='" & Now & "' where FID='" & EscapeSqlText(strFID) & "' and F02='" & MSG78 & "'"
                     End If
                     UpdateData(gstrConnSQL, strSql)
                 Next
@@ -263,28 +263,28 @@ Partial Module mGen
                     If ADataSet.Tables(0).Rows.Count > 0 Then
                         For Each ARow In ADataSet.Tables(0).Rows
                             strGroup = ARow("A02") & ""
-                            sngP = ReadDataOne(gstrConnSQL, "select F03 from tzRtotal_P where F02='" & EscapeSqlText(strGroup) & "' AND FID='" & EscapeSqlText(strFID) & "'")
+                            sngScore = ReadDataOne(gstrConnSQL, "select F03 from tzRtotal_P where F02='" & EscapeSqlText(strGroup) & "' AND FID='" & EscapeSqlText(strFID) & "'")
                             ' Replacement is plain text in tzProject row order. With formula
                             ' "A+B", A = 80 and B = 70, the text becomes "80+70" and evaluates to
                             ' 150, before gBasicFen is added.
                             If InStr(strValue, strGroup) > 0 Then
-                                strValue = Replace(strValue, strGroup, sngP)
+                                strValue = Replace(strValue, strGroup, sngScore)
                             End If
                         Next
                     End If
                     expParser = New clsExpressionParser
                     Try
-                        sngCount = expParser.ParseExpression(strValue)
+                        sngTotal = expParser.ParseExpression(strValue)
                     Catch ex As Exception
                         ShowMsgEIN("成绩汇总公式设置错误，请联系系统管理员。")
-                        sngCount = 0
+                        sngTotal = 0
                     End Try
-                    sngCount = sngCount + gBasicFen
+                    sngTotal = sngTotal + gBasicFen
                     strSql = "select ID from tzRtotal_P where F02='" & MSG78 & "' AND FID='" & EscapeSqlText(strFID) & "'"
                     If ReadDataCount(gstrConnSQL, strSql) = 0 Then
-                        strSql = "insert into tzRtotal_P (FID,F01,F02,F03,LEuser,LEtime) values ('" & EscapeSqlText(strFID) & "','" & EscapeSqlText(strName) & "','" & MSG78 & "'," & sngCount & ",'" & EscapeSqlText(gJoinName) & "','" & Now & "')"
+                        strSql = "insert into tzRtotal_P (FID,F01,F02,F03,LEuser,LEtime) values ('" & EscapeSqlText(strFID) & "','" & EscapeSqlText(strName) & "','" & MSG78 & "'," & sngTotal & ",'" & EscapeSqlText(gJoinName) & "','" & Now & "')"
                     Else
-                        strSql = "UPDATE tzRtotal_P SET F03=" & sngCount & ",LEuser='" & EscapeSqlText(gJoinName) & "',LEtime='" & Now & "' where FID='" & EscapeSqlText(strFID) & "' and F02='" & MSG78 & "'"
+                        strSql = "UPDATE tzRtotal_P SET F03=" & sngTotal & ",LEuser='" & EscapeSqlText(gJoinName) & "',LEtime='" & Now & "' where FID='" & EscapeSqlText(strFID) & "' and F02='" & MSG78 & "'"
                     End If
                     UpdateData(gstrConnSQL, strSql)
                 Next
