@@ -86,11 +86,11 @@ Partial Module mGen
         Application.DoEvents()
     End Sub
 
-    Public Sub gAutoHideDockBar(ByVal DotNetBarManager1 As DevComponents.DotNetBar.DotNetBarManager, ByVal strGroup As String, ByVal val As Boolean)
+    Public Sub gAutoHideDockBar(ByVal barManager As DevComponents.DotNetBar.DotNetBarManager, ByVal strGroup As String, ByVal blnAutoHide As Boolean)
         Dim ABar As DevComponents.DotNetBar.Bar
         ' The bar is looked up by the name given in strGroup.
-        ABar = DotNetBarManager1.Bars.Item(strGroup)
-        If val = True Then
+        ABar = barManager.Bars.Item(strGroup)
+        If blnAutoHide = True Then
             ' AutoHide is only assigned when it differs from the requested value.
             If ABar.AutoHide = False Then
                 ABar.AutoHide = True
