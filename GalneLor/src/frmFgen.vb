@@ -187,13 +187,10 @@ Partial Public Class frmFgen
 	End Sub
 	Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 		On Error Resume Next
-		Dim mFormUPVID As String
-		
 		If mstrChangePageType = "1" Then
 			If mintChangePage = 0 Then
-				mFormUPVID = GetNextForm(mFormUPID, mFormIndex)
 				' The next page is opened before this one starts closing.
-				OpenForm(mFormUPVID)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				closeForm()
 			Else
 				' Timer2 ticks every 1000 ms, so F13 counts whole seconds. With F13 = 5 the page
@@ -231,29 +228,21 @@ Partial Public Class frmFgen
 					PlayBackMusic(0)
 				End If
 			Case Keys.Home
-				Dim temFORMid As String
-				temFORMid = GetFirstForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetFirstForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 				
 			Case Keys.End
-				Dim temFORMid As String
-				temFORMid = GetLastForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetLastForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 			Case Keys.Up
-				Dim temFORMid As String
-				temFORMid = GetPreForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetPreForm(mFormUPID, mFormIndex))
 				
 				
 				closeForm()
 			Case Keys.Down
-				Dim temFORMid As String
-				temFORMid = GetNextForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 				
@@ -273,25 +262,17 @@ Partial Public Class frmFgen
 		' item does.
 		Select Case sender.mergeorder
 			Case 0
-				Dim temFORMid As String
-				temFORMid = GetFirstForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetFirstForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 			Case 1
-				Dim temFORMid As String
-				temFORMid = GetPreForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetPreForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 2
-				Dim temFORMid As String
-				temFORMid = GetNextForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 3
-				Dim temFORMid As String
-				temFORMid = GetLastForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetLastForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 4
 				closeForm()
