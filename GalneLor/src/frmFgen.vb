@@ -201,11 +201,7 @@ Partial Public Class frmFgen
 	End Sub
 	
 	Private Sub mnuPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlay.Click
-		Dim mstrBackMusic As String
-		
-		mstrBackMusic = mPlayer.FileName
-		
-		If Len(mstrBackMusic) > 0 Then
+		If Len(mPlayer.FileName) > 0 Then
 			' The menu text doubles as the play state, so it must match the text set in
 			' PlayBackMusic.
 			If mnuPlay.Text = "播放音乐" Then
