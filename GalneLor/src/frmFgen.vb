@@ -44,9 +44,9 @@ Partial Public Class frmFgen
 	
 	Private Sub LoadForm()
 		On Error Resume Next
-		Dim mFormClass As String
+		Dim mFormColor As String
 		Dim mFormMusic As String
-		Dim mFormFlash As String
+		Dim mFormImage As String
 		
 		misStart = 0
 		misEnd = 0
@@ -63,15 +63,15 @@ Partial Public Class frmFgen
 			mFormIndex = mRow.Item("F02")
 			mFileType = mRow.Item("F03") & ""
 			mFormUPID = mRow.Item("FUP") & ""
-			mFormClass = mRow.Item("F04") & ""
+			mFormColor = mRow.Item("F04") & ""
 			
-			mFormFlash = mRow.Item("F05") & ""
+			mFormImage = mRow.Item("F05") & ""
 			mFormMusic = mRow.Item("F06") & ""
 			
 			
-			Dim mFILELOOP As Integer
+			Dim mPlayCount As Integer
 			
-			mFILELOOP = mRow.Item("F07")
+			mPlayCount = mRow.Item("F07")
 			
 			mintJIN = mRow.Item("F09")
 			mintJOUT = mRow.Item("F10")
@@ -90,20 +90,20 @@ Partial Public Class frmFgen
 			End If
 			
 			' A play count below 1 is raised to 1 so the music plays at least once.
-			If mFILELOOP < 1 Then
-				mFILELOOP = 1
+			If mPlayCount < 1 Then
+				mPlayCount = 1
 			End If
             mFormMusic = gFilePath(mFormMusic)
 			
-            mFormFlash = gFilePath(mFormFlash)
+            mFormImage = gFilePath(mFormImage)
 			
-			If Len(mFormClass) > 0 Then
-                Me.BackColor = Color.FromArgb(gColorA(mFormClass), gColorR(mFormClass), gColorG(mFormClass), gColorB(mFormClass))
+			If Len(mFormColor) > 0 Then
+                Me.BackColor = Color.FromArgb(gColorA(mFormColor), gColorR(mFormColor), gColorG(mFormColor), gColorB(mFormColor))
 			End If
 			If System.IO.File.Exists(mFormMusic) Then
 				mnuPlay.Enabled = True
 				mPlayer.FileName = mFormMusic
-				mPlayer.PlayCount = mFILELOOP
+				mPlayer.PlayCount = mPlayCount
 				' F14 = 0 loads the music but leaves it stopped.
 				If mRow.Item("F14") = 0 Then
 					PlayBackMusic(0)
@@ -120,8 +120,8 @@ Partial Public Class frmFgen
 			
 			Select Case Microsoft.VisualBasic.Left(mFileType, 1)
 				Case "1"
-					If System.IO.File.Exists(mFormFlash) Then
-						Me.BackgroundImage = Image.FromFile(mFormFlash)
+					If System.IO.File.Exists(mFormImage) Then
+						Me.BackgroundImage = Image.FromFile(mFormImage)
 					End If
 			End Select
 		End If
