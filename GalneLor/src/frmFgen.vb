@@ -39,7 +39,7 @@ Partial Public Class frmFgen
 		LoadForm()
 		
 		gSetLanguageM(conMnu)
-		MsgBar((Nothing), False)
+		MsgBar(Nothing, False)
 	End Sub
 	
 	Private Sub LoadForm()
@@ -215,11 +215,11 @@ Partial Public Class frmFgen
 	Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 		On Error Resume Next
 		Select Case keyData
-			Case Keys.F11 'F11
+			Case Keys.F11
 				If mnuPlay.Enabled = True Then
 					PlayBackMusic(1)
 				End If
-			Case Keys.F12 'F12
+			Case Keys.F12
 				If mnuPlay.Enabled = True Then
 					PlayBackMusic(0)
 				End If
