@@ -79,8 +79,6 @@ Public Class frmFtv
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         On Error Resume Next
 
-        Dim sCloseForm As String
-
         ' Left is the only key that keeps the player open; any unlisted key closes it. No result
         ' is ever set, so this returns False.
         Select Case keyData
@@ -88,26 +86,22 @@ Public Class frmFtv
             ' Each move opens the target page before this form closes.
             Case Keys.Home
 
-                sCloseForm = GetFirstForm(mFormUPID, mFormIndex)
-                OpenForm(sCloseForm)
+                OpenForm(GetFirstForm(mFormUPID, mFormIndex))
                 closeForm()
 
             Case Keys.End
 
-                sCloseForm = GetLastForm(mFormUPID, mFormIndex)
-                OpenForm(sCloseForm)
+                OpenForm(GetLastForm(mFormUPID, mFormIndex))
                 closeForm()
 
             Case Keys.Up
 
-                sCloseForm = GetPreForm(mFormUPID, mFormIndex)
-                OpenForm(sCloseForm)
+                OpenForm(GetPreForm(mFormUPID, mFormIndex))
                 closeForm()
 
             Case Keys.Down
 
-                sCloseForm = GetNextForm(mFormUPID, mFormIndex)
-                OpenForm(sCloseForm)
+                OpenForm(GetNextForm(mFormUPID, mFormIndex))
                 closeForm()
 
             Case Keys.Enter, Keys.Escape
