@@ -34,7 +34,7 @@ Public Class frmFtv
 
         Dim dsTmp As DataSet
         Dim drCurr As DataRow
-        Dim ssql, sRoot As String
+        Dim ssql, sFile As String
 
         misStart = 0
         misEnd = 0
@@ -50,8 +50,8 @@ Public Class frmFtv
             mFileType = drCurr("F03") & ""
             mFormUPID = drCurr("FUP") & ""
 
-            sRoot = drCurr("F05") & ""
-            sRoot = gFilePath(sRoot)
+            sFile = drCurr("F05") & ""
+            sFile = gFilePath(sFile)
             ' Only a type starting with "3" is played; an empty type or missing file leaves the
             ' player hidden on the navy form.
             If Len(mFileType) = 0 Then Exit Sub
@@ -60,11 +60,11 @@ Public Class frmFtv
                 Exit Sub
             End If
 
-            If IO.File.Exists(sRoot) = True Then
+            If IO.File.Exists(sFile) = True Then
                 With mPlayer
                     .Visible = True
                     .Dock = DockStyle.Fill
-                    .FileName = sRoot
+                    .FileName = sFile
                 End With
             End If
 
