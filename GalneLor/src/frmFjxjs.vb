@@ -198,9 +198,7 @@ Public Class frmFjxjs
     End Sub
 
     Private Sub mnuPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlay.Click
-        Dim mContorlType As String
-        mContorlType = mPlayer.FileName
-        If Len(mContorlType) > 0 Then
+        If Len(mPlayer.FileName) > 0 Then
             ' The menu caption doubles as the playback state, so the texts set in PlayBackMusic
             ' must match this comparison exactly.
             If mnuPlay.Text = "播放音乐" Then
