@@ -41,7 +41,7 @@ Public Class frmFjxjs
 
         On Error Resume Next
 
-        Dim tileFile As String   '背景文件名称
+        Dim mMusicFile As String   '背景文件名称
         Dim mPlayCount As Integer       '播放次数
         Dim mEmbedFile As String   '附件文件，如果使用了播放器播放的话，放在播放器上面的内容
 
@@ -57,9 +57,9 @@ Public Class frmFjxjs
         If mDataSet.Tables(0).Rows.Count > 0 Then
             mRows = mDataSet.Tables(0).Rows(0)
             mFileType = mRows("F03") & "" '文件类型
-            Dim mCRL As String = mRows("F04") & ""
+            Dim mBackColor As String = mRows("F04") & ""
             mEmbedFile = mRows("F05") & "" '文件名称
-            tileFile = mRows("F06") & ""
+            mMusicFile = mRows("F06") & ""
             mPlayCount = mRows("F07") '播放次数
             mintJIN = mRows("F09")
             mintJOUT = mRows("F10")
@@ -80,18 +80,18 @@ Public Class frmFjxjs
             ' this line raises to one play.
             If mPlayCount < 1 Then mPlayCount = 1
 
-            tileFile = gFilePath(tileFile) '变成本文件地址
+            mMusicFile = gFilePath(mMusicFile) '变成本文件地址
 
             mEmbedFile = gFilePath(mEmbedFile) '变成本文件地址
 
 
 
-            If Len(mCRL) > 0 Then
-                BackColor = Color.FromArgb(gColorA(mCRL), gColorR(mCRL), gColorG(mCRL), gColorB(mCRL))
+            If Len(mBackColor) > 0 Then
+                BackColor = Color.FromArgb(gColorA(mBackColor), gColorR(mBackColor), gColorG(mBackColor), gColorB(mBackColor))
             End If
 
-            If System.IO.File.Exists(tileFile) Then '判断文件是否存在
-                mPlayer.FileName = tileFile
+            If System.IO.File.Exists(mMusicFile) Then '判断文件是否存在
+                mPlayer.FileName = mMusicFile
                 mPlayer.PlayCount = mPlayCount
                 If mRows("F14") = 0 Then '=0不播放，=1播放
                     PlayBackMusic(0)
