@@ -50,7 +50,7 @@ Public Class frmFcc
         Me.mintPers = ReadDataCount(gstrConnSQL, "select ID from tzMuser where Left(F03,1)='1'")
         Dim intC As Integer
         intC = 0
-        Dim EndHtml, strsql, strP, strM As String
+        Dim strProjects, strsql, strP, strM As String
         Dim rs As DataRow
         Me.lblJP.Text = "需要排号的项目如下："
         strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 ORDER BY A03"
@@ -60,10 +60,10 @@ Public Class frmFcc
             For Each rs In ds.Tables(0).Rows
                 strP = rs("A02") & ""
                 If intC = 0 Then
-                    EndHtml = strP
+                    strProjects = strP
                 Else
                     ' Item names are joined with "、" to form the list shown on the opening screen.
-                    EndHtml = EndHtml & "、" & strP
+                    strProjects = strProjects & "、" & strP
                 End If
                 If Len(strP) > 0 Then
                     Dim myMenuItem1 As New MenuItem
@@ -77,7 +77,7 @@ Public Class frmFcc
                 intC = intC + 1
             Next
         End If
-        Me.lblJpers.Text = EndHtml
+        Me.lblJpers.Text = strProjects
         Me.lblJpers.Visible = True
         Me.lblFen.Visible = False
         Me.mPStart = 0
@@ -113,8 +113,8 @@ Public Class frmFcc
         frmFormset.RunSQL("update tzMuser set F08=1 WHERE FID IN (select F02 from tzMsort where F01=?)", strP)
         intB = ReadDataCount(gstrConnSQL, "select ID from tzMsort where F01='" & SqlText(strP) & "'")
 
-        Dim EndHtml5 As String
-        EndHtml5 = ""
+        Dim strOrder As String
+        strOrder = ""
         ' An item counts as finished once its draws reach the number of eligible participants.
         ' That count is taken once, at load.
         If intB >= Me.mintPers Then
@@ -124,16 +124,16 @@ Public Class frmFcc
             ds5 = GetDataFromDB(gstrConnSQL, "select F01,F02,F03 from tzMsort where F01='" & SqlText(strP) & "'")
             If ds5.Tables(0).Rows.Count > 0 Then
                 For Each rs5 In ds5.Tables(0).Rows
-                    If Len(EndHtml5) = 0 Then
-                        EndHtml5 = "☆" & rs5("F03") & " ：" & rs5("F02") & ""
+                    If Len(strOrder) = 0 Then
+                        strOrder = "☆" & rs5("F03") & " ：" & rs5("F02") & ""
                     Else
-                        EndHtml5 = EndHtml5 & vbCrLf & "☆" & rs5("F03") & " ：" & rs5("F02") & ""
+                        strOrder = strOrder & vbCrLf & "☆" & rs5("F03") & " ：" & rs5("F02") & ""
                     End If
                 Next
                 Me.lblFen.Visible = False
-                Me.mstrGPers = EndHtml5
+                Me.mstrGPers = strOrder
                 Me.mstrGPersChange = Me.mstrGPers
-                Me.lblJpers.Text = ShowPers(EndHtml5)
+                Me.lblJpers.Text = ShowPers(strOrder)
                 Me.lblJpers.Visible = True
             End If
         Else
@@ -178,24 +178,24 @@ Public Class frmFcc
         ' A finished item shows its order instead of starting a new draw.
         If intB >= Me.mintPers Then
             Me.lblJP.Text = strP & "已抽完，顺序如下："
-            Dim EndHtml5, strsql As String
+            Dim strOrder, strsql As String
             Dim ds As New DataSet
             Dim rs As DataRow
-            EndHtml5 = ""
+            strOrder = ""
             strsql = "select F01,F02,F03 from tzMsort where F01='" & SqlText(strP) & "'"
             ds = GetDataFromDB(gstrConnSQL, strsql)
             If ds.Tables(0).Rows.Count > 0 Then
                 For Each rs In ds.Tables(0).Rows
-                    If Len(EndHtml5) = 0 Then
-                        EndHtml5 = "☆" & rs("F03") & " ：" & rs("F02") & ""
+                    If Len(strOrder) = 0 Then
+                        strOrder = "☆" & rs("F03") & " ：" & rs("F02") & ""
                     Else
-                        EndHtml5 = EndHtml5 & vbCrLf & "☆" & rs("F03") & " ：" & rs("F02") & ""
+                        strOrder = strOrder & vbCrLf & "☆" & rs("F03") & " ：" & rs("F02") & ""
                     End If
                 Next
                 Me.lblFen.Visible = False
-                Me.mstrGPers = EndHtml5
+                Me.mstrGPers = strOrder
                 Me.mstrGPersChange = Me.mstrGPers
-                Me.lblJpers.Text = ShowPers(EndHtml5)
+                Me.lblJpers.Text = ShowPers(strOrder)
                 Me.lblJpers.Visible = True
             End If
 
