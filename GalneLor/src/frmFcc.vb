@@ -50,7 +50,7 @@ Public Class frmFcc
         Me.mintPers = ReadDataCount(gstrConnSQL, "select ID from tzMuser where Left(F03,1)='1'")
         Dim intC As Integer
         intC = 0
-        Dim strProjects, strsql, strP, strM As String
+        Dim strProjects, strsql, strP As String
         Dim rs As DataRow
         Me.lblJP.Text = "需要排号的项目如下："
         strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 ORDER BY A03"
