@@ -452,19 +452,19 @@ Public Class frmFcc
             Dim ds As New DataSet
             Dim rs As DataRow
             Dim strsql As String
-            Dim intC, intC2 As Integer
+            Dim intC, intPool As Integer
             ' Only participants with F08 = 0 are still in the pool. StopCj sets F08 = 1 for each
             ' drawn number, so a number is never drawn twice for the same item. If the pool is
             ' empty, the label keeps its last value.
             strsql = "select FID from tzMuser WHERE F08=0 AND LEFT(F03,1)='1'"
             ds = GetDataFromDB(gstrConnSQL, strsql)
-            intC2 = ds.Tables(0).Rows.Count
-            If intC2 > 0 Then
+            intPool = ds.Tables(0).Rows.Count
+            If intPool > 0 Then
                 Randomize()
                 ' Rnd with a positive argument returns the next number in the sequence, so only
                 ' the sign of the argument matters. Int(Rnd * count) + 1 lies in 1..count; for
                 ' example 5 rows and Rnd = 0.73 give Int(3.65) + 1 = 4, which is row index 3.
-                intC = Int(Rnd(Now.Day * 60 + Now.Second) * intC2) + 1
+                intC = Int(Rnd(Now.Day * 60 + Now.Second) * intPool) + 1
                 rs = ds.Tables(0).Rows(intC - 1)
                 Me.lblFen.Text = rs("FID") & ""
             End If
