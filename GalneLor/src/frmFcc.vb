@@ -223,12 +223,12 @@ Public Class frmFcc
         Dim strF As String
         ' The number left on screen when the flashing stops is the one that gets stored.
         strF = Me.lblFen.Text
-        Dim intI As Integer
+        Dim intPos As Integer
         ' The next position is one more than the highest F03 already stored for this item. For
         ' example, if positions 1 to 3 exist, the new draw is stored as 4.
-        intI = ReadDataOne(gstrConnSQL, "select F03 from tzMsort WHERE F01='" & SqlText(strP) & "' order by F03 DESC") + 1
+        intPos = ReadDataOne(gstrConnSQL, "select F03 from tzMsort WHERE F01='" & SqlText(strP) & "' order by F03 DESC") + 1
         Dim strSQL As String
-        strSQL = "INSERT INTO tzMsort (F01,F02,F03,LEuser,LEtime) VALUES ('" & SqlText(strP) & "','" & SqlText(strF) & "'," & intI & ",'" & SqlText(gJoinName) & "','" & Now & "')"
+        strSQL = "INSERT INTO tzMsort (F01,F02,F03,LEuser,LEtime) VALUES ('" & SqlText(strP) & "','" & SqlText(strF) & "'," & intPos & ",'" & SqlText(gJoinName) & "','" & Now & "')"
         ' The participant leaves the pool only when the insert succeeds. A failed insert leaves
         ' them available to be drawn again.
         If UpdateData(gstrConnSQL, strSQL) Then
@@ -246,10 +246,10 @@ Public Class frmFcc
             GetPreProject = ""
             Exit Function
         End If
-        Dim intF As Integer
-        intF = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
+        Dim intOrder As Integer
+        intOrder = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
         Dim strsql As String
-        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03<" & intF & " order by A03 desc"
+        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03<" & intOrder & " order by A03 desc"
 
         Dim strM As String
         strM = ReadDataOne(gstrConnSQL, strsql)
@@ -270,10 +270,10 @@ Public Class frmFcc
             GetNextProject = ""
             Exit Function
         End If
-        Dim intF As Integer
-        intF = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
+        Dim intOrder As Integer
+        intOrder = ReadDataOne(gstrConnSQL, "select A03 from tzProject WHERE A02='" & SqlText(strP) & "'")
         Dim strsql As String
-        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03>" & intF & " order by A03"
+        strsql = "select A02,A03 from tzProject WHERE LEFT(B01,1)='0' AND A09=0 AND A03>" & intOrder & " order by A03"
 
         Dim strM As String
         strM = ReadDataOne(gstrConnSQL, strsql)
