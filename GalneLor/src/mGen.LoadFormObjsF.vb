@@ -80,7 +80,7 @@ Partial Module mGen
                                 If Len(mF08) > 1 And Len(mF09) > 1 Then
                                     Select Case Left(mF08, 1)
                                         Case "0"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.TopLeft
                                                 Case "1"
@@ -89,7 +89,7 @@ Partial Module mGen
                                                     .TextAlign = ContentAlignment.TopRight
                                             End Select
                                         Case "1"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.MiddleLeft
                                                 Case "1"
@@ -98,7 +98,7 @@ Partial Module mGen
                                                     .TextAlign = ContentAlignment.MiddleRight
                                             End Select
                                         Case "2"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.BottomLeft
                                                 Case "1"
@@ -176,7 +176,7 @@ Partial Module mGen
                     ' position. A non-numeric suffix falls back to the full list.
                     If Len(mA01) > 7 Then
                         Select Case Left(mA01, 7)
-                            Case Is = ("award-o")
+                            Case "award-o"
                                 Dim mFilter As String
                                 mFilter = Right(mA01, Len(mA01) - 7)
                                 If Not IsNumeric(mFilter) Then
@@ -184,7 +184,7 @@ Partial Module mGen
                                 Else
                                     mCtl.Text = GetAwardTextOn(mFilter)
                                 End If
-                            Case Is = ("award-p")
+                            Case "award-p"
                                 Dim mFilter As String
                                 mFilter = Right(mA01, Len(mA01) - 7)
                                 If Not IsNumeric(mFilter) Then
@@ -199,9 +199,9 @@ Partial Module mGen
                         ' Names of seven characters or fewer are lower-cased first, so "Award-O"
                         ' also matches here.
                         Select Case LCase(mA01)
-                            Case Is = ("award-o")
+                            Case "award-o"
                                 mCtl.Text = GetAwardTextO()
-                            Case Is = ("award-p")
+                            Case "award-p"
                                 mCtl.Text = GetAwardTextP()
                             Case Else
                                 mCtl.Text = mA03
