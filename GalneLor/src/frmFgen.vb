@@ -39,14 +39,14 @@ Partial Public Class frmFgen
 		LoadForm()
 		
 		gSetLanguageM(conMnu)
-		MsgBar((Nothing), False)
+		MsgBar(Nothing, False)
 	End Sub
 	
 	Private Sub LoadForm()
 		On Error Resume Next
-		Dim mFormClass As String
+		Dim mFormColor As String
 		Dim mFormMusic As String
-		Dim mFormFlash As String
+		Dim mFormImage As String
 		
 		misStart = 0
 		misEnd = 0
@@ -63,15 +63,15 @@ Partial Public Class frmFgen
 			mFormIndex = mRow.Item("F02")
 			mFileType = mRow.Item("F03") & ""
 			mFormUPID = mRow.Item("FUP") & ""
-			mFormClass = mRow.Item("F04") & ""
+			mFormColor = mRow.Item("F04") & ""
 			
-			mFormFlash = mRow.Item("F05") & ""
+			mFormImage = mRow.Item("F05") & ""
 			mFormMusic = mRow.Item("F06") & ""
 			
 			
-			Dim mFILELOOP As Integer
+			Dim mPlayCount As Integer
 			
-			mFILELOOP = mRow.Item("F07")
+			mPlayCount = mRow.Item("F07")
 			
 			mintJIN = mRow.Item("F09")
 			mintJOUT = mRow.Item("F10")
@@ -90,20 +90,20 @@ Partial Public Class frmFgen
 			End If
 			
 			' A play count below 1 is raised to 1 so the music plays at least once.
-			If mFILELOOP < 1 Then
-				mFILELOOP = 1
+			If mPlayCount < 1 Then
+				mPlayCount = 1
 			End If
             mFormMusic = gFilePath(mFormMusic)
 			
-            mFormFlash = gFilePath(mFormFlash)
+            mFormImage = gFilePath(mFormImage)
 			
-			If Len(mFormClass) > 0 Then
-                Me.BackColor = Color.FromArgb(gColorA(mFormClass), gColorR(mFormClass), gColorG(mFormClass), gColorB(mFormClass))
+			If Len(mFormColor) > 0 Then
+                Me.BackColor = Color.FromArgb(gColorA(mFormColor), gColorR(mFormColor), gColorG(mFormColor), gColorB(mFormColor))
 			End If
 			If System.IO.File.Exists(mFormMusic) Then
 				mnuPlay.Enabled = True
 				mPlayer.FileName = mFormMusic
-				mPlayer.PlayCount = mFILELOOP
+				mPlayer.PlayCount = mPlayCount
 				' F14 = 0 loads the music but leaves it stopped.
 				If mRow.Item("F14") = 0 Then
 					PlayBackMusic(0)
@@ -120,8 +120,8 @@ Partial Public Class frmFgen
 			
 			Select Case Microsoft.VisualBasic.Left(mFileType, 1)
 				Case "1"
-					If System.IO.File.Exists(mFormFlash) Then
-						Me.BackgroundImage = Image.FromFile(mFormFlash)
+					If System.IO.File.Exists(mFormImage) Then
+						Me.BackgroundImage = Image.FromFile(mFormImage)
 					End If
 			End Select
 		End If
@@ -187,13 +187,10 @@ Partial Public Class frmFgen
 	End Sub
 	Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 		On Error Resume Next
-		Dim mFormUPVID As String
-		
 		If mstrChangePageType = "1" Then
 			If mintChangePage = 0 Then
-				mFormUPVID = GetNextForm(mFormUPID, mFormIndex)
 				' The next page is opened before this one starts closing.
-				OpenForm(mFormUPVID)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				closeForm()
 			Else
 				' Timer2 ticks every 1000 ms, so F13 counts whole seconds. With F13 = 5 the page
@@ -204,11 +201,7 @@ Partial Public Class frmFgen
 	End Sub
 	
 	Private Sub mnuPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlay.Click
-		Dim mstrBackMusic As String
-		
-		mstrBackMusic = mPlayer.FileName
-		
-		If Len(mstrBackMusic) > 0 Then
+		If Len(mPlayer.FileName) > 0 Then
 			' The menu text doubles as the play state, so it must match the text set in
 			' PlayBackMusic.
 			If mnuPlay.Text = "播放音乐" Then
@@ -222,38 +215,30 @@ Partial Public Class frmFgen
 	Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 		On Error Resume Next
 		Select Case keyData
-			Case Keys.F11 'F11
+			Case Keys.F11
 				If mnuPlay.Enabled = True Then
 					PlayBackMusic(1)
 				End If
-			Case Keys.F12 'F12
+			Case Keys.F12
 				If mnuPlay.Enabled = True Then
 					PlayBackMusic(0)
 				End If
 			Case Keys.Home
-				Dim temFORMid As String
-				temFORMid = GetFirstForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetFirstForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 				
 			Case Keys.End
-				Dim temFORMid As String
-				temFORMid = GetLastForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetLastForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 			Case Keys.Up
-				Dim temFORMid As String
-				temFORMid = GetPreForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetPreForm(mFormUPID, mFormIndex))
 				
 				
 				closeForm()
 			Case Keys.Down
-				Dim temFORMid As String
-				temFORMid = GetNextForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 				
@@ -273,25 +258,17 @@ Partial Public Class frmFgen
 		' item does.
 		Select Case sender.mergeorder
 			Case 0
-				Dim temFORMid As String
-				temFORMid = GetFirstForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetFirstForm(mFormUPID, mFormIndex))
 				
 				closeForm()
 			Case 1
-				Dim temFORMid As String
-				temFORMid = GetPreForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetPreForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 2
-				Dim temFORMid As String
-				temFORMid = GetNextForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetNextForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 3
-				Dim temFORMid As String
-				temFORMid = GetLastForm(mFormUPID, mFormIndex)
-				OpenForm(temFORMid)
+				OpenForm(GetLastForm(mFormUPID, mFormIndex))
 				closeForm()
 			Case 4
 				closeForm()

@@ -32,17 +32,15 @@ Partial Module mGen
         Dim F As System.Data.DataRow
         Dim TF As New System.Data.DataSet
 
-        Dim strSql, mID, mA01, mA02, mA03, mA04, mP01Name, mP07 As String
+        Dim strSql, mA01, mA02, mA03, mP01Name, mP07 As String
         Dim mF01, mF08, mF09 As String
         Dim mF02, mF04, mF05, mF06, mF07 As Integer
         Dim mWidth, mHeight, mLeft, mTop As Integer
-        Dim mP06, mP05 As String
         Dim ctlNew, mCtl As Control
         Dim ctlPictureBox As UltraPictureBox
         Dim ctlLabel As Label
         Dim ctlTextBox As TextBox
-        Dim aTG() As String
-        Dim aTText As String
+        Dim mValue As String
 
         ' Single quotes in the form ID are doubled so the ID stays inside the SQL string literal.
         strSql = "select * from tzFormz1 WHERE AID='" & Replace(mFormID, "'", "''") & "'"
@@ -82,7 +80,7 @@ Partial Module mGen
                                 If Len(mF08) > 1 And Len(mF09) > 1 Then
                                     Select Case Left(mF08, 1)
                                         Case "0"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.TopLeft
                                                 Case "1"
@@ -91,7 +89,7 @@ Partial Module mGen
                                                     .TextAlign = ContentAlignment.TopRight
                                             End Select
                                         Case "1"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.MiddleLeft
                                                 Case "1"
@@ -100,7 +98,7 @@ Partial Module mGen
                                                     .TextAlign = ContentAlignment.MiddleRight
                                             End Select
                                         Case "2"
-                                            Select Case (Left(mF09, 1))
+                                            Select Case Left(mF09, 1)
                                                 Case "0"
                                                     .TextAlign = ContentAlignment.BottomLeft
                                                 Case "1"
@@ -178,7 +176,7 @@ Partial Module mGen
                     ' position. A non-numeric suffix falls back to the full list.
                     If Len(mA01) > 7 Then
                         Select Case Left(mA01, 7)
-                            Case Is = ("award-o")
+                            Case "award-o"
                                 Dim mFilter As String
                                 mFilter = Right(mA01, Len(mA01) - 7)
                                 If Not IsNumeric(mFilter) Then
@@ -186,7 +184,7 @@ Partial Module mGen
                                 Else
                                     mCtl.Text = GetAwardTextOn(mFilter)
                                 End If
-                            Case Is = ("award-p")
+                            Case "award-p"
                                 Dim mFilter As String
                                 mFilter = Right(mA01, Len(mA01) - 7)
                                 If Not IsNumeric(mFilter) Then
@@ -201,9 +199,9 @@ Partial Module mGen
                         ' Names of seven characters or fewer are lower-cased first, so "Award-O"
                         ' also matches here.
                         Select Case LCase(mA01)
-                            Case Is = ("award-o")
+                            Case "award-o"
                                 mCtl.Text = GetAwardTextO()
-                            Case Is = ("award-p")
+                            Case "award-p"
                                 mCtl.Text = GetAwardTextP()
                             Case Else
                                 mCtl.Text = mA03
@@ -244,21 +242,21 @@ Partial Module mGen
                         mCtl.Font = New Font(mF01, mF02, CType(IIf(mF04 = 1, FontStyle.Bold, 0) Or IIf(mF05 = 1, FontStyle.Italic, 0) Or IIf(mF06 = 1, FontStyle.Underline, 0) Or IIf(mF07 = 1, FontStyle.Strikeout, 0), FontStyle))
                     End If
 
-                    aTText = Hex2(Trim(F.Item("F03") & ""))
-                    If Len(aTText) > 0 Then
-                        mCtl.ForeColor = Color.FromArgb(gColorA(aTText), gColorR(aTText), gColorG(aTText), gColorB(aTText))
+                    mValue = Hex2(Trim(F.Item("F03") & ""))
+                    If Len(mValue) > 0 Then
+                        mCtl.ForeColor = Color.FromArgb(gColorA(mValue), gColorR(mValue), gColorG(mValue), gColorB(mValue))
                     End If
 
-                    aTText = Hex2(Trim(F.Item("P06") & ""))
-                    If Len(aTText) > 0 Then
+                    mValue = Hex2(Trim(F.Item("P06") & ""))
+                    If Len(mValue) > 0 Then
                         ' Zero alpha means transparent. Text boxes ("02") are skipped because a
                         ' Windows Forms TextBox throws when given a transparent back colour.
-                        If gColorA(aTText) = 0 Then
+                        If gColorA(mValue) = 0 Then
                             If Left(mA02, 2) <> "02" Then
                                 mCtl.BackColor = Color.Transparent
                             End If
                         Else
-                            mCtl.BackColor = Color.FromArgb(gColorA(aTText), gColorR(aTText), gColorG(aTText), gColorB(aTText))
+                            mCtl.BackColor = Color.FromArgb(gColorA(mValue), gColorR(mValue), gColorG(mValue), gColorB(mValue))
                         End If
                     End If
 
@@ -268,11 +266,11 @@ Partial Module mGen
                     Select Case Left(mA02, 2)
                         Case "07" '07 html
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mWeb
                                     .Visible = True
-                                    .Navigate(aTText)
+                                    .Navigate(mValue)
                                     ' W01 to W04 are Top, Left, Width and Height, in that order,
                                     ' for every row type.
                                     .Top = F.Item("W01")
@@ -284,11 +282,11 @@ Partial Module mGen
                             End If
                         Case "09"
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mPlayer
                                     .Visible = True
-                                    .FileName = aTText
+                                    .FileName = mValue
                                     .Top = F.Item("W01")
                                     .Left = F.Item("W02")
                                     .Width = F.Item("W03")
@@ -298,11 +296,11 @@ Partial Module mGen
                             End If
                         Case "10"
                             mCtl.Visible = False
-                            aTText = gFilePath(Trim(F.Item("A04") & ""))
-                            If Len(aTText) > 0 Then
+                            mValue = gFilePath(Trim(F.Item("A04") & ""))
+                            If Len(mValue) > 0 Then
                                 With mFlash
                                     .Visible = True
-                                    .Movie = aTText
+                                    .Movie = mValue
                                     .Playing = True
                                     .Top = F.Item("W01")
                                     .Left = F.Item("W02")
@@ -341,7 +339,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer, mF04, mF05 As String
+        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer
 
         ' Every call first clears all shown marks, so the lists are rebuilt from scratch each time
         ' rather than continuing from an earlier call.
@@ -389,7 +387,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer, mF04, mF05 As String
+        Dim mID As Integer, mT01, mF01, mF02 As String, mF03 As Integer
 
         ' This mirrors GetAwardTextO for award type '2', but the names come from the FID column.
         UpdateData(gstrConnSQL, "UPDATE tzRtotal_P SET F05=0")
@@ -428,7 +426,7 @@ Partial Module mGen
         Dim F, C As System.Data.DataRow
         Dim TF, TC As New System.Data.DataSet
 
-        Dim mID, mT01, mF01, mF02, mF03, mF04, mF05, mF07 As String
+        Dim mID, mT01, mF01, mF02, mF07 As String
 
         ' Unlike the full lists, this version does not clear earlier shown marks first. It only
         ' sets marks on the rows it lists.
