@@ -63,7 +63,7 @@ Public Class DatabaseTests
     End Function
 
     Private Shared Sub AssertCounters(ByVal expected As Integer)
-        Assert.Equal(expected, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
+        Assert.Equal(expected, CInt(ReadDataOne(gstrConnACCESS, "SELECT F09 FROM tzMsetsystem")))
         Assert.Equal(expected, CInt(ReadDataOne(gstrConnSQL, "SELECT A99 FROM tzMsysSetup")))
     End Sub
 
@@ -71,7 +71,7 @@ Public Class DatabaseTests
     Public Sub LoginReadsTheSettingsCountsTheTrialAndStopsPast20()
         UseFreshData()
         UpdateData(gstrConnSQL, "UPDATE tzMsysSetup SET A05=7,D18=1280,A15='科技',D02='1-卡片式',A99=20")
-        UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=20")
+        UpdateData(gstrConnACCESS, "UPDATE tzMsetsystem SET F09=20")
 
         Assert.Null(Login(""))
         Assert.Equal(7, gGBChangeTime)
@@ -90,16 +90,16 @@ Public Class DatabaseTests
         Assert.Null(OpenedForm("frmMain"))
         AssertCounters(21)
 
-        UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F09=0")
+        UpdateData(gstrConnACCESS, "UPDATE tzMsetsystem SET F09=0")
         Assert.StartsWith("试用次数超过了20次", Login(""))
         Assert.Null(OpenedForm("frmMain"))
-        Assert.Equal(0, CInt(ReadDataOne(gstrConnACESS, "SELECT F09 FROM tzMsetsystem")))
+        Assert.Equal(0, CInt(ReadDataOne(gstrConnACCESS, "SELECT F09 FROM tzMsetsystem")))
     End Sub
 
     <Fact>
     Public Sub LoginScreenInEnglishKeepsItsTexts()
         UseFreshData()
-        UpdateData(gstrConnACESS, "UPDATE tzMsetsystem SET F07=2")
+        UpdateData(gstrConnACCESS, "UPDATE tzMsetsystem SET F07=2")
         Dim first As New frmMFirst()
         first.Show()
         Dim ok As String = CType(Member(first, "cmdOK"), Button).Text

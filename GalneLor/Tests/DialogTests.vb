@@ -68,7 +68,7 @@ Public Class DialogTests
     Public Sub ProjectDialogSavesTheFirstProjectAndDeletesItWithItsElements()
         UseFreshData()
         ' The login reads the project list query from DBBasic.
-        mMSG.SQL2 = GetDataFromDB(gstrConnACESS, "SELECT SQL2 FROM tzMsetsystem").Tables(0).Rows(0)(0)
+        mMSG.SQL2 = GetDataFromDB(gstrConnACCESS, "SELECT SQL2 FROM tzMsetsystem").Tables(0).Rows(0)(0)
         Dim f As New frmMproject
         AnswerDialogs(DialogResult.OK, Sub() f.Show())
         ' On the empty list a project is added by itself; it saves the order it shows.

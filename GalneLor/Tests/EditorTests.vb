@@ -18,7 +18,7 @@ Public Class EditorTests
     Public Sub BaseScoreButtonsChangeTheValueThatOkSaves()
         UseFreshData()
         ' The login reads the settings query from DBBasic.
-        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACESS).Rows(0)(0)
+        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACCESS).Rows(0)(0)
         Dim f As New frmMsetup
         AnswerDialogs(DialogResult.OK, Sub() f.Show())
         Dim t41 As Infragistics.Win.UltraWinEditors.UltraNumericEditor = Ctl(f, "T41")
@@ -49,7 +49,7 @@ Public Class EditorTests
     <Fact>
     Public Sub PageRowWithOnlyItsScreenPickedIsSaved()
         UseFreshData()
-        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACESS).Rows(0)(0)
+        mMSG.SQL1 = Query("SELECT SQL1 FROM tzMsetsystem", gstrConnACCESS).Rows(0)(0)
         Dim f As New frmMsetup
         AnswerDialogs(DialogResult.OK, Sub() f.Show())
         Dim g As FlexCell.Grid = Ctl(f, "Grid2")

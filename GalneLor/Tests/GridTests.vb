@@ -1,6 +1,6 @@
 ' The FlexCell grid stand-in at work in 抽奖名单管理 (frmMcj): rows typed in as a user does, saved by gSaveEditGrid,
 ' deleted, and read back by gLoadTGrid; letters typed on a cell go into it, not to the buttons' shortcuts; the list
-' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHMTL as HTML (a save gSaveGrid cannot write, or
+' exported by gOutGridToExcel and read back as Excel, and by gOutGridToHTML as HTML (a save gSaveGrid cannot write, or
 ' a cancelled HTML export, reports no success); and printed by gGridPrint, after a
 ' gGridPV preview, on the PDF printer (CUPS with cups-pdf, as the README and .ci/run set it up).
 
@@ -114,9 +114,9 @@ Public Class GridTests
         Dim f As New frmMcj
         f.Show()
         Dim htm As String = Path.Combine(gstrAppPath, "data", "list.htm")
-        Assert.Equal({"成功导出成HTML文件。"}, AnswerFile(htm, Sub() gOutGridToHMTL(Ctl(f, "Grid1"))))
+        Assert.Equal({"成功导出成HTML文件。"}, AnswerFile(htm, Sub() gOutGridToHTML(Ctl(f, "Grid1"))))
         ' Cancelling the save dialog exports nothing and says nothing.
-        Assert.Empty(AnswerFile(Nothing, Sub() gOutGridToHMTL(Ctl(f, "Grid1"))))
+        Assert.Empty(AnswerFile(Nothing, Sub() gOutGridToHTML(Ctl(f, "Grid1"))))
         f.Close()
         Assert.Contains("<tr><td>C1</td><td>A&amp;B &lt;C&gt;</td><td>&quot;一厂&quot;</td>", File.ReadAllText(htm))
     End Sub

@@ -103,7 +103,7 @@ Public Class JobTests
     Public Sub QuestionBankAddsSavesShowsAndDeletesARecord()
         UseFreshData()
         gUserName = "主控台" : gJoinName = gUserName
-        mMSG.SQL3 = GetDataFromDB(gstrConnACESS, "SELECT SQL3 FROM tzMsetsystem").Tables(0).Rows(0)(0)
+        mMSG.SQL3 = GetDataFromDB(gstrConnACCESS, "SELECT SQL3 FROM tzMsetsystem").Tables(0).Rows(0)(0)
         Exec("INSERT INTO tzProject (A01,A02,A03) VALUES ('1','演讲',1)")
         Dim f As New frmMsubject
         AnswerDialogs(DialogResult.Yes, Sub() f.Show())
@@ -158,7 +158,7 @@ Public Class JobTests
     Public Sub WizardClearsSetsThemeSavesContestantsAndFinishes()
         SeedActivity()
         gBasicFen = 5
-        mMSG.SQL3 = GetDataFromDB(gstrConnACESS, "SELECT SQL3 FROM tzMsetsystem").Tables(0).Rows(0)(0)
+        mMSG.SQL3 = GetDataFromDB(gstrConnACCESS, "SELECT SQL3 FROM tzMsetsystem").Tables(0).Rows(0)(0)
         ' Written as the program writes its paths, so it is found with and without MONO_IOMAP.
         Directory.CreateDirectory(gstrAppPath & "\images\back\科技")
         Dim f As New frmCreateJS

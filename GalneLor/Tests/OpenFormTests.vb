@@ -284,7 +284,7 @@ Public Class OpenFormTests
     <Fact>
     Public Sub OpenEffect_FadesTheScreenIn()
         UseFreshData()
-        gFormChangeSeep = 50
+        gFormChangeSpeed = 50
         ' Maximized, an even (size) effect fades too, though Mono reports the screen Normal on some steps.
         gisAutoScreen = 1
         AddScreen("测试效果", "测试效果上级", "01-普通", 1, "1-图片", 0, "", 2)

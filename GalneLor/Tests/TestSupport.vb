@@ -21,7 +21,7 @@ Public Module TestSupport
         Next
         gstrAppPath = dir
         gDatabase = "示例活动.mdb"
-        gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & "\data\DBBasic.mdb;Jet OLEDB:Database Password=<DB_PASSWORD>"
+        gstrConnACCESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & "\data\DBBasic.mdb;Jet OLEDB:Database Password=<DB_PASSWORD>"
         gstrConnSQL = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & "\data\" & gDatabase & ";Jet OLEDB:Database Password=<DB_PASSWORD>"
         mMSG.GetMSG()
         Return gstrConnSQL

@@ -24,9 +24,9 @@ Partial Public Class frmMFirst
         gDelMaxMinNum = 1
 
         '-----获取SA的用户名和密码
-        gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gstrAppPath & "\data\DBBasic.mdb;Jet OLEDB:Database Password=<DB_PASSWORD>"
+        gstrConnACCESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gstrAppPath & "\data\DBBasic.mdb;Jet OLEDB:Database Password=<DB_PASSWORD>"
         Dim MyDR As DataRow
-        MyDR = GetDataFromDB(gstrConnACESS, "SELECT * FROM tzMsetsystem").Tables(0).Rows(0)
+        MyDR = GetDataFromDB(gstrConnACCESS, "SELECT * FROM tzMsetsystem").Tables(0).Rows(0)
 
         gUserName = MyDR("F01") & ""
         gUserPass = MyDR("F02") & ""
@@ -169,9 +169,9 @@ Partial Public Class frmMFirst
 
 
         '-----检查文件存放地址，如果不存在，那么创建
-        gMyFileOlder = "C:\BelroLiaFiles"
-        If Directory.Exists(gMyFileOlder) = False Then
-            Directory.CreateDirectory(gMyFileOlder)
+        gMyFileFolder = "C:\BelroLiaFiles"
+        If Directory.Exists(gMyFileFolder) = False Then
+            Directory.CreateDirectory(gMyFileFolder)
         End If
 
         gLanguageID = 0
@@ -198,7 +198,7 @@ Partial Public Class frmMFirst
 
         '-----记忆最后登录信息
         s = "update tzMsetsystem set F01='" & Replace(gUserName, "'", "''") & "',F02='" & Replace(gUserPass, "'", "''") & "',F05='" & Replace(txtUser.Text, "'", "''") & "',F07='" & CStr(gLanguageID) & "'"
-        UpdateData(gstrConnACESS, s)
+        UpdateData(gstrConnACCESS, s)
 
         If Len(mMSG.SQL1) = 0 Then
             ShowError()
@@ -225,8 +225,8 @@ Partial Public Class frmMFirst
                 gScreenWidth = myDR("D18")
                 If gScreenHeight <= 0 Then gScreenHeight = 768
                 If gScreenWidth <= 0 Then gScreenWidth = 1024
-                gFormChangeSeep = myDR("D20")
-                If gFormChangeSeep < 10 Then gFormChangeSeep = 20
+                gFormChangeSpeed = myDR("D20")
+                If gFormChangeSpeed < 10 Then gFormChangeSpeed = 20
 
                 gGBL = myDR("A02")
                 gGBW = myDR("A021")
@@ -319,7 +319,7 @@ Partial Public Class frmMFirst
             End
         Else
             s = "update tzMsetsystem set F09=F09+1"
-            UpdateData(gstrConnACESS, s)
+            UpdateData(gstrConnACCESS, s)
 
             s = "update tzMsysSetup set A99=A99+1"
             UpdateData(gstrConnSQL, s)

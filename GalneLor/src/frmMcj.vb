@@ -128,7 +128,7 @@ Public Class frmMcj
             Case 0
                 gOutGridToExcel(Grid1)
             Case 1
-                gOutGridToHMTL(Grid1)
+                gOutGridToHTML(Grid1)
             Case 2
                 gGridPSetup(Grid1)
             Case 3

@@ -319,7 +319,7 @@ Public Class frmMgrid
             Case 0
                 Call gOutGridToExcel(Grid1)
             Case 1
-                Call gOutGridToHMTL(Grid1)
+                Call gOutGridToHTML(Grid1)
             Case 2
                 Call gGridPSetup(Grid1)
             Case 3

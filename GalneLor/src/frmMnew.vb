@@ -38,7 +38,7 @@ Public Class frmMnew
             strTemp = Strings.Left(strTemp, Len(strTemp) - 2)
 
             '初始化评委评分表
-            GetStauByList(lstStau, "正在初始化评委评分表...")
+            GetStatusByList(lstStau, "正在初始化评委评分表...")
 
             strSQL = "delete from tzRdetailz1 where F01 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
@@ -47,18 +47,18 @@ Public Class frmMnew
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "评委评分表初始化完成.")
+            GetStatusByList(lstStau, "评委评分表初始化完成.")
 
             '初始化成绩明细表
-            GetStauByList(lstStau, "正在初始化成绩明细表...")
+            GetStatusByList(lstStau, "正在初始化成绩明细表...")
             strSQL = "delete from tzRdetail where F01 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "成绩明细表初始化完成.")
+            GetStatusByList(lstStau, "成绩明细表初始化完成.")
 
             '初始化个人表
-            GetStauByList(lstStau, "正在初始化个人成绩汇总表...")
+            GetStatusByList(lstStau, "正在初始化个人成绩汇总表...")
             strSQL = "delete from tzRtotal_P where F02 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             ' These rows are deleted whenever any item is checked, whatever the selection.
@@ -66,10 +66,10 @@ Public Class frmMnew
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "个人成绩汇总表初始化完成.")
+            GetStatusByList(lstStau, "个人成绩汇总表初始化完成.")
 
             '初始化团体表
-            GetStauByList(lstStau, "正在初始化团体成绩汇总表...")
+            GetStatusByList(lstStau, "正在初始化团体成绩汇总表...")
             strSQL = "delete from tzRtotal_O where F02 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
@@ -77,10 +77,10 @@ Public Class frmMnew
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "团体成绩汇总表初始化完成.")
+            GetStatusByList(lstStau, "团体成绩汇总表初始化完成.")
 
             '更新tzSubject表
-            GetStauByList(lstStau, "正在初始化题库题目选中状态...")
+            GetStatusByList(lstStau, "正在初始化题库题目选中状态...")
             strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02 IN (" & strTemp & ")"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
@@ -88,7 +88,7 @@ Public Class frmMnew
             strSQL = "UPDATE tzSubject SET F11='0',F12='0',F13='' where F02='撞大运'"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "题库题目选中状态初始化完成.")
+            GetStatusByList(lstStau, "题库题目选中状态初始化完成.")
         Else
             intMax = 4
         End If
@@ -97,34 +97,34 @@ Public Class frmMnew
         ' The prize-draw, draw-order and system resets run even when no item is checked.
         If C2.Checked Then
             '初始化抽奖名单
-            GetStauByList(lstStau, "正在初始化抽奖名单...")
+            GetStatusByList(lstStau, "正在初始化抽奖名单...")
             strSQL = "UPDATE tzMaward SET F05='',F06='',F07=''"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
 
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "抽奖名单初始化完成.")
+            GetStatusByList(lstStau, "抽奖名单初始化完成.")
         End If
         If C1.Checked Then
             '初始化排号抽签数据
-            GetStauByList(lstStau, "正在初始化排号抽签数据...")
+            GetStatusByList(lstStau, "正在初始化排号抽签数据...")
             ' Deletes the whole draw-order table for every item, not just the checked ones.
             strSQL = "DELETE FROM tzMsort"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             strSQL = "UPDATE tzMuser SET F08='0'"
             If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
             If PB.Value < intMax + 1 Then PB.Value += 1
-            GetStauByList(lstStau, "排号抽签数据初始化完成.")
+            GetStatusByList(lstStau, "排号抽签数据初始化完成.")
         End If
 
         '初始化系统参数
-        GetStauByList(lstStau, "正在初始化系统参数...")
+        GetStatusByList(lstStau, "正在初始化系统参数...")
         strSQL = "UPDATE tzMsystem SET SelUser='',SelTi='',SelProject='',Start='0',DTiType='',JFType='',SSGB='0'"
         If Not UpdateData(gstrConnSQL, strSQL) Then blnErr = True
         If PB.Value < intMax + 1 Then PB.Value += 1
-        GetStauByList(lstStau, "系统参数初始化完成.")
+        GetStatusByList(lstStau, "系统参数初始化完成.")
 
 
-        GetStauByList(lstStau, IIf(blnErr, "活动初始化过程未能全部完成.", "活动初始化过程全部完成."))
+        GetStatusByList(lstStau, IIf(blnErr, "活动初始化过程未能全部完成.", "活动初始化过程全部完成."))
 
         PB.Value = 0
 

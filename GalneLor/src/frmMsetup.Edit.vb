@@ -63,9 +63,9 @@ Partial Public Class frmMsetup
       If gScreenHeight <= 0 Then gScreenHeight = 768
       If gScreenWidth <= 0 Then gScreenWidth = 1024
 
-      gFormChangeSeep = DR("D20")
+      gFormChangeSpeed = DR("D20")
       ' Values under 10 become 20, so 5 gives 20 and 10 stays 10.
-      If gFormChangeSeep < 10 Then gFormChangeSeep = 20
+      If gFormChangeSpeed < 10 Then gFormChangeSpeed = 20
 
       gGBL = DR("A02")
       gGBW = DR("A021")

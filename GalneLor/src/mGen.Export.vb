@@ -136,9 +136,9 @@ Partial Module mGen
                 ElseIf SaveXLSFile.FilterIndex = 4 Then
                     strFname = SaveXLSFile.FileName
                     If Right(strFname, 4) <> ".htm" Then strFname = strFname & ".htm"
-                    ' gOutGridToHMTL opens its own dialog. strFname is only returned to the
+                    ' gOutGridToHTML opens its own dialog. strFname is only returned to the
                     ' caller.
-                    Call gOutGridToHMTL(Fgrid)
+                    Call gOutGridToHTML(Fgrid)
                 End If
                 gSaveGrid = strFname
                 Call ShowMsgIN(mMSG.MSG22)
@@ -153,7 +153,7 @@ SaveErr:
     End Function
     '功能：从FlexCell  Grid中导出数据至HTML文件
     '参 数 列 表：Grid名
-    Public Sub gOutGridToHMTL(ByRef Fgrid As FlexCell.Grid)
+    Public Sub gOutGridToHTML(ByRef Fgrid As FlexCell.Grid)
         Dim iCount As Integer
         Dim bytHTM() As Byte
         Dim iFileA As Integer

@@ -37,8 +37,8 @@ Partial Module mGen
     End Function
 
     ''' <summary>
-    ''' Writes the stored file into gMyFileOlder as tFileID plus tFtype and returns the full path,
-    ''' or "" on any failure. Example: "A12" and ".pdf" give gMyFileOlder\A12.pdf.
+    ''' Writes the stored file into gMyFileFolder as tFileID plus tFtype and returns the full path,
+    ''' or "" on any failure. Example: "A12" and ".pdf" give gMyFileFolder\A12.pdf.
     ''' </summary>
     Public Function ReadFileFDB(ByVal strName As String, ByVal strTN As String, ByVal strFID As String) As String
         Cursor.Current = Cursors.WaitCursor
@@ -58,11 +58,11 @@ Partial Module mGen
             adoRs.Filter = "tFileID='" & Replace(strFID, "'", "''") & "'"
             Dim fileName As String = adoRs.Fields("tFileID").Value & adoRs.Fields("tFtype").Value '试试能否动态读出扩展名。
 
-            Dim strFTN As String = gMyFileOlder & "\" & fileName
+            Dim strFTN As String = gMyFileFolder & "\" & fileName
             ' The file name is built from the tFileID and tFtype columns, so it is checked to stay
-            ' inside gMyFileOlder before anything is deleted or written. The recordset and
+            ' inside gMyFileFolder before anything is deleted or written. The recordset and
             ' connection are closed before the throw because the Catch only returns "".
-            If Not IsPathInFolder(gMyFileOlder, strFTN) Then
+            If Not IsPathInFolder(gMyFileFolder, strFTN) Then
                 adoRs.Close()
                 adoCon.Close()
                 Throw New IOException("文件名无效。")
@@ -164,8 +164,8 @@ Partial Module mGen
             adoRs.Filter = "tFileID='" & Replace(strFID, "'", "''") & "'"
             Dim fileName As String = adoRs.Fields("tFileID").Value & adoRs.Fields("tFtype").Value '试试能否动态读出扩展名。
 
-            Dim strFTN As String = gMyFileOlder & "\" & fileName
-            If Not IsPathInFolder(gMyFileOlder, strFTN) Then
+            Dim strFTN As String = gMyFileFolder & "\" & fileName
+            If Not IsPathInFolder(gMyFileFolder, strFTN) Then
                 adoRs.Close()
                 adoCon.Close()
                 Throw New IOException("文件名无效。")

@@ -136,7 +136,7 @@ Partial Module mGen
 
     ''' <summary>
     ''' 打开/关闭效果 (F09/F10, 0 none): an even effect unfolds or folds the form's height, any
-    ''' other fades it; a maximized form always fades. gFormChangeSeep (10-100) sets the speed:
+    ''' other fades it; a maximized form always fades. gFormChangeSpeed (10-100) sets the speed:
     ''' 20 takes 10 timer ticks. OpenFormStart and OpenFormEnd return 1 while still stepping.
     ''' </summary>
     Public Sub OpenFormInt(ByVal frm As Form, ByVal intEffect As Integer)
@@ -171,7 +171,7 @@ Partial Module mGen
         Dim intAll, intDone As Integer
         gEffectStep = 0
         If intEffect = 0 Then Exit Function
-        intAll = 200 \ Math.Max(10, Math.Min(100, gFormChangeSeep))
+        intAll = 200 \ Math.Max(10, Math.Min(100, gFormChangeSpeed))
         steps.TryGetValue(frm, intDone)
         intDone = intDone + 1
         If isOpen Then

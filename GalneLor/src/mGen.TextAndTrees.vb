@@ -459,7 +459,7 @@ ErrTree:
 
 #Region "打开之前，删除文件目录中的文件"
     Sub gDelFile()
-        Dim path As String = gMyFileOlder
+        Dim path As String = gMyFileFolder
         Dim tmpfiles As String()
         tmpfiles = System.IO.Directory.GetFileSystemEntries(path)
         Dim tmpfile As String

@@ -65,7 +65,7 @@ Partial Module mGen
     ''' <summary>
     '''  状态列表提示信息  
     ''' </summary>
-    Public Sub GetStauByTextBoxList(ByVal txtStau As TextBox, ByVal strMsg As String)
+    Public Sub GetStatusByTextBoxList(ByVal txtStau As TextBox, ByVal strMsg As String)
         On Error Resume Next
         ' Each message starts on a new line and is passed through GetLanguage. The list version
         ' adds the text as given.
@@ -79,7 +79,7 @@ Partial Module mGen
     ''' <summary>
     '''  状态列表提示信息 
     ''' </summary>
-    Public Sub GetStauByList(ByVal lstStau As ListBox, ByVal strMsg As String)
+    Public Sub GetStatusByList(ByVal lstStau As ListBox, ByVal strMsg As String)
         On Error Resume Next
         lstStau.Items.Add(strMsg)
         lstStau.SelectedIndex = lstStau.Items.Count - 1

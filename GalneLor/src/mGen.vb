@@ -13,7 +13,7 @@ Partial Module mGen
     '定义Access数据库测试
     Public gFindSQL As String
     Public gQuerySQL As String
-    Public gstrConnACESS As String
+    Public gstrConnACCESS As String
     Public gstrConnSQL As String
     '参数
     Public gLanguageID As Integer   '语言--0-简体,1-繁体,2-英文
@@ -28,7 +28,7 @@ Partial Module mGen
     Public gUserID As String
     Public gUserDept As String
     Public gUserType As String
-    Public gMyFileOlder As String
+    Public gMyFileFolder As String
     Public gDataAdapter As OleDbDataAdapter
     Public gDataConnection As OleDbConnection
     Public gDataReader As OleDbDataReader
@@ -63,7 +63,7 @@ Partial Module mGen
     Public gintWidth As Integer
     Public gintHeight As Integer
 
-    Public gFormChangeSeep As Integer '窗体打开速度
+    Public gFormChangeSpeed As Integer '窗体打开速度
 
     '=============普通面板==============
     Public gQDtimes As Integer  '前导时间

@@ -778,7 +778,7 @@ Namespace FlexCell
             End Try
         End Function
 
-        ' The file starts with the 16 bytes "<html>", CRLF, "<head>", CRLF, which gOutGridToHMTL swaps for its own head.
+        ' The file starts with the 16 bytes "<html>", CRLF, "<head>", CRLF, which gOutGridToHTML swaps for its own head.
         Public Function ExportToHTML(fileName As String) As Boolean
             fileName = AskFile(fileName, "Html Files (*.htm)|*.htm", ".htm")
             If fileName = "" Then Return False
