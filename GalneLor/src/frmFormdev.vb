@@ -1241,9 +1241,9 @@ Public Class frmFormdev
         On Error Resume Next
         Dim frm As frmGwrite
         Dim frm1 As frmMdatasel
-        Dim frm2 As System.Windows.Forms.FontDialog
-        Dim frm3, frm4 As System.Windows.Forms.ColorDialog
-        Dim frm5 As System.Windows.Forms.OpenFileDialog
+        Dim dlgFont As System.Windows.Forms.FontDialog
+        Dim dlgForeColor, dlgBackColor As System.Windows.Forms.ColorDialog
+        Dim dlgFile As System.Windows.Forms.OpenFileDialog
         Dim RID, strTemp As String
         Select Case e.Row
             Case 2
@@ -1303,45 +1303,45 @@ Public Class frmFormdev
 
 
             Case 9
-                frm2 = New System.Windows.Forms.FontDialog
-                frm2.Font = mAcObj.Font
-                If frm2.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                dlgFont = New System.Windows.Forms.FontDialog
+                dlgFont.Font = mAcObj.Font
+                If dlgFont.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' CInt(True) is -1 in Visual Basic, so Math.Abs turns each style flag into 1
                     ' or 0, the form createForm expects in F04–F07.
-                    Grid1.ActiveCell.Text = frm2.Font.Name & "," & frm2.Font.Size.ToString & "," & Math.Abs(CInt(frm2.Font.Bold)) & "," & Math.Abs(CInt(frm2.Font.Italic)) & "," & Math.Abs(CInt(frm2.Font.Underline)) & "," & Math.Abs(CInt(frm2.Font.Strikeout))
+                    Grid1.ActiveCell.Text = dlgFont.Font.Name & "," & dlgFont.Font.Size.ToString & "," & Math.Abs(CInt(dlgFont.Font.Bold)) & "," & Math.Abs(CInt(dlgFont.Font.Italic)) & "," & Math.Abs(CInt(dlgFont.Font.Underline)) & "," & Math.Abs(CInt(dlgFont.Font.Strikeout))
                     ' Grid2 columns 9, 10 and 12–15 hold F01, F02 and F04–F07 of the element's
                     ' row.
-                    Grid2.Cell(mAcRow, 9).Text = frm2.Font.Name : Grid2.Cell(mAcRow, 10).Text = frm2.Font.Size
-                    Grid2.Cell(mAcRow, 12).Text = Math.Abs(CInt(frm2.Font.Bold))
-                    Grid2.Cell(mAcRow, 13).Text = Math.Abs(CInt(frm2.Font.Italic))
-                    Grid2.Cell(mAcRow, 14).Text = Math.Abs(CInt(frm2.Font.Underline))
-                    Grid2.Cell(mAcRow, 15).Text = Math.Abs(CInt(frm2.Font.Strikeout))
+                    Grid2.Cell(mAcRow, 9).Text = dlgFont.Font.Name : Grid2.Cell(mAcRow, 10).Text = dlgFont.Font.Size
+                    Grid2.Cell(mAcRow, 12).Text = Math.Abs(CInt(dlgFont.Font.Bold))
+                    Grid2.Cell(mAcRow, 13).Text = Math.Abs(CInt(dlgFont.Font.Italic))
+                    Grid2.Cell(mAcRow, 14).Text = Math.Abs(CInt(dlgFont.Font.Underline))
+                    Grid2.Cell(mAcRow, 15).Text = Math.Abs(CInt(dlgFont.Font.Strikeout))
 
-                    mAcObj.Font = frm2.Font
+                    mAcObj.Font = dlgFont.Font
                 End If
-                frm2.Dispose()
+                dlgFont.Dispose()
             Case 10
-                frm3 = New System.Windows.Forms.ColorDialog
-                If frm3.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                dlgForeColor = New System.Windows.Forms.ColorDialog
+                If dlgForeColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Colours are kept as "A,R,G,B", the argument order of Color.FromArgb; opaque
                     ' red is "255,255,0,0".
-                    Grid1.ActiveCell.Text = frm3.Color.A & "," & frm3.Color.R & "," & frm3.Color.G & "," & frm3.Color.B
-                    mAcObj.ForeColor = Color.FromArgb(frm3.Color.A, frm3.Color.R, frm3.Color.G, frm3.Color.B)
+                    Grid1.ActiveCell.Text = dlgForeColor.Color.A & "," & dlgForeColor.Color.R & "," & dlgForeColor.Color.G & "," & dlgForeColor.Color.B
+                    mAcObj.ForeColor = Color.FromArgb(dlgForeColor.Color.A, dlgForeColor.Color.R, dlgForeColor.Color.G, dlgForeColor.Color.B)
                 End If
-                frm3.Dispose()
+                dlgForeColor.Dispose()
             Case 19
-                frm4 = New System.Windows.Forms.ColorDialog
-                If frm4.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Grid1.ActiveCell.Text = frm4.Color.A & "," & frm4.Color.R & "," & frm4.Color.G & "," & frm4.Color.B
-                    mAcObj.BackColor = Color.FromArgb(frm4.Color.A, frm4.Color.R, frm4.Color.G, frm4.Color.B)
+                dlgBackColor = New System.Windows.Forms.ColorDialog
+                If dlgBackColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Grid1.ActiveCell.Text = dlgBackColor.Color.A & "," & dlgBackColor.Color.R & "," & dlgBackColor.Color.G & "," & dlgBackColor.Color.B
+                    mAcObj.BackColor = Color.FromArgb(dlgBackColor.Color.A, dlgBackColor.Color.R, dlgBackColor.Color.G, dlgBackColor.Color.B)
                 End If
-                frm4.Dispose()
+                dlgBackColor.Dispose()
             ' Rows 5 and 14–17 hold file and image paths. Only row 14, the background image, is
             ' loaded onto the control; the others only store the path.
             Case 5, 14, 15, 16, 17    '图片类型
-                frm5 = New System.Windows.Forms.OpenFileDialog
-                If frm5.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    strTemp = frm5.FileName
+                dlgFile = New System.Windows.Forms.OpenFileDialog
+                If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    strTemp = dlgFile.FileName
                     Grid1.ActiveCell.Text = strTemp
                     If Len(strTemp) > 0 Then
                         Select Case e.Row
@@ -1356,16 +1356,16 @@ Public Class frmFormdev
                         End Select
                     End If
                 End If
-                frm5.Dispose()
+                dlgFile.Dispose()
         End Select
     End Sub
     Private Sub Grid2_ButtonClick(ByVal Sender As Object, ByVal e As FlexCell.Grid.ButtonClickEventArgs) Handles Grid2.ButtonClick
         On Error Resume Next
         Dim frm As frmGwrite
         Dim frm1, frm1a As frmMdatasel
-        Dim frm2 As System.Windows.Forms.FontDialog
-        Dim frm3, frm4 As System.Windows.Forms.ColorDialog
-        Dim frm5 As System.Windows.Forms.OpenFileDialog
+        Dim dlgFont As System.Windows.Forms.FontDialog
+        Dim dlgForeColor, dlgBackColor As System.Windows.Forms.ColorDialog
+        Dim dlgFile As System.Windows.Forms.OpenFileDialog
         Dim RID, strTemp As String
         Select Case e.Col
             Case 5
@@ -1409,35 +1409,35 @@ Public Class frmFormdev
                 If Len(gFindSQL) > 0 Then mAcObj.Text = gFindSQL : Grid2.ActiveCell.Text = gFindSQL
                 frm.Dispose()
             Case 9
-                frm2 = New System.Windows.Forms.FontDialog
-                frm2.Font = Grid1.ActiveCell.Font
-                If frm2.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Grid2.Cell(e.Row, 9).Text = frm2.Font.Name : Grid2.Cell(e.Row, 10).Text = frm2.Font.Size
-                    Grid2.Cell(e.Row, 12).Text = Math.Abs(CInt(frm2.Font.Bold))
-                    Grid2.Cell(e.Row, 13).Text = Math.Abs(CInt(frm2.Font.Italic))
-                    Grid2.Cell(e.Row, 14).Text = Math.Abs(CInt(frm2.Font.Underline))
-                    Grid2.Cell(e.Row, 15).Text = Math.Abs(CInt(frm2.Font.Strikeout))
-                    mAcObj.Font = frm2.Font
+                dlgFont = New System.Windows.Forms.FontDialog
+                dlgFont.Font = Grid1.ActiveCell.Font
+                If dlgFont.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Grid2.Cell(e.Row, 9).Text = dlgFont.Font.Name : Grid2.Cell(e.Row, 10).Text = dlgFont.Font.Size
+                    Grid2.Cell(e.Row, 12).Text = Math.Abs(CInt(dlgFont.Font.Bold))
+                    Grid2.Cell(e.Row, 13).Text = Math.Abs(CInt(dlgFont.Font.Italic))
+                    Grid2.Cell(e.Row, 14).Text = Math.Abs(CInt(dlgFont.Font.Underline))
+                    Grid2.Cell(e.Row, 15).Text = Math.Abs(CInt(dlgFont.Font.Strikeout))
+                    mAcObj.Font = dlgFont.Font
                 End If
-                frm2.Dispose()
+                dlgFont.Dispose()
             Case 11
-                frm3 = New System.Windows.Forms.ColorDialog
-                If frm3.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Grid2.ActiveCell.Text = frm3.Color.A & "," & frm3.Color.R & "," & frm3.Color.G & "," & frm3.Color.B
-                    mAcObj.ForeColor = Color.FromArgb(frm3.Color.A, frm3.Color.R, frm3.Color.G, frm3.Color.B)
+                dlgForeColor = New System.Windows.Forms.ColorDialog
+                If dlgForeColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Grid2.ActiveCell.Text = dlgForeColor.Color.A & "," & dlgForeColor.Color.R & "," & dlgForeColor.Color.G & "," & dlgForeColor.Color.B
+                    mAcObj.ForeColor = Color.FromArgb(dlgForeColor.Color.A, dlgForeColor.Color.R, dlgForeColor.Color.G, dlgForeColor.Color.B)
                 End If
-                frm3.Dispose()
+                dlgForeColor.Dispose()
             Case 23
-                frm4 = New System.Windows.Forms.ColorDialog
-                If frm4.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Grid2.ActiveCell.Text = frm4.Color.A & "," & frm4.Color.R & "," & frm4.Color.G & "," & frm4.Color.B
-                    mAcObj.BackColor = Color.FromArgb(frm4.Color.A, frm4.Color.R, frm4.Color.G, frm4.Color.B)
+                dlgBackColor = New System.Windows.Forms.ColorDialog
+                If dlgBackColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Grid2.ActiveCell.Text = dlgBackColor.Color.A & "," & dlgBackColor.Color.R & "," & dlgBackColor.Color.G & "," & dlgBackColor.Color.B
+                    mAcObj.BackColor = Color.FromArgb(dlgBackColor.Color.A, dlgBackColor.Color.R, dlgBackColor.Color.G, dlgBackColor.Color.B)
                 End If
-                frm4.Dispose()
+                dlgBackColor.Dispose()
             Case 6, 18, 19, 20, 21    '图片类型
-                frm5 = New System.Windows.Forms.OpenFileDialog
-                If frm5.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    strTemp = frm5.FileName
+                dlgFile = New System.Windows.Forms.OpenFileDialog
+                If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    strTemp = dlgFile.FileName
                     Grid2.ActiveCell.Text = strTemp
                     If Len(strTemp) > 0 Then
                         Select Case e.Row
@@ -1452,7 +1452,7 @@ Public Class frmFormdev
                         End Select
                     End If
                 End If
-                frm5.Dispose()
+                dlgFile.Dispose()
         End Select
     End Sub
     Private Sub Grid1_ComboDropDown(ByVal Sender As Object, ByVal e As FlexCell.Grid.ComboDropDownEventArgs) Handles Grid1.ComboDropDown
