@@ -484,11 +484,11 @@ Public Class frmCreateJS
         i = 0
         For I1 = 0 To 3          '显示4列
             For j = 0 To 3
-                Dim strID, strF06, strN As String
-                strF06 = myData.Tables(0).Rows(i)("F04") & ""
+                Dim strID, strTeam, strN As String
+                strTeam = myData.Tables(0).Rows(i)("F04") & ""
                 '团队名
                 strID = "orggb-" & i      '编号
-                strN = strF06 '前段
+                strN = strTeam '前段
                 intF = 35           '字体
                 intW = 190
                 intH = 66           '行
@@ -501,7 +501,7 @@ Public Class frmCreateJS
                     "','01-标签','" & SqlText(strN) & "','黑体'," & intF & ",'255,255,255,128',0,0,'1-中','1-中','','0,23,56,78'," & intL & "," & intT & "," & intW & "," & intH & ",'" & SqlText(gJoinName) & "','" & Now() & "')"
                 UpdateData(gstrConnSQL, strSQL)
                 '分数
-                strID = strF06       '编号
+                strID = strTeam       '编号
                 strN = "000" '前段
                 intF = 40           '字体
                 intW = 190
@@ -541,8 +541,8 @@ Public Class frmCreateJS
         i = 0
         For I1 = 0 To 3          '显示4列
             For j = 0 To 3
-                Dim strID, strF06, strN As String
-                strF06 = myData.Tables(0).Rows(i)(0) & ""
+                Dim strID, strUserID, strN As String
+                strUserID = myData.Tables(0).Rows(i)(0) & ""
                 '选手名
                 strID = "pergb-" & i      '编号
                 strN = myData.Tables(0).Rows(i)(1) & "" '前段
@@ -555,7 +555,7 @@ Public Class frmCreateJS
                     "','01-标签','" & SqlText(strN) & "','黑体'," & intF & ",'255,255,255,128',0,0,'1-中','1-中','','0,23,56,78'," & intL & "," & intT & "," & intW & "," & intH & ",'" & SqlText(gJoinName) & "','" & Now() & "')"
                 UpdateData(gstrConnSQL, strSQL)
                 '分数
-                strID = strF06       '编号
+                strID = strUserID       '编号
                 strN = "000" '前段
                 intF = 40           '字体
                 intW = 190
@@ -594,11 +594,11 @@ Public Class frmCreateJS
         i = 0
         For I1 = 0 To 3          '显示4列
             For j = 0 To 3
-                Dim strID, strF06, strN As String
-                strF06 = myData.Tables(0).Rows(i)("A02") & ""
+                Dim strID, strProject, strN As String
+                strProject = myData.Tables(0).Rows(i)("A02") & ""
                 '项目名
                 strID = "project-" & i      '编号
-                strN = strF06 '前段
+                strN = strProject '前段
                 intF = 18           '字体
                 intW = 222
                 intH = 86           '行
