@@ -75,8 +75,8 @@ Public Class frmFpxin
         Dim C As Control
         Dim mFORM_Size As Integer
         Dim mFORM_Bold, mFORM_Underline, mFORM_Strikeout, mFORM_Italic As Integer
-        Dim mFORM_ForeColor, mPList As String
-        Dim mP14 As String, mP15 As String
+        Dim mColor, mPList As String
+        Dim mHAlign As String, mVAlign As String
 
         'Window
         mSQL = "select * from tzForm WHERE F01='" & Replace(mFormID, "'", "''") & "'"
@@ -141,27 +141,27 @@ Public Class frmFpxin
                             With lbl
                                 .Name = mNameZ : .Text = mTV : .Tag = mClass
                                 mPList = (r1("F08") & "")
-                                mP15 = (r1("F09") & "")
+                                mVAlign = (r1("F09") & "")
                                 ' F08 gives the horizontal alignment (0 left, 1 centre, 2 right)
                                 ' and F09 the vertical alignment (0 top, 1 middle, 2 bottom). Both
                                 ' values need at least two characters, and only the first is read,
                                 ' so "1x" with "2x" gives BottomCenter.
-                                If Len(mPList) > 1 And Len(mP15) > 1 Then
+                                If Len(mPList) > 1 And Len(mVAlign) > 1 Then
                                     Select Case Microsoft.VisualBasic.Left(mPList, 1)
                                         Case "0"
-                                            Select Case Microsoft.VisualBasic.Left(mP15, 1)
+                                            Select Case Microsoft.VisualBasic.Left(mVAlign, 1)
                                                 Case "0" : .TextAlign = System.Drawing.ContentAlignment.TopLeft
                                                 Case "1" : .TextAlign = System.Drawing.ContentAlignment.MiddleLeft
                                                 Case "2" : .TextAlign = System.Drawing.ContentAlignment.BottomLeft
                                             End Select
                                         Case "1"
-                                            Select Case Microsoft.VisualBasic.Left(mP15, 1)
+                                            Select Case Microsoft.VisualBasic.Left(mVAlign, 1)
                                                 Case "0" : .TextAlign = System.Drawing.ContentAlignment.TopCenter
                                                 Case "1" : .TextAlign = System.Drawing.ContentAlignment.MiddleCenter
                                                 Case "2" : .TextAlign = System.Drawing.ContentAlignment.BottomCenter
                                             End Select
                                         Case "2"
-                                            Select Case Microsoft.VisualBasic.Left(mP15, 1)
+                                            Select Case Microsoft.VisualBasic.Left(mVAlign, 1)
                                                 Case "0" : .TextAlign = System.Drawing.ContentAlignment.TopRight
                                                 Case "1" : .TextAlign = System.Drawing.ContentAlignment.MiddleRight
                                                 Case "2" : .TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -175,11 +175,11 @@ Public Class frmFpxin
                             With mText
                                 .Name = mNameZ : .Text = mTV : .Tag = mClass
                                 .Multiline = True
-                                mP14 = (r1("F08") & "")
+                                mHAlign = (r1("F08") & "")
                                 ' Only the first character of F08 is read here, as 0 left, 1
                                 ' centre or 2 right.
-                                If Len(mP14) > 1 Then
-                                    Select Case Microsoft.VisualBasic.Left(mP14, 1)
+                                If Len(mHAlign) > 1 Then
+                                    Select Case Microsoft.VisualBasic.Left(mHAlign, 1)
                                         Case "0" : .TextAlign = HorizontalAlignment.Left
                                         Case "1" : .TextAlign = HorizontalAlignment.Center
                                         Case "2" : .TextAlign = HorizontalAlignment.Right
@@ -242,16 +242,16 @@ Public Class frmFpxin
                         Else
                             .Font = New System.Drawing.Font(mFontName, mFORM_Size, CType(IIf(mFORM_Bold = 1, FontStyle.Bold, 0) Or IIf(mFORM_Italic = 1, FontStyle.Italic, 0) Or IIf(mFORM_Underline = 1, FontStyle.Underline, 0) Or IIf(mFORM_Strikeout = 1, FontStyle.Strikeout, 0), FontStyle))
                         End If
-                        mFORM_ForeColor = (r1("F03") & "")
-                        If Len(mFORM_ForeColor) > 0 Then .ForeColor = Color.FromArgb(gColorA(mFORM_ForeColor), gColorR(mFORM_ForeColor), gColorG(mFORM_ForeColor), gColorB(mFORM_ForeColor))
-                        mFORM_ForeColor = (r1("P06") & "")
-                        If Len(mFORM_ForeColor) > 0 Then
+                        mColor = (r1("F03") & "")
+                        If Len(mColor) > 0 Then .ForeColor = Color.FromArgb(gColorA(mColor), gColorR(mColor), gColorG(mColor), gColorB(mColor))
+                        mColor = (r1("P06") & "")
+                        If Len(mColor) > 0 Then
                             ' A zero alpha is mapped to Color.Transparent instead of being passed
                             ' to FromArgb.
-                            If gColorA(mFORM_ForeColor) = 0 Then
+                            If gColorA(mColor) = 0 Then
                                 .BackColor = Color.Transparent
                             Else
-                                .BackColor = Color.FromArgb(gColorA(mFORM_ForeColor), gColorR(mFORM_ForeColor), gColorG(mFORM_ForeColor), gColorB(mFORM_ForeColor))
+                                .BackColor = Color.FromArgb(gColorA(mColor), gColorR(mColor), gColorG(mColor), gColorB(mColor))
                             End If
                         End If
                         ' There is one web, one player and one Flash control. A row of class 07,
